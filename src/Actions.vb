@@ -44,7 +44,7 @@ Public Class Actions
             ' Only the part before "|" holds rows. Fields are split on ";" and "," with no
             ' escaping, so a comma, semicolon or brace typed into a field will not read back as
             ' the same fields.
-            For Each data In Form1.PlayerStat(Keyid)(Action_lab).Split("|")(0) _
+            For Each data As String In Form1.PlayerStat(Keyid)(Action_lab).Split("|")(0) _
                                   .Replace("{", "").Replace("}", "").Split(";")
                 Action_Nlab.Add(data.Split(",")(0))
                 Action_Rolllab.Add(data.Split(",")(1))

@@ -1,3 +1,4 @@
+Imports DND_HP.AttributeDisplay
 Partial Public Class AttributeEditor
     Inherits Form
     Public StatXml As Xml.XmlElement

@@ -115,7 +115,7 @@ Public Class Attribute_methods
                 ' Example: modifier 2, extra 1, expert (2) with Proficiency 3 gives 2 + 1 + 6 = 9.
                 ' The attribute's own Extra is not included here; it arrives through the up-down
                 ' change.
-                Dim SkillValueLabel As New Label With {.Text = skill.Value.Parent.Modifier + skill.Value.Extra + proficiency * Form1.Proficiency, .Size = New Size((SkillValueWidth), SkillLabeHeight), .BackColor = skill.Value.BackColor,
+                Dim SkillValueLabel As New Label With {.Text = skill.Value.Parent.Modifier + skill.Value.Extra + proficiency * Form1.Current_Character.Proficiency, .Size = New Size((SkillValueWidth), SkillLabeHeight), .BackColor = skill.Value.BackColor,
                                                        .Location = New Point(PanelWidth - SkillLabelWidth - (SkillValueWidth + 2), 2 + (xcount * (SkillLabeHeight + 1))),
                                                        .TextAlign = ContentAlignment.MiddleCenter, .Name = ("Skillvalues_" & skill.Key)}
                 xpanel.Controls.Add(SkillValueLabel)
@@ -200,7 +200,7 @@ Public Class Attribute_methods
                 ' Skills move by the difference between the shown and stored modifier. Modifier 2
                 ' shown as 4 adds 2 to every skill in this panel only, since the search uses
                 ' sender.Parent.
-                cntrl.Text = (sender.Value - XattributeMod) + Skills(key).Parent.Modifier + Skills(key).Extra + (xproficiency * Form1.Proficiency)
+                cntrl.Text = (sender.Value - XattributeMod) + Skills(key).Parent.Modifier + Skills(key).Extra + (xproficiency * Form1.Current_Character.Proficiency)
             End If
         Next
     End Sub

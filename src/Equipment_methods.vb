@@ -7,6 +7,7 @@ Public Class Equipment_methods
     ''' was current at that moment.
     ''' </summary>
     Public Shared EquipmentXml As XmlElement = Form1.Current_Character.CharXml.DocumentElement.SelectSingleNode("equipment")
+    Public Shared EquipmentLong As New Dictionary(Of String, String)
 
     Private Shared Box_StartPosition As Point
     Public Shared Box_to_reorder As EquipmentBox = Nothing

@@ -19,14 +19,15 @@ Partial Public Class Form1
     ''' The default Dictionary comparer is case-sensitive, so keys that differ only in letter case
     ''' are kept as separate entries.
     ''' </summary>
-    Public StatModsSys As Dictionary(Of String, StatModSystem)
+    Public StatModsSys As New Dictionary(Of String, StatModSystem)
     ''' <summary>
     ''' The values are typed As Object, so each read needs a cast. A wrong type only fails at run
     ''' time.
     ''' </summary>
     Public PlayerStat As List(Of Dictionary(Of String, Object))
-    Public BlockComplete As Dictionary(Of String, String)
+    Public BlockComplete As New Dictionary(Of String, String)
     Public CharacterList As Dictionary(Of String, Object)
+    Public RBSystemColors As Color()
     ''' <summary>
     ''' This is IntPtr.Zero until a handle is stored, so zero means no window is held yet.
     ''' </summary>

@@ -330,6 +330,15 @@ Public MustInherit Class ActionText : Inherits FlowLayoutPanel
         If isReady Then Label_title.Width = Me.Width
     End Sub
 
+    ''' <summary>
+    ''' Fits the height to the lowest child once the children are laid out.
+    ''' </summary>
+    Protected Sub FitHeight()
+        PerformLayout()
+        Height = Controls.Cast(Of Control).Max(Function(x) x.Bottom) + 6
+        loadedHeight = Height
+    End Sub
+
     Public MustOverride Function EditingTextGen() As ActionText
     Public MustOverride Sub Update_Xml()
 End Class
@@ -477,6 +486,298 @@ Public Class ArmorTextEdit : Inherits ActionText
         End If
         ' Removal from the parent comes before disposal so the layout does not keep a disposed
         ' control.
+        Parent.Controls.Remove(Me)
+        toEdit.Dispose()
+        MyBase.Dispose()
+    End Sub
+End Class
+
+''' <summary>
+'''     One damage entry: its description as title, its dice as DiceNCounter pictures, and its
+'''     to-hit and damage text, which follow modifier changes.
+''' </summary>
+Public Class DiceText : Inherits ActionText
+    Public TextXml As XmlDamage
+    Public Flow_Dice As FlowLayoutPanel
+    Public ToHitText As toHitLabel
+    Public DamageText As damageLabel
+    Dim diceSize As Double
+    Dim _diceCol As Color = Color.LightBlue
+    Dim _ready As Boolean = False
+
+    Public Property DiceCol As Color
+        Get
+            Return _diceCol
+        End Get
+        Set(value As Color)
+            _diceCol = value
+            For Each dice In Flow_Dice.Controls.OfType(Of DiceNCounter)
+                dice.dicecol = value
+            Next
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' The dice are drawn once this is set, so they take the colour given before it.
+    ''' </summary>
+    Public Property Ready As Boolean
+        Get
+            Return _ready
+        End Get
+        Set(value As Boolean)
+            _ready = value
+            If value Then UpdateDiceDisplay("")
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' The spell damage's scaling text; an item's damage has none.
+    ''' </summary>
+    Public ReadOnly Property Spell_scaling As String
+        Get
+            If TypeOf TextXml Is XmlSpellDamage Then Return CType(TextXml, XmlSpellDamage).Xml_scaling
+            Return ""
+        End Get
+    End Property
+
+    Public Overrides Function EditingTextGen() As ActionText
+        Return New DiceTextEdit(Me)
+    End Function
+    Public Overrides Sub Update_Xml()
+    End Sub
+
+    Public Sub New(xsize As Double, xml_damage As XmlDamage)
+        MaxWidth = Form1.Flow_Action.Width * 0.8
+        Width = MaxWidth
+        TextXml = xml_damage
+        diceSize = xsize
+        Label_title.Height = 20
+        Label_title.Width = MaxWidth
+        SetFlowBreak(Label_title, True)
+
+        Flow_Dice = New FlowLayoutPanel With {.AutoSize = True, .AutoSizeMode = AutoSizeMode.GrowAndShrink, .Margin = New Padding(0)}
+        ToHitText = New toHitLabel(xml_damage) With {.AutoSize = True, .Font = New Font("Microsoft Sans Serif", 10)}
+        DamageText = New damageLabel(xml_damage) With {.AutoSize = True, .Font = New Font("Microsoft Sans Serif", 10)}
+        Controls.AddRange({Flow_Dice, ToHitText, DamageText})
+        SetFlowBreak(Flow_Dice, True)
+        SetFlowBreak(ToHitText, True)
+        ' A disposed entry stops following the modifiers.
+        AddHandler Disposed, Sub()
+                                 ToHitText.Remove()
+                                 DamageText.Remove()
+                             End Sub
+        FitHeight()
+        isReady = True
+    End Sub
+
+    ''' <summary>
+    ''' Shows the base dice plus extraDice ("2d6+1d8"). A spell's base dice follow cantrip scaling
+    ''' by character level; an item's are its basedice.
+    ''' </summary>
+    Public Sub UpdateDiceDisplay(extraDice As String)
+        Dim baseDice As String = If(TypeOf TextXml Is XmlSpellDamage, ActionSystem.GenerateSpellDiceString(TextXml), TextXml.Xml_basedice)
+        Dim diceCounts As New Dictionary(Of String, Integer)
+        For Each dice As Match In Regex.Matches($"{baseDice}+{extraDice}", "(\d+)d(\d+)")
+            Dim faces As String = dice.Groups(2).Value
+            diceCounts(faces) = If(diceCounts.ContainsKey(faces), diceCounts(faces), 0) + CInt(dice.Groups(1).Value)
+        Next
+        Flow_Dice.Controls.Cast(Of Control).ToList.ForEach(Sub(x) x.Dispose())
+        For Each kvp In diceCounts.Where(Function(x) x.Value > 0)
+            Flow_Dice.Controls.Add(New DiceNCounter(diceSize) With {.DiceType = kvp.Key, .DiceCount = kvp.Value, .dicecol = DiceCol, .Margin = New Padding(0)})
+        Next
+        FitHeight()
+    End Sub
+End Class
+
+''' <summary>
+'''     Edits one DiceText in an editor tray: description, to-hit, base dice and damage.
+''' </summary>
+Public Class DiceTextEdit : Inherits ActionText
+    Public toEdit As DiceText
+    Public DescriptionEdit As TextBox
+    Public ToHitEdit, DamageEdit As ActionSystem.DamageModList
+    Public DiceEdit As ActionSystem.DiceList
+
+    Public Sub New(dice_toEdit As DiceText)
+        toEdit = dice_toEdit
+        Dim xdamage As XmlDamage = toEdit.TextXml
+
+        DescriptionEdit = New TextBox With {.Font = New Font("Microsoft Sans Serif", 10), .Margin = New Padding(0), .Text = xdamage.Xml_diceDescription}
+        AddHandler DescriptionEdit.TextChanged, Sub() Update_ScalingTitle()
+
+        ' The tick box of each list is proficiency for the to-hit and save for half for the damage.
+        ToHitEdit = New ActionSystem.DamageModList(xdamage.Xml_tohitmod, xdamage.Xml_tohitflat)
+        FillTypes(ToHitEdit.option_type, {"", "Melee Attack", "Ranged Attack", "Spell Attack", "STR Save", "DEX Save", "CON Save", "INT Save", "WIS Save", "CHA Save"}, xdamage.Xml_tohittype)
+        ToHitEdit.check_condition.Checked = xdamage.Xml_tohitProf
+
+        Dim diceCounts As New Dictionary(Of String, Integer) From {{"4", 0}, {"6", 0}, {"8", 0}, {"10", 0}, {"12", 0}, {"20", 0}}
+        For Each dice As Match In Regex.Matches(xdamage.Xml_basedice, "(\d+)d(\d+)")
+            If diceCounts.ContainsKey(dice.Groups(2).Value) Then diceCounts(dice.Groups(2).Value) += CInt(dice.Groups(1).Value)
+        Next
+        DiceEdit = New ActionSystem.DiceList(diceCounts)
+
+        DamageEdit = New ActionSystem.DamageModList(xdamage.Xml_extramoddmg, xdamage.Xml_extraflatdmg)
+        FillTypes(DamageEdit.option_type, {"acid", "bludgeoning", "cold", "fire", "force", "healing", "lightning", "necrotic", "piercing", "poison", "psychic", "radiant", "slashing", "thunder"}, xdamage.Xml_damageType)
+        DamageEdit.check_condition.Checked = xdamage.Xml_damageSaveHalf
+
+        MaxWidth = Math.Max(DiceEdit.Width, ToHitEdit.Width + DamageEdit.Width + 6) + 6
+        Width = MaxWidth
+        DescriptionEdit.Width = MaxWidth - 6
+        Dim Label_ToHit As New Label With {.Text = "To hit (tick: proficient)", .Width = ToHitEdit.Width + 6, .Margin = New Padding(0)}
+        Dim Label_Damage As New Label With {.Text = "Damage (tick: save for half)", .Width = DamageEdit.Width, .Margin = New Padding(0)}
+        ToHitEdit.Margin = New Padding(0, 0, 6, 0)
+        DamageEdit.Margin = New Padding(0)
+        Controls.AddRange({DescriptionEdit, Label_ToHit, Label_Damage, ToHitEdit, DamageEdit, DiceEdit})
+        SetFlowBreak(DescriptionEdit, True)
+        SetFlowBreak(Label_Damage, True)
+        SetFlowBreak(DamageEdit, True)
+        Label_title.Visible = False
+        TextCol = toEdit.TextCol
+        FitHeight()
+
+        Dim dd_toRemove As New ToolStripMenuItem("Remove")
+        dropDownMenu.Items.Add(dd_toRemove)
+        AddHandler dd_toRemove.Click, AddressOf Remove_DiceText
+
+        isReady = True
+    End Sub
+
+    ''' <summary>
+    ''' Lists the types and selects the stored one, which is added when it is not among them.
+    ''' </summary>
+    Private Shared Sub FillTypes(xcombo As ComboBox, xtypes As String(), xvalue As String)
+        xcombo.Items.AddRange(xtypes)
+        If Not xcombo.Items.Contains(xvalue) Then xcombo.Items.Add(xvalue)
+        xcombo.SelectedItem = xvalue
+    End Sub
+
+    Public Overrides Function EditingTextGen() As ActionText
+        Return Nothing
+    End Function
+
+    ''' <summary>
+    ''' Shows this editor's description on its row of the spell's scaling editor.
+    ''' </summary>
+    Public Sub Update_ScalingTitle()
+        If Parent Is Nothing Then Return
+        For Each scalingEdit In Parent.Controls.OfType(Of SpellScalingEdit)
+            For Each row In scalingEdit.Controls.OfType(Of Label).Where(Function(x) x.Tag Is toEdit)
+                row.Text = DescriptionEdit.Text
+            Next
+        Next
+    End Sub
+
+    Public Overrides Sub Update_Xml()
+        Dim xdamage As XmlDamage = toEdit.TextXml
+        xdamage.Xml_diceDescription = DescriptionEdit.Text
+        xdamage.Xml_tohittype = ToHitEdit.selectedType
+        xdamage.Xml_tohitmod = ToHitEdit.selectedMod
+        xdamage.Xml_tohitProf = ToHitEdit.check_condition.Checked
+        xdamage.Xml_tohitflat = ToHitEdit.xFlat
+        xdamage.Xml_basedice = DiceEdit.SelectedDice
+        xdamage.Xml_damageType = DamageEdit.selectedType
+        xdamage.Xml_extramoddmg = DamageEdit.selectedMod
+        xdamage.Xml_damageSaveHalf = DamageEdit.check_condition.Checked
+        xdamage.Xml_extraflatdmg = DamageEdit.xFlat
+        ' A new damage is attached to its group, and a new group to its box.
+        If xdamage.xmldoc.ParentNode Is Nothing Then xdamage.ParentNode.AddDamage(xdamage)
+        If xdamage.ParentNode.ParentNode.DamageInfo IsNot xdamage.ParentNode Then
+            xdamage.ParentNode.ParentNode.DamageInfo = xdamage.ParentNode
+        End If
+    End Sub
+
+    Private Sub Remove_DiceText()
+        If toEdit.TextXml.xmldoc.ParentNode IsNot Nothing Then toEdit.TextXml.ParentNode.RemoveDamage(toEdit.TextXml)
+        Parent.Controls.Remove(Me)
+        toEdit.Dispose()
+        MyBase.Dispose()
+    End Sub
+End Class
+
+''' <summary>
+'''     One effect: its title and its text.
+''' </summary>
+Public Class EffectText : Inherits ActionText
+    Public TextXml As XmlEffect
+    Public LongLabel As Label
+    Public Property LongString As String
+        Get
+            Return LongLabel.Text
+        End Get
+        Set(value As String)
+            LongLabel.Text = value
+            FitHeight()
+        End Set
+    End Property
+
+    Public Overrides Function EditingTextGen() As ActionText
+        Return New EffectTextEdit(Me)
+    End Function
+    Public Overrides Sub Update_Xml()
+    End Sub
+
+    Public Sub New(xml_effect As XmlEffect)
+        MaxWidth = Form1.Flow_Action.Width * 0.8
+        Width = MaxWidth
+        TextXml = xml_effect
+        Title = xml_effect.Xml_Title
+        Label_title.Height = 20
+        Label_title.Width = MaxWidth
+        LongLabel = New Label With {
+            .Font = New Font("Microsoft Sans Serif", 10),
+            .AutoSize = True,
+            .MaximumSize = New Size(MaxWidth - 6, 0)
+        }
+        Controls.Add(LongLabel)
+        FitHeight()
+        isReady = True
+    End Sub
+End Class
+
+''' <summary>
+'''     Edits one EffectText in an editor tray: its title and its text.
+''' </summary>
+Public Class EffectTextEdit : Inherits ActionText
+    Public toEdit As EffectText
+    Public TitleEdit, LongEdit As TextBox
+
+    Public Sub New(effect_toEdit As EffectText)
+        MaxWidth = Form1.Flow_Action.Width * 0.8
+        Width = MaxWidth
+        toEdit = effect_toEdit
+        TitleEdit = New TextBox With {.Font = New Font("Microsoft Sans Serif", 10), .Margin = New Padding(0), .Width = MaxWidth - 6, .Text = toEdit.TextXml.Xml_Title}
+        LongEdit = New TextBox With {.Font = New Font("Microsoft Sans Serif", 10), .Margin = New Padding(0), .Width = MaxWidth - 6, .Height = 80,
+            .Multiline = True, .ScrollBars = ScrollBars.Vertical, .Text = toEdit.TextXml.Xml_EffectText}
+        Controls.Add(TitleEdit)
+        Controls.Add(LongEdit)
+        Label_title.Visible = False
+        TextCol = toEdit.TextCol
+        FitHeight()
+
+        Dim dd_toRemove As New ToolStripMenuItem("Remove")
+        dropDownMenu.Items.Add(dd_toRemove)
+        AddHandler dd_toRemove.Click, AddressOf Remove_EffectText
+
+        isReady = True
+    End Sub
+
+    Public Overrides Function EditingTextGen() As ActionText
+        Return Nothing
+    End Function
+
+    Public Overrides Sub Update_Xml()
+        Dim xeffect As XmlEffect = toEdit.TextXml
+        xeffect.Xml_Title = TitleEdit.Text
+        xeffect.Xml_EffectText = LongEdit.Text
+        ' A new effect is attached to its group, and a new group to its box.
+        If xeffect.xmldoc.ParentNode Is Nothing Then xeffect.ParentNode.AddEffect(xeffect)
+        If xeffect.ParentNode.ParentNode.EffectInfo IsNot xeffect.ParentNode Then
+            xeffect.ParentNode.ParentNode.EffectInfo = xeffect.ParentNode
+        End If
+    End Sub
+
+    Private Sub Remove_EffectText()
+        If toEdit.TextXml.xmldoc.ParentNode IsNot Nothing Then toEdit.TextXml.ParentNode.RemoveEffect(toEdit.TextXml)
         Parent.Controls.Remove(Me)
         toEdit.Dispose()
         MyBase.Dispose()

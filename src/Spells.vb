@@ -355,7 +355,7 @@ Public Class Spells
                 End If
             Next
             Form1.PlayerStat(12).Clear()
-            For Each val In Res
+            For Each val As KeyValuePair(Of String, String) In Res
                 Form1.PlayerStat(12).Add(val.Key, val.Value)
             Next
         End If
@@ -408,9 +408,16 @@ Public Class Spells
             End If
         Next
         Form1.PlayerStat(12).Clear()
-        For Each val In Res
+        For Each val As KeyValuePair(Of String, String) In Res
             Form1.PlayerStat(12).Add(val.Key, val.Value)
         Next
+    End Sub
+    ''' <summary>
+    ''' Shows the saved or removed spell on its slot button.
+    ''' </summary>
+    Sub SpellReset()
+        SpellSlot.Text = Spellname.Text
+        SpellSlot.BackColor = SelectedColor
     End Sub
 
     Private Sub FontUp_Click(sender As Object, e As EventArgs) Handles FontUp.Click
