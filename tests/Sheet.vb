@@ -1,0 +1,75 @@
+Imports System.Reflection
+Imports System.Threading
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Starts the program once, as its start does (My.Application with Form1 as main form), on a UI
+''' thread of its own, choosing the sample sheet in the start's file dialog. Tests run their steps on that thread, where Form1 is the window.
+''' </summary>
+Public Module Sheet
+    Public Window As Form1
+    ''' <summary>
+    ''' What the next modal windows get; a modal window with no handler is closed and its text kept
+    ''' in Closed.
+    ''' </summary>
+    Public ReadOnly Handlers As New Queue(Of Action(Of Form))
+    Public ReadOnly Closed As New List(Of String)
+
+    Public Sub OnUi(steps As Action)
+        If Window Is Nothing Then Start()
+        Dim failure As Exception = Nothing
+        ' The steps run in the UI thread's own context, where Form1 is the window; a flowed
+        ' context would give them another default instance.
+        Using ExecutionContext.SuppressFlow()
+            Window.Invoke(Sub()
+                              Try
+                                  steps()
+                              Catch ex As Exception
+                                  failure = ex
+                              End Try
+                          End Sub)
+        End Using
+        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+    End Sub
+
+    Private Sub Start()
+        Dim ready As New ManualResetEventSlim
+        Dim ui As New Thread(Sub()
+                                 Dim closer As New Windows.Forms.Timer With {.Interval = 100}
+                                 AddHandler closer.Tick, AddressOf CloseDialogs
+                                 closer.Start()
+                                 Handlers.Enqueue(ChooseFile(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "dnd_stat.xml")))
+                                 AddHandler Form1.Shown, Sub()
+                                                             Window = Form1
+                                                             ready.Set()
+                                                         End Sub
+                                 My.Application.Run({})
+                             End Sub) With {.IsBackground = True}
+        ui.SetApartmentState(ApartmentState.STA)
+        ui.Start()
+        If Not ready.Wait(TimeSpan.FromMinutes(2)) Then Throw New TimeoutException("Form1 was not shown")
+    End Sub
+
+    ''' <summary>
+    ''' Answers a file dialog with the given path.
+    ''' </summary>
+    Public Function ChooseFile(path As String) As Action(Of Form)
+        Return Sub(dialog)
+                   dialog.Controls.OfType(Of ComboBox).First(Function(c) c.GetType Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = path
+                   dialog.Controls.OfType(Of Button).First(Function(b) b.Text = "Open" OrElse b.Text = "Save").PerformClick()
+               End Sub
+    End Function
+
+    Private Sub CloseDialogs(sender As Object, e As EventArgs)
+        For Each dialog In Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal).ToList
+            If Handlers.Count > 0 Then
+                Handlers.Dequeue()(dialog)
+            Else
+                Dim message = dialog.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                Closed.Add(If(message Is Nothing, dialog.Text, CStr(message.GetValue(dialog))))
+                dialog.Close()
+            End If
+        Next
+    End Sub
+End Module
