@@ -193,6 +193,16 @@ Partial Public Class Form1
 		AddHandler EquipmentSub.Click, AddressOf Equipment_methods.EquipmentSub_Click
 		AddHandler EquipmentMenuStrip.Opening, AddressOf Equipment_methods.EquipmentMenu_Opening
 		Spell_methods.Spell_Initialise()
+		Spell_methods.SpellLibraryLoad()
+		Spell_methods.ArtificerLibraryLoad()
+		Spell_methods.BardLibraryLoad()
+		Spell_methods.ClericLibraryLoad()
+		Spell_methods.DruidLibraryLoad()
+		Spell_methods.PaladinLibraryLoad()
+		Spell_methods.RangerLibraryLoad()
+		Spell_methods.SorcererLibraryLoad()
+		Spell_methods.WarlockLibraryLoad()
+		Spell_methods.WizardLibraryLoad()
 		AddHandler SpellAdd.Click, AddressOf Spell_methods.SpellSlotCreate
 		AddHandler SpellSub.Click, AddressOf Spell_methods.SpellSlotSub
 		AddHandler SpellMenuStrip.Opening, AddressOf Spell_methods.SpellMenu_Opening
