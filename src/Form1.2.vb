@@ -342,9 +342,9 @@ Partial Public Class Form1
         End Try
     End Sub
 
-    Dim Timer_SpellSearch As New Timer() With {.Interval = 500}
+    Dim WithEvents Timer_SpellSearch As New Timer() With {.Interval = 500}
 
-    Private Sub Timer_Search_Tick(sender As Timer, e As EventArgs)
+    Private Sub Timer_Search_Tick(sender As Timer, e As EventArgs) Handles Timer_SpellSearch.Tick
 
         Timer_SpellSearch.Stop()
         Dim SearchText As String = PickSearch_SearchBox.Text
