@@ -282,8 +282,8 @@ Partial Public Class Form1
 
     Private Sub PickSpell_Cantrip_DropDownOpened(sender As Object, e As EventArgs) Handles PickSpell_Cantrip.DropDownOpened
         For Each TItem In sender.DropDownItems
-            ' Cantrips already in PlayerStat(12) are disabled so they cannot be picked twice.
-            If PlayerStat(12).Keys.Contains(TItem.Text) Then TItem.Enabled = False
+            ' Cantrips already on a spell card are disabled so they cannot be picked twice.
+            If SpellPage_FlowControls.Controls.OfType(Of Spellbox).Any(Function(bx) bx.BoxInfo.BoxName = TItem.Text) Then TItem.Enabled = False
         Next
     End Sub
 
@@ -369,14 +369,12 @@ Partial Public Class Form1
         Dim SpellSearch As String = e.ClickedItem.Text.Split("-"c)(1).Substring(1)
         Dim Control As Control = SpellMenuStrip.SourceControl
         Dim ImproperSpell As String = e.ClickedItem.Text.Split("-"c)(0)
-        Dim SpellLevel As String = Control.Text.Replace(vbCrLf, "").Replace(" ", "")
-
 
         Dim SpellCollection As New Dictionary(Of String, String)
         If ImproperSpell.StartsWith("Cantrip") Then
-            ' Library lines are "name:text". Splitting on both CR and LF with RemoveEmptyEntries
-            ' handles CRLF endings. The match is by prefix, so several spells can match, and a
-            ' repeated name throws on Add.
+            ' Library lines are "name:text", one per LF-ended line (NewLine is LF alone under Mono).
+            ' The match is by prefix, so several spells can match, and a repeated name throws on
+            ' Add.
             For Each line In My.Resources.cantrips_lib.Split(Environment.NewLine.ToCharArray(), StringSplitOptions.RemoveEmptyEntries)
                 If line.StartsWith(SpellSearch) Then
                     SpellCollection.Add(line.Split(":"c)(0), line.Split(":"c)(1))
@@ -437,31 +435,12 @@ Partial Public Class Form1
                 End If
             Next
         End If
-        ' With no match, the message is shown and PlayerStat(12) is left untouched.
+        ' With no match, the message is shown and the card is left empty.
         If SpellCollection.Count < 1 Then
             MessageBox.Show("Spell not found in library. Sytator must have forgotten, please remind him.")
             Exit Sub
         End If
-
-        Dim temp_dic As New Dictionary(Of String, String)
-        Dim z = 0
-        ' Each entry in PlayerStat(12) whose key starts with SpellLevel is replaced, in order, by
-        ' the next matched spell. Other entries are copied unchanged. There must be at least as
-        ' many matched spells as such entries, or SpellCollection.Keys(z) runs past the end.
-        For Each XY In PlayerStat(12)
-            If XY.Key.StartsWith(SpellLevel) Then
-                temp_dic.Add(SpellCollection.Keys(z), SpellCollection.Values(z))
-                z += 1
-            Else
-                temp_dic.Add(XY.Key, XY.Value)
-            End If
-        Next
-        ' The dictionary is cleared and refilled from temp_dic so the replaced spells keep the
-        ' positions of the entries they replace.
-        PlayerStat(12).Clear()
-        For Each S In temp_dic
-            PlayerStat(12).Add(S.Key, S.Value)
-        Next
+        Spell_methods.FillPickedSpell(Control, ImproperSpell, SpellCollection.First)
 
     End Sub
 

@@ -233,24 +233,21 @@ Public Class Spell_methods
     End Sub
     ''' <summary>
     ''' Handles a click in any spell submenu. It looks up the picked name in that level's detail
-    ''' library and writes the result into PlayerStat(12) in place of the entries tied to the source
-    ''' box.
+    ''' library and fills the source box, the empty Spellbox the menu was opened on, with the result.
     ''' </summary>
     Public Shared Sub InsertPickedSpell(sender As ToolStripMenuItem, e As ToolStripItemClickedEventArgs)
         Dim pickedname As String = e.ClickedItem.Text
         Dim source As Control = Form1.SpellMenuStrip.SourceControl
         Dim samesource As String = sender.Text
-        ' This is the box text with line breaks and spaces removed. It is compared with the part
-        ' of each PlayerStat(12) key before the first "-".
-        Dim sourcename As String = source.Text.Replace(vbNewLine, "").Replace(" ", "")
         Dim storestring As New Dictionary(Of String, String)
         ' The level comes from the caption of the submenu that was clicked. Every submenu wired to
         ' this handler, class lists included, needs a caption starting with "Cantrip" or with "1st
         ' Level" to "9th Level". Any other caption finds nothing and ends at the message below.
         If samesource.StartsWith("Cantrip") Then
-            ' Splitting on the characters of NewLine cuts at CR and at LF separately.
-            ' RemoveEmptyEntries drops the empty piece between them, so files with CRLF or LF
-            ' endings both give one entry per line.
+            ' Splitting on the characters of NewLine cuts at CR and at LF on Windows but only at LF
+            ' under Mono, where CRLF endings would leave a CR on every name. So the resource files
+            ' have LF endings, which give one entry per line on both. RemoveEmptyEntries drops
+            ' empty lines.
             For Each spell As String In My.Resources.cantrips_lib.Split(Environment.NewLine.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
                 ' Each _lib line is "name:text". Matching is by prefix, so every line starting
                 ' with the picked name is taken, and two such lines with the same text before the
@@ -320,26 +317,23 @@ Public Class Spell_methods
             MessageBox.Show("Spell not found in library. Robin must have forgotten, please remind him.")
             Exit Sub
         End If
-        Dim storedata As New Dictionary(Of String, String)
-        Dim count As Integer = 0
-        ' A dictionary can't be changed while it is enumerated, so the new content is built in
-        ' storedata first. Each key whose prefix equals sourcename is swapped, in order, for the
-        ' next library entry. There must be no more matching keys than entries in storestring.
-        For Each stat As KeyValuePair(Of String, Object) In Form1.PlayerStat(12)
-            Console.WriteLine(stat.Key)
-            If stat.Key.Split("-")(0) = sourcename Then
-                storedata.Add(storestring.Keys(count), storestring.Values(count))
-                count += 1
-            Else
-                storedata.Add(stat.Key, stat.Value)
-            End If
-        Next
-        ' Clearing and re-adding keeps the replacements where the old entries stood in enumeration
-        ' order.
-        Form1.PlayerStat(12).Clear()
-        For Each nu As KeyValuePair(Of String, String) In storedata
-            Form1.PlayerStat(12).Add(nu.Key, nu.Value)
-        Next
+        FillPickedSpell(source, samesource, storestring.First)
+    End Sub
+    ''' <summary>
+    ''' Fills an empty card from a library entry (name and text), at the level that starts the
+    ''' caption (Cantrip is 0), then refreshes the card and its action boxes as SpellEditor's Save
+    ''' does. With several entries found, the first is taken.
+    ''' </summary>
+    Public Shared Sub FillPickedSpell(bx As Spellbox, caption As String, spell As KeyValuePair(Of String, String))
+        bx.isEmpty = False
+        bx.BoxInfo.BoxName = spell.Key
+        CType(bx.BoxInfo, XmlSpell).Xml_level = Dict_SpellLevel.First(Function(l) caption.StartsWith(l.Value)).Key
+        bx.BoxInfo.Xml_Long = spell.Value
+        bx.Initialise(Nothing)
+        Dim y = New ActionBox(bx.BoxInfo)
+        Form1.ActionSys.SpellUpdated(bx, y)
+        Form1.BonusSys.SpellUpdated(bx, y)
+        Form1.ReactionSys.SpellUpdated(bx, y)
     End Sub
 
     ''' <summary>
