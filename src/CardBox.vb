@@ -157,6 +157,7 @@ Public Class Spellbox
         Else
             BoxText = BoxInfo.BoxName
             BoxColor = BoxInfo.BoxCol
+            ID_show = True
             ' Level "0" shows "Can". Any other level is looked up in Dict_SpellLevel.
             ID = "Can"
             If CType(BoxInfo, XmlSpell).Xml_level <> "0" Then

@@ -8,6 +8,7 @@ Public Class SpellPickTests
     ''' SpellMenuStrip.Show(card, point) leaves SourceControl Nothing.) The menu is left open.
     ''' </summary>
     Private Function OpenOnEmptyCard() As Spellbox
+        Form1.TabControl3.SelectedTab = Form1.CombatSpellPage
         Dim card = Form1.SpellPage_FlowControls.Controls.OfType(Of Spellbox).First(Function(c) c.isEmpty)
         Dim at = card.PointToScreen(New Point(5, 5))
         GetType(Control).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(card, {Message.Create(card.Handle, &H7B, card.Handle, New IntPtr(at.Y << 16 Or at.X))})
@@ -21,18 +22,20 @@ Public Class SpellPickTests
     <Fact>
     Public Sub WizardPickFillsTheCardAndSaveWritesIt()
         Dim path = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid.ToString & ".xml")
-        Sheet.Handlers.Enqueue(Sheet.ChooseFile(path))
         OnUi(Sub()
                  Dim card = OpenOnEmptyCard()
                  Item(Form1.PickWizard_1st, "Magic Missile").PerformClick()
                  Form1.SpellMenuStrip.Close()
                  Assert.Equal("Magic Missile", card.BoxText)
                  Assert.Equal("1st", card.Id)
+                 Assert.True(card.Id_show)
+                 Sheet.Handlers.Enqueue(Sheet.ChooseFile(path))
                  Form1.SaveAdv.PerformClick()
              End Sub)
         Dim saved As New XmlDocument
         saved.Load(path)
         Assert.NotNull(saved.SelectSingleNode("/*/spell/item[@empty='F' and @level='1' and name='Magic Missile' and starts-with(long, 'Three glowing darts')]"))
+        IO.File.Delete(path)
     End Sub
 
     <Fact>
