@@ -39,6 +39,11 @@ Partial Public Class Form1
         Return IntPtr.Zero
     End Function
     Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        ' In-Person Mode places these by their index, in the order of its layout arrays: the
+        ' app tabs, the attribute tabs, the action tabs, the resource tabs, the stats, HP and AC.
+        controlPositions = (From c In New Control() {BigAppControl, TabControl3, TabControl1, MonsterPage, Flow_CharStat, HPACPanel}
+                            Select New ControlPosition With {.Control = c, .OldColumn = TableLayoutPanel1.GetColumn(c), .OldRow = TableLayoutPanel1.GetRow(c),
+                                .OldColumnSpan = TableLayoutPanel1.GetColumnSpan(c), .OldRowSpan = TableLayoutPanel1.GetRowSpan(c)}).ToList
         For Each itm In ImportantCheckList.Items
             BlockComplete.Add(itm, "")
         Next
@@ -88,7 +93,10 @@ Partial Public Class Form1
             CharStat.Load(Application.StartupPath & "\dnd_stat.xml")
         End If
 
+        Statfile = If(result = DialogResult.OK, openFileDialog.FileName, Application.StartupPath & "\dnd_stat.xml")
         Current_Character = New CharacterInfoDisp(CharStat)
+        ' Beside the Instructions tab's checklists; at (0, 0) the instructions would cover it.
+        Current_Character.Location = New Point(OptionalCheckList.Right + 20, ImportantCheckList.Top)
         DataPage.Controls.Add(Current_Character)
         List_Character.Add(Current_Character)
         Me.Text = Current_Character.Char_Name
@@ -126,6 +134,7 @@ Partial Public Class Form1
         Next
 
         Color_Initialise(CharStat.DocumentElement)
+        Extensions.Extension_load()
     End Sub
 
     Public Function GetMod(xstat As String) As Integer

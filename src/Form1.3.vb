@@ -10,11 +10,11 @@ Partial Public Class Form1
 		New ColumnStyle(SizeType.Percent, 58.8),
 		New ColumnStyle(SizeType.Percent, 14.54),
 		New ColumnStyle(SizeType.Percent, 26.67),
-		New ColumnStyle(SizeType.Absolute, 322)
+		New ColumnStyle(SizeType.Absolute, 361)
 		}
 
 		Dim smallLayoutStyles() As Object = {
-		New ColumnStyle(SizeType.Absolute, 327),
+		New ColumnStyle(SizeType.Absolute, 366),
 		New ColumnStyle(SizeType.Percent, 58.8),
 		New ColumnStyle(SizeType.Percent, 14.54),
 		New ColumnStyle(SizeType.Percent, 26.67)
@@ -32,8 +32,8 @@ Partial Public Class Form1
 			' Array.IndexOf turns an old column into its new index. Old column 3 moves to 0, and
 			' old columns 0, 1 and 2 move to 1, 2 and 3.
 			newOrder = {3, 0, 1, 2}
-			' This matches the 327-pixel absolute column that now sits first.
-			Attribute_expand_offset = 327
+			' This matches the 366-pixel absolute column that now sits first.
+			Attribute_expand_offset = 366
 		Else
 			targetStyles = largeLayoutStyles
 			newOrder = {0, 1, 2, 3}
@@ -92,7 +92,7 @@ Partial Public Class Form1
 		New ColumnStyle(SizeType.Percent, 58.8),
 		New ColumnStyle(SizeType.Percent, 14.54),
 		New ColumnStyle(SizeType.Percent, 26.67),
-		New ColumnStyle(SizeType.Absolute, 322)
+		New ColumnStyle(SizeType.Absolute, 361)
 		}
 		Dim largeLayoutStyles0() As Object = {
 		New ColumnStyle(SizeType.Absolute, 414),
@@ -196,6 +196,8 @@ Partial Public Class Form1
 		AddHandler SpellAdd.Click, AddressOf Spell_methods.SpellSlotCreate
 		AddHandler SpellSub.Click, AddressOf Spell_methods.SpellSlotSub
 		AddHandler SpellMenuStrip.Opening, AddressOf Spell_methods.SpellMenu_Opening
+		' Reading Instance creates the tracker, which binds its handlers to MonsterList and MonsterMenuStrip.
+		MonsterControls.Instance.Create()
 
 		ArmorSystem.Initialise(AcDisplay1)
 		' This is set last, so ModChanged events raised while the displays populate do not

@@ -377,6 +377,7 @@ Partial Class Form1
         Me.MonsterPage.Dock = System.Windows.Forms.DockStyle.Fill
         Me.MonsterPage.Location = New System.Drawing.Point(930, 3)
         Me.MonsterPage.Name = "MonsterPage"
+        Me.TableLayoutPanel1.SetColumnSpan(Me.MonsterPage, 2)
         Me.MonsterPage.SelectedIndex = 0
         Me.MonsterPage.Size = New System.Drawing.Size(605, 142)
         Me.MonsterPage.TabIndex = 1026
@@ -1357,7 +1358,7 @@ Partial Class Form1
         'BigAppControl
         '
         Me.BigAppControl.Alignment = System.Windows.Forms.TabAlignment.Right
-        Me.TableLayoutPanel1.SetColumnSpan(Me.BigAppControl, 2)
+        Me.TableLayoutPanel1.SetColumnSpan(Me.BigAppControl, 3)
         Me.BigAppControl.Controls.Add(Me.ChromePage)
         Me.BigAppControl.Controls.Add(Me.DiscordPage)
         Me.BigAppControl.Controls.Add(Me.DataPage)
@@ -1452,6 +1453,20 @@ Partial Class Form1
         '
         Me.DataPage.Controls.Add(Me.Label1)
         Me.DataPage.Controls.Add(Me.HpChange_Log)
+        Me.DataPage.Controls.Add(Me.Person_Button)
+        Me.DataPage.Controls.Add(Me.Invert_Button)
+        Me.DataPage.Controls.Add(Me.AddChar)
+        Me.DataPage.Controls.Add(Me.RichTextBox1)
+        Me.DataPage.Controls.Add(Me.Label15)
+        Me.DataPage.Controls.Add(Me.Owlbear_signal)
+        Me.DataPage.Controls.Add(Me.Label14)
+        Me.DataPage.Controls.Add(Me.OptionalCheckList)
+        Me.DataPage.Controls.Add(Me.Label10)
+        Me.DataPage.Controls.Add(Me.ImportantCheckList)
+        Me.DataPage.Controls.Add(Me.RBEdit)
+        Me.DataPage.Controls.Add(Me.InstructionBox)
+        Me.DataPage.Controls.Add(Me.DataLoad)
+        Me.DataPage.Controls.Add(Me.DataOpen)
         Me.DataPage.Location = New System.Drawing.Point(4, 4)
         Me.DataPage.Name = "DataPage"
         Me.DataPage.Padding = New System.Windows.Forms.Padding(3)
@@ -1632,16 +1647,17 @@ Partial Class Form1
         '
         Me.TableLayoutPanel1.AutoSize = True
         Me.TableLayoutPanel1.AutoSizeMode = System.Windows.Forms.AutoSizeMode.GrowAndShrink
-        Me.TableLayoutPanel1.ColumnCount = 3
-        Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 60.27044!))
-        Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 39.72956!))
+        Me.TableLayoutPanel1.ColumnCount = 4
+        Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 58.8!))
+        Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 14.54!))
+        Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 26.67!))
         Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 361.0!))
         Me.TableLayoutPanel1.Controls.Add(Me.TabControl3, 0, 0)
         Me.TableLayoutPanel1.Controls.Add(Me.MonsterPage, 1, 0)
         Me.TableLayoutPanel1.Controls.Add(Me.BigAppControl, 0, 1)
-        Me.TableLayoutPanel1.Controls.Add(Me.HPACPanel, 2, 0)
-        Me.TableLayoutPanel1.Controls.Add(Me.TabControl1, 2, 4)
-        Me.TableLayoutPanel1.Controls.Add(Me.Flow_CharStat, 2, 3)
+        Me.TableLayoutPanel1.Controls.Add(Me.HPACPanel, 3, 0)
+        Me.TableLayoutPanel1.Controls.Add(Me.TabControl1, 3, 4)
+        Me.TableLayoutPanel1.Controls.Add(Me.Flow_CharStat, 3, 3)
         Me.TableLayoutPanel1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.TableLayoutPanel1.Location = New System.Drawing.Point(0, 0)
         Me.TableLayoutPanel1.MaximumSize = New System.Drawing.Size(1900, 1040)

@@ -48,6 +48,10 @@ Public Class MonsterControls
                 Menu_editMonster.Enabled = False
                 Form1.MonsterMenuStrip.Show(Listview_monster, e.Location)
             ElseIf e.Y >= 0 Then
+                ' Windows selects the row under a right click. Mono selects it only on its name, and
+                ' after this handler, so the row is selected once the click has been handled.
+                Dim xitem = Listview_monster.GetItemAt(e.X, e.Y)
+                Listview_monster.BeginInvoke(Sub() xitem.Selected = True)
                 Menu_subMonster.Enabled = True
                 Menu_editMonster.Enabled = True
                 Form1.MonsterMenuStrip.Show(Listview_monster, e.Location)

@@ -5,7 +5,8 @@ Imports System.Threading
 
 ''' <summary>
 ''' Starts the program once, as its start does (My.Application with Form1 as main form), on a UI
-''' thread of its own, choosing the sample sheet in the start's file dialog. Tests run their steps on that thread, where Form1 is the window.
+''' thread of its own, choosing the sample sheet in the start's file dialog, with a test extension
+''' installed beside it (TestExtension) for the time of the start. Tests run their steps on that thread, where Form1 is the window.
 ''' </summary>
 Public Module Sheet
     Public Window As Form1
@@ -34,6 +35,7 @@ Public Module Sheet
     End Sub
 
     Private Sub Start()
+        TestExtension.Install()
         Dim ready As New ManualResetEventSlim
         Dim ui As New Thread(Sub()
                                  Dim closer As New Windows.Forms.Timer With {.Interval = 100}
@@ -48,7 +50,9 @@ Public Module Sheet
                              End Sub) With {.IsBackground = True}
         ui.SetApartmentState(ApartmentState.STA)
         ui.Start()
-        If Not ready.Wait(TimeSpan.FromMinutes(2)) Then Throw New TimeoutException("Form1 was not shown")
+        Dim shown = ready.Wait(TimeSpan.FromMinutes(2))
+        TestExtension.Remove()
+        If Not shown Then Throw New TimeoutException("Form1 was not shown")
     End Sub
 
     ''' <summary>
