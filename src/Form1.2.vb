@@ -113,6 +113,7 @@ Partial Public Class Form1
         Dim statdisp As AttributeDisplay
         For Each Temp_attribute_XL As XmlNode In AttributesXml.ChildNodes
             statdisp = New AttributeDisplay(Temp_attribute_XL) With {
+                .Name = "AttributePanel_" & Temp_attribute_XL.Name,
                 .Location = New Point(suggestedLeft, 2),
                 .Height = AttributesPage.Height - 5,
                 .Width = (AttributesPage.Width - 14) / 6
