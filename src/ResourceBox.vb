@@ -174,7 +174,7 @@ Public Class ResourceBox
 
         For x As Integer = 1 To total
             Dim NewResource As New ResButtons With {.Name = "extra_" & x, .OnState_Color = Me.BoxInfo.ParentNode("extraon"), .OffState_Color = Me.BoxInfo.ParentNode("extraoff")}
-            NewResource.Usable = x > available
+            NewResource.Usable = x <= available
             Me.Flow_ResButtons.Controls.Add(NewResource)
             AddHandler NewResource.Click, Sub() Me.TallyExtraButtons()
 
