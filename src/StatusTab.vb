@@ -219,6 +219,7 @@ Private Sub Create_Stat()
 	If Not String.IsNullOrEmpty(templocinput) Then
 		Dim newstat As XmlStat = SysInfo.NewStat
 		newstat.StatName = templocinput
+		SysInfo.AddStat(newstat)
 		Initialise_One(newstat)
 	End If
 End Sub
