@@ -46,8 +46,8 @@ Public Class CharacterInfoDisp
     'XML READ
     Sub Read_Character()
         ' Each self-assignment copies one value: before isReady the getter reads the XML and the
-        ' setter fills the control. After isReady the same line would save the control back to the
-        ' XML.
+        ' setter fills the control. After isReady the same line saves the control back to the XML;
+        ' Form1.SaveAdv_Click calls this before saving.
         Char_Name = Char_Name
         Char_Class = Char_Class
         Char_Bkg = Char_Bkg

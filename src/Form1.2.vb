@@ -168,6 +168,7 @@ Partial Public Class Form1
         If result = DialogResult.OK Then
             Dim selectedFilePath As String = openFileDialog.FileName
             Dim xmlData As XmlDocument = Current_Character.CharXml
+            Current_Character.Read_Character()
             xmlData.Save(selectedFilePath)
         End If
 
