@@ -79,15 +79,19 @@ Public Class Equipment_methods
                     MessageBoxIcon.Exclamation) = DialogResult.No Then Exit Sub
             End If
             Dim item As XmlItem = CType(box.BoxInfo, XmlItem)
-            ' An equipped armour is deselected through the armour system before its slot is
-            ' removed, so the armour state does not keep pointing at a deleted box.
+            ' An equipped armour is deselected through the armour system and the box leaves its
+            ' list before the slot is removed, so the armour state does not keep a deleted box.
             If item.PArmor IsNot Nothing AndAlso item.PArmor.isEquipped = True Then
                 Dim equippedArmorButton As ArmorSystem.ButtonActionAC = box.Controls.OfType(Of ArmorSystem.ButtonActionAC).First
                 equippedArmorButton.Selected = False
                 ArmorSystem.Change_EquipmentArmor(equippedArmorButton, e)
             End If
+            ArmorSystem.Equipment_WithAC.Remove(box)
             EquipmentXml.RemoveChild(box.BoxInfo.xmldoc)
             Form1.EquipmentPage_FlowControls.Controls.Remove(box)
+            Form1.ActionSys.SpellDelete(box)
+            Form1.BonusSys.SpellDelete(box)
+            Form1.ReactionSys.SpellDelete(box)
             ' Renumbers after removal so the ids stay 1..n with no gap.
             EquipmentId_Refresh()
             box.Dispose()
