@@ -48,8 +48,11 @@ Partial Public Class AttributeEditor
     End Sub
 
     Private Sub Populate_Values()
+        ' The bonus is read first: setting Val_ScoreBase writes Val_ScoreBonus into the sheet.
+        Dim scorebonus = StatXml.SelectSingleNode("score").Attributes("bonus").Value
         Val_ScoreBase.Value = StatXml.SelectSingleNode("score").InnerText
-        Val_ScoreBonus.Value = StatXml.SelectSingleNode("score").Attributes("bonus").Value
+        Val_ScoreBonus.Value = scorebonus
+        Label_ModBase.Text = Score_to_Mod(Val_ScoreBase.Value + Val_ScoreBonus.Value)
         Me.BackColor = Color.FromArgb(StatXml.Attributes("colcode").Value)
         With DirectCast(Panel3.Controls("RollButton_Stat"), RollButton)
             .Tag = StatXml.SelectSingleNode("score").Attributes("roll").Value
