@@ -1,0 +1,122 @@
+Imports System.Reflection
+
+Public Class SlipTests
+    Private Shared Function Descendants(Of T As Control)(parent As Control) As IEnumerable(Of T)
+        Return parent.Controls.OfType(Of T).Concat(parent.Controls.Cast(Of Control).SelectMany(Function(c) Descendants(Of T)(c)))
+    End Function
+
+    Private Shared Sub Click(control As Control)
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>
+    ''' Opens a control's context menu as the menu key does (WM_CONTEXTMENU), which sets its SourceControl.
+    ''' </summary>
+    Private Shared Sub OpenMenu(control As Control)
+        Dim menuKey = Message.Create(control.Handle, &H7B, control.Handle, New IntPtr(-1))
+        GetType(Control).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control, {menuKey})
+    End Sub
+
+    Private Shared Function SaveSheet() As String
+        Dim path = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString & ".xml")
+        Handlers.Enqueue(ChooseFile(path))
+        Form1.SaveAdv.PerformClick()
+        Dim saved = IO.File.ReadAllText(path)
+        IO.File.Delete(path)
+        Return saved
+    End Function
+
+    <Fact>
+    Public Sub ModifiersReachArmourClassAndAttacks()
+        OnUi(Sub()
+                 ' Breastplate 14 + DEX 2 (max 2) + Shield 2; Longsword STR 16 (+3) + proficiency 3.
+                 Assert.Equal(18D, Form1.AcDisplay1.AC_val.Value)
+                 Dim sword = Descendants(Of DiceText)(Form1.Flow_Action).First(Function(d) d.TextXml.Xml_tohittype = "Melee Attack")
+                 Assert.Equal("Melee Attack +6", sword.ToHitText.Text)
+                 Assert.Equal("+3 slashing", sword.DamageText.Text)
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ExtraPipsLoadAsSavedAndClickWritesCount()
+        OnUi(Sub()
+                 Dim lucky = Form1.Flow_ResCombatDisp.Controls.OfType(Of ResourceBox).First(Function(r) r.ResName = "Lucky")
+                 Dim extras = lucky.Flow_ResButtons.Controls.OfType(Of ResourceBox.ResButtons).Where(Function(b) b.Name.StartsWith("extra")).ToList
+                 Assert.True(extras.All(Function(b) b.Usable))
+                 Click(extras.Last)
+                 Assert.Equal("1", lucky.BoxInfo.xmldoc.GetAttribute("extraused"))
+                 Click(extras.Last)
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub NewStatIsSavedAndRemovable()
+        OnUi(Sub()
+                 Handlers.Enqueue(Sub(dialog)
+                                      Descendants(Of TextBox)(dialog).First.Text = "Carry Weight"
+                                      dialog.AcceptButton.PerformClick()
+                                  End Sub)
+                 Form1.Flow_CharStat.ContextMenuStrip.Items(0).PerformClick()
+                 Assert.Contains("name=""Carry Weight""", SaveSheet())
+                 Dim box = Form1.Flow_CharStat.Controls.OfType(Of StatBox).Last
+                 OpenMenu(box)
+                 Form1.StatSys.DropMenu.Items(1).PerformClick()
+                 Form1.StatSys.DropMenu.Close()
+                 Assert.DoesNotContain(Form1.Flow_CharStat.Controls.OfType(Of StatBox), Function(b) b.StatName = "Carry Weight")
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SaveWritesCharacterInfo()
+        OnUi(Sub()
+                 Dim character = Form1.Current_Character
+                 Dim name = character.Text_charName.Text
+                 character.Text_charName.Text = "Mira Vane"
+                 character.Val_PlayerLevel.Value = 6
+                 Dim saved = SaveSheet()
+                 character.Text_charName.Text = name
+                 character.Val_PlayerLevel.Value = 5
+                 character.CharInfo.Xml_CharName = name
+                 character.CharInfo.Xml_CharLevel = 5
+                 Assert.Contains("name=""Mira Vane""", saved)
+                 Assert.Contains("level=""6""", saved)
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub RemovingEquippedArmourTakesItsActionAndArmour()
+        OnUi(Sub()
+                 Dim cards = Form1.EquipmentPage_FlowControls.Controls.OfType(Of EquipmentBox)
+                 Dim spiked = cards.First(Function(c) c.BoxText = "Spiked Armor")
+                 Dim breastplate = cards.First(Function(c) c.BoxText = "Breastplate")
+                 Dim actions = Form1.Flow_Action.Controls.Count
+                 Click(spiked.Controls.OfType(Of ArmorSystem.ButtonActionAC).First)
+                 Handlers.Enqueue(Sub(dialog) dialog.DialogResult = DialogResult.Yes)
+                 OpenMenu(spiked)
+                 Form1.EquipmentSub.PerformClick()
+                 Form1.EquipmentMenuStrip.Close()
+                 Assert.Equal(actions - 1, Form1.Flow_Action.Controls.Count)
+                 Assert.DoesNotContain(spiked, ArmorSystem.Equipment_WithAC)
+                 Click(breastplate.Controls.OfType(Of ArmorSystem.ButtonActionAC).First)
+                 Assert.Equal(18D, Form1.AcDisplay1.AC_val.Value)
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AttributeEditorLeavesSheetAndShowsSkills()
+        OnUi(Sub()
+                 For Each display In Form1.AttributesPage.Controls.OfType(Of AttributeDisplay).Where(Function(d) d.StatXml.Name = "str" OrElse d.StatXml.Name = "cha")
+                     Dim sheet = display.StatXml.OuterXml
+                     Dim shown = Descendants(Of Label)(display).Where(Function(l) l.Name.StartsWith("Button_mod_")).Select(Function(l) CDec(l.Text)).ToList
+                     Dim edited As List(Of Decimal) = Nothing
+                     Handlers.Enqueue(Sub(dialog)
+                                          edited = Descendants(Of NumericUpDown)(dialog).Where(Function(n) n.Name.StartsWith("Val_mod_")).Select(Function(n) n.Value).ToList
+                                          dialog.Close()
+                                      End Sub)
+                     display.ViewAllEditToolStripMenuItem.PerformClick()
+                     Assert.Equal(sheet, display.StatXml.OuterXml)
+                     Assert.Equal(shown, edited)
+                 Next
+             End Sub)
+    End Sub
+End Class
