@@ -576,17 +576,24 @@ Public Class DiceText : Inherits ActionText
     ''' </summary>
     Public Sub UpdateDiceDisplay(extraDice As String)
         Dim baseDice As String = If(TypeOf TextXml Is XmlSpellDamage, ActionSystem.GenerateSpellDiceString(TextXml), TextXml.Xml_basedice)
-        Dim diceCounts As New Dictionary(Of String, Integer)
-        For Each dice As Match In Regex.Matches($"{baseDice}+{extraDice}", "(\d+)d(\d+)")
-            Dim faces As String = dice.Groups(2).Value
-            diceCounts(faces) = If(diceCounts.ContainsKey(faces), diceCounts(faces), 0) + CInt(dice.Groups(1).Value)
-        Next
         Flow_Dice.Controls.Cast(Of Control).ToList.ForEach(Sub(x) x.Dispose())
-        For Each kvp In diceCounts.Where(Function(x) x.Value > 0)
+        For Each kvp In CountDice($"{baseDice}+{extraDice}").Where(Function(x) x.Value > 0)
             Flow_Dice.Controls.Add(New DiceNCounter(diceSize) With {.DiceType = kvp.Key, .DiceCount = kvp.Value, .dicecol = DiceCol, .Margin = New Padding(0)})
         Next
         FitHeight()
     End Sub
+
+    ''' <summary>
+    ''' Counts the dice of a dice string per face: "2d6+1d8+1d6" gives 6 = 3 and 8 = 1.
+    ''' </summary>
+    Public Shared Function CountDice(dice As String) As Dictionary(Of String, Integer)
+        Dim diceCounts As New Dictionary(Of String, Integer)
+        For Each term As Match In Regex.Matches(dice, "(\d+)d(\d+)")
+            Dim faces As String = term.Groups(2).Value
+            diceCounts(faces) = If(diceCounts.ContainsKey(faces), diceCounts(faces), 0) + CInt(term.Groups(1).Value)
+        Next
+        Return diceCounts
+    End Function
 End Class
 
 ''' <summary>
@@ -611,8 +618,8 @@ Public Class DiceTextEdit : Inherits ActionText
         ToHitEdit.check_condition.Checked = xdamage.Xml_tohitProf
 
         Dim diceCounts As New Dictionary(Of String, Integer) From {{"4", 0}, {"6", 0}, {"8", 0}, {"10", 0}, {"12", 0}, {"20", 0}}
-        For Each dice As Match In Regex.Matches(xdamage.Xml_basedice, "(\d+)d(\d+)")
-            If diceCounts.ContainsKey(dice.Groups(2).Value) Then diceCounts(dice.Groups(2).Value) += CInt(dice.Groups(1).Value)
+        For Each kvp In DiceText.CountDice(xdamage.Xml_basedice).Where(Function(x) diceCounts.ContainsKey(x.Key))
+            diceCounts(kvp.Key) = kvp.Value
         Next
         DiceEdit = New ActionSystem.DiceList(diceCounts)
 
