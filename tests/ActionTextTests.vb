@@ -10,15 +10,6 @@ Public Class ActionTextTests
         Return String.Join("+", entry.Flow_Dice.Controls.OfType(Of DiceNCounter).Select(Function(d) $"{d.DiceCount}d{d.DiceType}"))
     End Function
 
-    ''' <summary>
-    ''' The card of that name, with its tab selected so that it can be clicked.
-    ''' </summary>
-    Private Shared Function Card(flow As FlowLayoutPanel, name As String) As CardBox
-        Dim page As TabPage = flow.Parent
-        CType(page.Parent, TabControl).SelectedTab = page
-        Return flow.Controls.OfType(Of CardBox).First(Function(c) c.BoxInfo.BoxName = name)
-    End Function
-
     Private Shared Function DamageXml(text As String) As XmlDamage
         Dim doc As New XmlDocument
         doc.LoadXml(text)

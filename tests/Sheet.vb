@@ -65,6 +65,40 @@ Public Module Sheet
                End Sub
     End Function
 
+    Public Function Descendants(Of T As Control)(parent As Control) As IEnumerable(Of T)
+        Return parent.Controls.OfType(Of T).Concat(parent.Controls.Cast(Of Control).SelectMany(Function(c) Descendants(Of T)(c)))
+    End Function
+
+    Public Sub Click(control As Control)
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>
+    ''' Opens a control's context menu as the menu key does (WM_CONTEXTMENU), which sets its SourceControl.
+    ''' </summary>
+    Public Sub OpenMenu(control As Control)
+        Dim menuKey = Message.Create(control.Handle, &H7B, control.Handle, New IntPtr(-1))
+        GetType(Control).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control, {menuKey})
+    End Sub
+
+    Public Function SaveSheet() As String
+        Dim path = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString & ".xml")
+        Handlers.Enqueue(ChooseFile(path))
+        Form1.SaveAdv.PerformClick()
+        Dim saved = IO.File.ReadAllText(path)
+        IO.File.Delete(path)
+        Return saved
+    End Function
+
+    ''' <summary>
+    ''' The card of that name, with its tab selected so that it can be clicked.
+    ''' </summary>
+    Public Function Card(flow As FlowLayoutPanel, name As String) As CardBox
+        Dim page As TabPage = flow.Parent
+        CType(page.Parent, TabControl).SelectedTab = page
+        Return flow.Controls.OfType(Of CardBox).First(Function(c) c.BoxInfo.BoxName = name)
+    End Function
+
     Private Sub CloseDialogs(sender As Object, e As EventArgs)
         For Each dialog In Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal).ToList
             If Handlers.Count > 0 Then

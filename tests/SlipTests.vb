@@ -1,31 +1,4 @@
-Imports System.Reflection
-
 Public Class SlipTests
-    Private Shared Function Descendants(Of T As Control)(parent As Control) As IEnumerable(Of T)
-        Return parent.Controls.OfType(Of T).Concat(parent.Controls.Cast(Of Control).SelectMany(Function(c) Descendants(Of T)(c)))
-    End Function
-
-    Private Shared Sub Click(control As Control)
-        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control, {EventArgs.Empty})
-    End Sub
-
-    ''' <summary>
-    ''' Opens a control's context menu as the menu key does (WM_CONTEXTMENU), which sets its SourceControl.
-    ''' </summary>
-    Private Shared Sub OpenMenu(control As Control)
-        Dim menuKey = Message.Create(control.Handle, &H7B, control.Handle, New IntPtr(-1))
-        GetType(Control).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control, {menuKey})
-    End Sub
-
-    Private Shared Function SaveSheet() As String
-        Dim path = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString & ".xml")
-        Handlers.Enqueue(ChooseFile(path))
-        Form1.SaveAdv.PerformClick()
-        Dim saved = IO.File.ReadAllText(path)
-        IO.File.Delete(path)
-        Return saved
-    End Function
-
     <Fact>
     Public Sub ModifiersReachArmourClassAndAttacks()
         OnUi(Sub()
