@@ -544,9 +544,9 @@ Public Class MyColorDialogue
         End If
 
         ' Before the dialog opens, the current colour is added to the caller's list so it appears
-        ' as a custom colour.
+        ' as a custom colour. The dialog holds 16 custom colours, so it gets the first 16.
         If SheetCols.Contains(targetCol) = False Then SheetCols.Add(targetCol)
-        Dim smtdialog As New ColorDialog With {.CustomColors = SheetCols.ToArray, .Color = xcol.Value}
+        Dim smtdialog As New ColorDialog With {.CustomColors = SheetCols.Take(16).ToArray, .Color = xcol.Value}
         If smtdialog.ShowDialog = Windows.Forms.DialogResult.OK Then
             ' ColorDialog fills unused custom slots with white (Win32 16777215), so those are
             ' dropped here. After OK this is a new list, so the list given to the constructor no

@@ -100,6 +100,7 @@ Public Class ResourceSystem
         SysInfo.xmldoc.RemoveAll()
 
         xlist.ForEach(Sub(x) SysInfo.xmldoc.AppendChild(x.BoxInfo.xmldoc))
+        SysInfo._list_resource = xlist.Select(Function(x) x.BoxInfo).ToList
         AttributeBuffer.ForEach(Sub(x) SysInfo.xmldoc.SetAttribute(x.Name, x.Value))
     End Sub
     '------Resource Alteration

@@ -76,9 +76,12 @@ Public Sub CastButton_Clicked(sender As Object, e As EventArgs)
 		Return
 	End If
 	
-	' Marks the last usable "main" button of the last box for this level. The Usable check above
-	' stops this when the level has no usable slots left.
-	templvl.list_ResBox.Last.Flow_ResButtons.Controls.OfType(Of ResourceBox.ResButtons)().Where(Function(x) x.Name.Contains("main") And x.Usable).Last.Usable = False
+	' Marks the last usable "main" button of the last box for this level that has one, and tallies
+	' it into the sheet as a pip's click does. The Usable check above stops this when the level has
+	' no usable slots left.
+	Dim slotbox As ResourceBox = templvl.list_ResBox.Last(Function(x) x.ResUsable > 0)
+	slotbox.Flow_ResButtons.Controls.OfType(Of ResourceBox.ResButtons)().Where(Function(x) x.Name.Contains("main") And x.Usable).Last.Usable = False
+	slotbox.TallyMainButtons()
 	' Switches to the tab that holds the slot panel so the user sees the used slot. FlowDisp must
 	' sit directly on a TabPage inside a TabControl.
 	DirectCast(FlowDisp.Parent.Parent, TabControl).SelectedTab = FlowDisp.Parent
