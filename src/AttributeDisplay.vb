@@ -156,7 +156,11 @@ Public Class AttributeDisplay
         ' The box shows the total modifier, and only the part above the score-based value is kept.
         ' Example: score 14 (mod 2) with the box at 4 stores 2.
         tmpmodextra = Me.Val_Mod.Value - AttributeDisplay.Score_to_Mod(Me.StatScore)
+        DirectCast(Me.StatXml.SelectSingleNode("score"), Xml.XmlElement).SetAttribute("modbonus", tmpmodextra)
         Me.Val_Mod.ForeColor = Me.StatMod_Color
+        For Each tmpskillstruct In Me.list_modlabels
+            tmpskillstruct.Update_Values(Me.StatMod)
+        Next
         RaiseEvent ModChanged(Me, e)
     End Sub
 

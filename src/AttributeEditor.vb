@@ -9,6 +9,7 @@ Partial Public Class AttributeEditor
         ' Edits write straight into the caller's element. BkupXml is kept only for restoring
         ' skills on Reset.
         StatXml = xinfo
+        Label_Main.Text = StatXml.Name.ToUpper
         ' Crude Clone
         BkupXml = xinfo.Clone()
     End Sub
@@ -21,6 +22,8 @@ Partial Public Class AttributeEditor
 
         Dim roll_b_stat As New RollButton With {.Location = New Point(l, h), .Name = "RollButton_Stat"}
         Panel3.Controls.Add(roll_b_stat)
+        ' RollButton's own Click handler has already cycled Tag, so this stores the new state.
+        AddHandler roll_b_stat.Click, Sub() DirectCast(StatXml.SelectSingleNode("score"), Xml.XmlElement).SetAttribute("roll", roll_b_stat.Tag)
 
         Initialise_Skills()
         Populate_Values()
