@@ -276,10 +276,10 @@ Public Sub EndReorder(sender As Object, e As MouseEventArgs)
 		Return
 	End If
 
-	' Sort key is the column a box now sits in, then its height in that column. Width 100 and
-	' Right 250 give column 2. Abs makes a box dragged past the left edge (Right -50 gives -1)
-	' sort as column 1.
-	Dim list_OrderedByWidth As List(Of StatBox) = FlowDisp.Controls.OfType(Of StatBox)().ToList.OrderBy(Function(c) Math.Abs(Math.Floor(c.Right / c.Width))).ThenBy(Function(x) x.Top).ToList
+	' Sort key is the column a box's middle now sits in, then its height in that column. Width 100
+	' and Right 200 give column 2, and so does Right 170 after a drift to the left. Abs makes a
+	' box dragged past the left edge (Right -80 gives -1) sort as column 1.
+	Dim list_OrderedByWidth As List(Of StatBox) = FlowDisp.Controls.OfType(Of StatBox)().ToList.OrderBy(Function(c) Math.Abs(Math.Round(c.Right / c.Width))).ThenBy(Function(x) x.Top).ToList
 	' FlowLayoutPanel lays children out in collection order, so re-adding them in sorted order is
 	' what moves the boxes.
 	FlowDisp.Controls.Clear()
