@@ -102,8 +102,8 @@ Partial Public Class Form1
 		Dim smallLayoutStyles1() As Object = {
 		New RowStyle(SizeType.Absolute, 148),
 			New RowStyle(SizeType.Absolute, 36),
-			New RowStyle(SizeType.Absolute, 192),
-			New RowStyle(SizeType.Absolute, 39),
+			New RowStyle(SizeType.Absolute, 8),
+			New RowStyle(SizeType.Absolute, 147),
 			New RowStyle(SizeType.Percent, 100)
 		}
 
@@ -150,10 +150,10 @@ Partial Public Class Form1
 		Else
 			TargetColumn = smallLayoutStyles0
 			TargetRow = smallLayoutStyles1
-			NewColumn = {0, 0, 3, 1, 2, 3, 3, 3}
-			NewRow = {1, 0, 4, 0, 0, 0, 2, 3}
-			ColumnSpan = {3, 1, 1, 1, 1, 1, 1, 1}
-			RowSpan = {4, 1, 1, 1, 1, 2, 1, 1}
+			NewColumn = {0, 0, 3, 1, 3, 3}
+			NewRow = {1, 0, 4, 0, 3, 0}
+			ColumnSpan = {3, 1, 1, 2, 1, 1}
+			RowSpan = {4, 1, 1, 1, 1, 3}
 			Me.Width = 1920
 			TableLayoutPanel1.MaximumSize = New Size(1900, 1040)
 			For Each element As Object In layout_mods
