@@ -12,6 +12,14 @@ Public Class InstructionsTests
         Return String.Join(" ", Form1.TableLayoutPanel1.ColumnStyles.Cast(Of ColumnStyle).Select(Function(s) $"{s.SizeType}:{s.Width}"))
     End Function
 
+    ''' <summary>
+    ''' Row heights, then the cell and span of each panel that In-Person Mode and Invert Layout move.
+    ''' </summary>
+    Private Shared Function Layout() As String
+        Dim panels = {Form1.BigAppControl, Form1.TabControl3, Form1.TabControl1, Form1.MonsterPage, Form1.Flow_CharStat, Form1.HPACPanel}
+        Return String.Join(",", Form1.TableLayoutPanel1.GetRowHeights()) & " " & String.Join(" ", panels.Select(Function(c) Cell(c)))
+    End Function
+
     <Fact>
     Public Sub TickingTheChecklistMarksTheStep()
         OnUi(Sub()
@@ -42,6 +50,7 @@ Public Class InstructionsTests
     Public Sub InPersonModeSwitchesBetweenTheCompactAndTheFullSheet()
         OnUi(Sub()
                  Form1.BigAppControl.SelectedTab = Form1.DataPage
+                 Dim start = Layout()
 
                  Form1.Person_Button.PerformClick()
                  Assert.Equal("Absolute:414 Percent:100", Columns())
@@ -61,10 +70,7 @@ Public Class InstructionsTests
                  Assert.True(Form1.Width > 940)
                  Assert.True(Form1.InstructionBox.Visible)
                  Assert.True(Form1.Invert_Button.Visible)
-                 Assert.Equal("0,0 1x1", Cell(Form1.TabControl3))
-                 Assert.Equal("0,1 3x4", Cell(Form1.BigAppControl))
-                 Assert.Equal("3,0 1x2", Cell(Form1.HPACPanel))
-                 Assert.Equal("3,4 1x1", Cell(Form1.TabControl1))
+                 Assert.Equal(start, Layout())
 
                  Form1.Person_Button.PerformClick()
                  Assert.Equal("Absolute:414 Percent:100", Columns())

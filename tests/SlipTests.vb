@@ -82,14 +82,76 @@ Public Class SlipTests
                      Dim sheet = display.StatXml.OuterXml
                      Dim shown = Descendants(Of Label)(display).Where(Function(l) l.Name.StartsWith("Button_mod_")).Select(Function(l) CDec(l.Text)).ToList
                      Dim edited As List(Of Decimal) = Nothing
+                     Dim heading = ""
                      Handlers.Enqueue(Sub(dialog)
                                           edited = Descendants(Of NumericUpDown)(dialog).Where(Function(n) n.Name.StartsWith("Val_mod_")).Select(Function(n) n.Value).ToList
+                                          heading = DirectCast(dialog, AttributeEditor).Label_Main.Text
                                           dialog.Close()
                                       End Sub)
                      display.ViewAllEditToolStripMenuItem.PerformClick()
                      Assert.Equal(sheet, display.StatXml.OuterXml)
                      Assert.Equal(shown, edited)
+                     Assert.Equal(display.Label_Main.Text, heading)
                  Next
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ModifierShiftReachesSkillsAndStaysAfterEditor()
+        OnUi(Sub()
+                 Dim str = Form1.AttributesPage.Controls.OfType(Of AttributeDisplay).First(Function(d) d.StatXml.Name = "str")
+                 Try
+                     str.Val_Mod.Value = 4
+                     Handlers.Enqueue(Sub(dialog) dialog.Close())
+                     str.ViewAllEditToolStripMenuItem.PerformClick()
+                     Assert.Equal(4D, str.Val_Mod.Value)
+                     Assert.All(Descendants(Of Label)(str).Where(Function(l) l.Name.StartsWith("Button_mod_")), Sub(l) Assert.Equal("7", l.Text))
+                 Finally
+                     str.Val_Mod.Value = 3
+                 End Try
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub EditorScoreRollReachesSheet()
+        OnUi(Sub()
+                 Dim str = Form1.AttributesPage.Controls.OfType(Of AttributeDisplay).First(Function(d) d.StatXml.Name = "str")
+                 Dim score = str.StatXml.SelectSingleNode("score")
+                 Dim rolled = ""
+                 Handlers.Enqueue(Sub(dialog)
+                                      Dim roll = Descendants(Of Button)(dialog).First(Function(b) b.Name = "RollButton_Stat")
+                                      Click(roll)
+                                      rolled = score.Attributes("roll").Value
+                                      Click(roll)
+                                      Click(roll)
+                                      dialog.Close()
+                                  End Sub)
+                 str.ViewAllEditToolStripMenuItem.PerformClick()
+                 Assert.Equal("adv", rolled)
+                 Assert.Equal("none", score.Attributes("roll").Value)
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub StatDraggedDownWithDriftKeepsItsColumn()
+        OnUi(Sub()
+                 Dim names = Function() Form1.Flow_CharStat.Controls.OfType(Of StatBox).Select(Function(b) b.StatName).ToList
+                 Dim start = names()
+                 Dim grab = Form1.Flow_CharStat.Controls.OfType(Of StatBox).First(Function(b) b.StatName = "Initiative").BoxGrab
+                 Dim mouse = Sub(name As String, x As Integer, y As Integer) GetType(Control).GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grab, {New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)})
+                 Dim drag = Sub(x As Integer, y As Integer)
+                                mouse("OnMouseDown", 2, 2)
+                                mouse("OnMouseMove", 2 + x, 2 + y)
+                                mouse("OnMouseUp", 2 + x, 2 + y)
+                            End Sub
+                 Try
+                     ' 30 px down and 3 px left: below Passive Perception, in the same column.
+                     drag(-3, 30)
+                     Assert.Equal({"Proficiency Bonus", "Speed", "Passive Perception", "Initiative"}, names().Take(4))
+                 Finally
+                     drag(3, -30)
+                 End Try
+                 Assert.Equal(start, names())
              End Sub)
     End Sub
 End Class
