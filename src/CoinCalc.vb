@@ -43,6 +43,7 @@ Public Class CoinCalc
 
     Public Sub CoinCalc_Loaded()
         conv = CoinXml.Attributes("convert").Value
+        Button_SetConvFactor.Text = conv
         Label_BankCP.Text = CoinXml.SelectSingleNode("cp").InnerText
         Label_BankSP.Text = CoinXml.SelectSingleNode("sp").InnerText
         Label_BankGP.Text = CoinXml.SelectSingleNode("gp").InnerText
@@ -54,8 +55,7 @@ Public Class CoinCalc
     Private Coin_log As New List(Of String)
     '=== EXCHANGE =====
     Private Sub Button_CoinExg_Click(sender As Object, e As EventArgs) Handles Button_AddCoin.Click, Button_SubCoin.Click
-        ' Mixed signs that sum to zero, such as 5 CP and -5 SP, are skipped as well.
-        If Val_ExgCP.Value + Val_ExgSP.Value + Val_ExgGP.Value + Val_ExgPP.Value = 0 Then Exit Sub 'Don't do anything if nothing is added
+        If Val_ExgCP.Value = 0 And Val_ExgSP.Value = 0 And Val_ExgGP.Value = 0 And Val_ExgPP.Value = 0 Then Exit Sub 'Don't do anything if nothing is added
 
         Dim cointext As String = "Add"
         If sender.Name.Contains("Sub") Then cointext = "Sub"

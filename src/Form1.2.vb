@@ -244,6 +244,7 @@ Partial Public Class Form1
 
         ' The link and checklist item are updated even when the browser could not be created.
         owlbearlink = OwlBearText.Text
+        Current_Character.CharXml.DocumentElement.SelectSingleNode("vtt").Attributes("link").Value = owlbearlink
         ImportantCheckList.SetItemChecked(8, True)
     End Sub
 

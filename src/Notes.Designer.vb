@@ -32,10 +32,10 @@ Partial Class Notes
         '
         Me.RichTextBox1.BackColor = System.Drawing.Color.LemonChiffon
         Me.RichTextBox1.BorderStyle = System.Windows.Forms.BorderStyle.None
-        Me.RichTextBox1.Dock = System.Windows.Forms.DockStyle.Bottom
-        Me.RichTextBox1.Location = New System.Drawing.Point(0, 17)
+        Me.RichTextBox1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.RichTextBox1.Location = New System.Drawing.Point(0, 20)
         Me.RichTextBox1.Name = "RichTextBox1"
-        Me.RichTextBox1.Size = New System.Drawing.Size(200, 153)
+        Me.RichTextBox1.Size = New System.Drawing.Size(200, 150)
         Me.RichTextBox1.TabIndex = 1
         Me.RichTextBox1.Text = "Write Notes Here"
         '
@@ -77,6 +77,7 @@ Partial Class Notes
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedToolWindow
         Me.Name = "Notes"
         Me.Opacity = 0.5R
+        Me.Padding = New System.Windows.Forms.Padding(0, 20, 0, 0)
         Me.ShowIcon = False
         Me.Text = " "
         CType(Me.Track_Transparency, System.ComponentModel.ISupportInitialize).EndInit()
