@@ -88,6 +88,7 @@ Public Class Equipment_methods
             End If
             ArmorSystem.Equipment_WithAC.Remove(box)
             EquipmentXml.RemoveChild(box.BoxInfo.xmldoc)
+            EquipmentXml.SetAttribute("slots", CStr(CDbl(EquipmentXml.GetAttribute("slots")) - 1))
             Form1.EquipmentPage_FlowControls.Controls.Remove(box)
             Form1.ActionSys.SpellDelete(box)
             Form1.BonusSys.SpellDelete(box)

@@ -178,6 +178,7 @@ Public Class Spell_methods
             ' Empty slots go without asking. A filled slot goes on any answer but No.
             If bx.isEmpty OrElse MessageBox.Show("This slot has an spell. Are you sure?", "Delete confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation) <> DialogResult.No Then
                 SpellXml.RemoveChild(bx.BoxInfo.xmldoc)
+                SpellXml.SetAttribute("slots", CDbl(SpellXml.GetAttribute("slots")) - 1)
                 Form1.CombatSpellPage.Controls.Remove(bx)
                 Form1.ActionSys.SpellDelete(bx)
                 Form1.BonusSys.SpellDelete(bx)
