@@ -293,8 +293,8 @@ Partial Public Class Form1
 
     Private Sub PickSpell_Cantrip_DropDownOpened(sender As Object, e As EventArgs) Handles PickSpell_Cantrip.DropDownOpened
         For Each TItem In sender.DropDownItems
-            ' Cantrips already on a spell card are disabled so they cannot be picked twice.
-            If SpellPage_FlowControls.Controls.OfType(Of Spellbox).Any(Function(bx) bx.BoxInfo.BoxName = TItem.Text) Then TItem.Enabled = False
+            ' A cantrip is enabled only while no spell card holds it, so it cannot be picked twice.
+            TItem.Enabled = Not SpellPage_FlowControls.Controls.OfType(Of Spellbox).Any(Function(bx) bx.BoxInfo.BoxName = TItem.Text)
         Next
     End Sub
 

@@ -46,6 +46,17 @@ Public Class SpellPickTests
                  Assert.Equal("Can", card.Id)
                  Form1.PickSpell_Cantrip.ShowDropDown()
                  Assert.False(Item(Form1.PickSpell_Cantrip, "Light").Enabled)
+                 Form1.PickSpell_Cantrip.HideDropDown()
+                 Form1.SpellMenuStrip.Close()
+                 ' Once its card is removed (and the slot added back), Light can be picked again.
+                 Sheet.Handlers.Enqueue(Sub(dialog) dialog.DialogResult = DialogResult.Yes)
+                 OpenMenu(card)
+                 Form1.SpellSub.PerformClick()
+                 Form1.SpellAdd.PerformClick()
+                 OpenOnEmptyCard()
+                 Form1.PickSpell_Cantrip.ShowDropDown()
+                 Assert.True(Item(Form1.PickSpell_Cantrip, "Light").Enabled)
+                 Form1.PickSpell_Cantrip.HideDropDown()
                  Form1.SpellMenuStrip.Close()
              End Sub)
     End Sub
