@@ -62,6 +62,8 @@ Public Class SpellEditor
         Else
             Current_Spell.isEmpty = False
             BasicInfo.ReadBasic()
+            ' whichCasttime's setter only fills the controls, so the cast time is written here.
+            BasicInfo.BoxInfo.Xml_CastTime = BasicInfo.whichCasttime
         End If
 
         For Each x In Flow_DiceTray.Controls.OfType(Of ActionText)

@@ -2,6 +2,15 @@
 ''' The equipment and spell cards: their slots, their editors and their armour entries.
 ''' </summary>
 Public Class CardTests
+    Private Shared Function OpenEditor(Of T As Form)(card As CardBox) As T
+        Click(card.Box_button)
+        Return Application.OpenForms.OfType(Of T).Last
+    End Function
+
+    Private Shared Function AC() As Decimal
+        Return Form1.AcDisplay1.AC_val.Value
+    End Function
+
     <Fact>
     Public Sub RemovedSlotLowersTheSlotCount()
         OnUi(Sub()
@@ -14,6 +23,25 @@ Public Class CardTests
                      CType(page.remove.Owner, ContextMenuStrip).Close()
                      Assert.Equal(slots, page.xml.GetAttribute("slots"))
                  Next
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SpellEditorSavesTheCastTime()
+        OnUi(Sub()
+                 Dim burning = Card(Form1.SpellPage_FlowControls, "Burning Hands")
+                 Dim spell = CType(burning.BoxInfo, XmlSpell)
+                 Try
+                     For Each casttime In {"Bonus Action", "Action"}
+                         Dim editor = OpenEditor(Of SpellEditor)(burning)
+                         editor.Option_casttime.SelectedItem = casttime
+                         Assert.NotEqual(casttime, spell.Xml_CastTime)
+                         editor.Item_Save.PerformClick()
+                         Assert.Equal(casttime, spell.Xml_CastTime)
+                     Next
+                 Finally
+                     spell.Xml_CastTime = "Action"
+                 End Try
              End Sub)
     End Sub
 End Class
