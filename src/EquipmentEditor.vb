@@ -300,9 +300,9 @@ Public Class EquipmentEditor
         ElseIf hasArmor Then
             ReadArmor()
         ElseIf Not hasArmor And ItemInfo.PArmor IsNot Nothing Then
-            Dim removeArmor = ItemInfo.PArmor.xmldoc
-            ItemInfo.xmldoc.RemoveChild(removeArmor)
+            ItemInfo.Remove_PArmor()
             ArmorSystem.Equipment_WithAC.Remove(CurrentEquipment)
+            ArmorSystem.Remove_ACCheck(CurrentEquipment)
         End If
 
         ' Runs after every armour branch, so armour class reflects any added, changed or removed

@@ -44,4 +44,24 @@ Public Class CardTests
                  End Try
              End Sub)
     End Sub
+
+    <Fact>
+    Public Sub UntickedItemArmourIsRemoved()
+        OnUi(Sub()
+                 Dim shield = CType(Card(Form1.EquipmentPage_FlowControls, "Shield"), EquipmentBox)
+                 Dim armour = shield.BoxInfo.xmldoc.SelectSingleNode("parmor").OuterXml
+                 Dim editor = OpenEditor(Of EquipmentEditor)(shield)
+                 editor.Check_shield.Checked = False
+                 editor.Item_Save.PerformClick()
+                 Assert.Null(shield.ItemInfo.PArmor)
+                 Assert.Empty(shield.Controls.OfType(Of ArmorSystem.ButtonActionAC))
+                 editor = OpenEditor(Of EquipmentEditor)(shield)
+                 editor.Check_shield.Checked = True
+                 editor.Val_BaseAC.Value = 2
+                 editor.Item_Save.PerformClick()
+                 Click(shield.Controls.OfType(Of ArmorSystem.ButtonActionAC).Single)
+                 Assert.Equal(armour, shield.BoxInfo.xmldoc.SelectSingleNode("parmor").OuterXml)
+                 Assert.Equal(18D, AC)
+             End Sub)
+    End Sub
 End Class
