@@ -70,6 +70,21 @@ Public Class CardBox
             BoxInfo.xmldoc.SetAttribute("empty", If(value, "T", "F"))
         End Set
     End Property
+    ''' <summary>
+    ''' What emptying takes from an item and a spell alike: attributes, name, text, prep and the
+    ''' armour, damage and effect entries.
+    ''' </summary>
+    Public Sub EmptyBox()
+        BoxInfo.xmldoc.RemoveAllAttributes()
+        ' Set after RemoveAllAttributes, which would otherwise wipe the empty flag.
+        isEmpty = True
+        BoxInfo.BoxName = ""
+        BoxInfo.prepAs = ""
+        BoxInfo.Xml_Long = ""
+        BoxInfo.ArmorInfo = Nothing
+        BoxInfo.DamageInfo = Nothing
+        BoxInfo.EffectInfo = Nothing
+    End Sub
 End Class
 
 Public Class EquipmentBox
@@ -121,11 +136,7 @@ Public Class EquipmentBox
         End If
     End Sub
     Public Sub EmptyEquipment()
-        BoxInfo.xmldoc.RemoveAllAttributes()
-        ' Set after RemoveAllAttributes, which would otherwise wipe the empty flag.
-        isEmpty = True
-        BoxInfo.BoxName = ""
-        BoxInfo.Xml_Long = ""
+        EmptyBox()
         Initialise()
     End Sub
 End Class
@@ -181,16 +192,9 @@ Public Class Spellbox
         End If
     End Sub
     Public Sub EmptySpell()
-        BoxInfo.xmldoc.RemoveAllAttributes()
-        isEmpty = True
-        BoxInfo.BoxName = ""
+        EmptyBox()
         ' The cast element is kept in the document but emptied.
         BoxInfo.xmldoc.SelectSingleNode("cast").RemoveAll()
-        BoxInfo.prepAs = ""
-        BoxInfo.Xml_Long = ""
-        BoxInfo.ArmorInfo = Nothing
-        BoxInfo.DamageInfo = Nothing
-        BoxInfo.EffectInfo = Nothing
         Initialise()
         ' The action UI is rebuilt for the emptied spell. prepAs is now empty, so it is not
         ' registered again.

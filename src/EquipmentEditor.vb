@@ -256,28 +256,22 @@ Public Class EquipmentEditor
 
     End Sub
     Private Sub Item_Save_Click(sender As Object, e As EventArgs) Handles Item_Save.Click
-        ' "Empty Slot" is the name that Clearinfo sets. Saving under that name empties the slot
-        ' and drops it from armour tracking.
+        ' "Empty Slot" is the name that Clearinfo sets. Saving under that name empties the slot and
+        ' unticks its armour, so the steps below take its action boxes and its armour away.
         If ItemEditor_NameString = "Empty Slot" Then
             CurrentEquipment.EmptyEquipment()
+            ClearArmor()
+        Else
+            CurrentEquipment.isEmpty = False
 
-            ItemInfo.Remove_PArmor()
+            ' isReady is True here, so this writes the edited control values into ItemInfo.
+            Read_info()
 
-            ArmorSystem.Equipment_WithAC.Remove(CurrentEquipment)
-            ArmorSystem.Remove_ACCheck(CurrentEquipment)
-            Me.Close()
-            Exit Sub
+            'UPDATE actions, bonus, react info of the Xml
+            For Each action In Flow_DiceTray.Controls.OfType(Of ActionText)
+                action.Update_Xml()
+            Next
         End If
-
-        CurrentEquipment.isEmpty = False
-
-        ' isReady is True here, so this writes the edited control values into ItemInfo.
-        Read_info()
-
-        'UPDATE actions, bonus, react info of the Xml
-        For Each action In Flow_DiceTray.Controls.OfType(Of ActionText)
-            action.Update_Xml()
-        Next
 
 
         ''Update actionui

@@ -64,4 +64,30 @@ Public Class CardTests
                  Assert.Equal(18D, AC)
              End Sub)
     End Sub
+
+    <Fact>
+    Public Sub EmptySlotTakesPrepEntriesArmourAndBoxes()
+        OnUi(Sub()
+                 Dim ring = Form1.EquipmentPage_FlowControls.Controls.OfType(Of EquipmentBox).First(Function(c) c.isEmpty)
+                 Dim worn = AC
+                 Dim editor = OpenEditor(Of EquipmentEditor)(ring)
+                 editor.ItemEditor_Name.Text = "Ring of Protection"
+                 editor.Check_Bonus.Checked = True
+                 editor.Check_misc.Checked = True
+                 editor.Val_BaseAC.Value = 1
+                 editor.MenuItem_AddEffect.PerformClick()
+                 editor.Item_Save.PerformClick()
+                 Click(ring.Controls.OfType(Of ArmorSystem.ButtonActionAC).Single)
+                 Assert.Contains(ring, Form1.BonusSys.List_Actions)
+                 Assert.Equal(worn + 1, AC)
+                 ' Clear All, then Save.
+                 editor = OpenEditor(Of EquipmentEditor)(ring)
+                 editor.Item_Clear.PerformClick()
+                 editor.Item_Save.PerformClick()
+                 Assert.DoesNotContain(ring, Form1.BonusSys.List_Actions)
+                 Assert.Equal("name long prep", String.Join(" ", ring.BoxInfo.xmldoc.ChildNodes.Cast(Of XmlNode).Select(Function(n) n.Name)))
+                 Assert.Equal("", ring.BoxInfo.xmldoc.InnerText)
+                 Assert.Equal(worn, AC)
+             End Sub)
+    End Sub
 End Class
