@@ -371,7 +371,7 @@ Public Class ArmorText : Inherits ActionText
         TextXml = xml_armor
 
         'ActionButton_AC (Accessible by Spell)
-        Button_AC = New ArmorSystem.ButtonActionAC(xml_armor) With {.dSize = 31}
+        Button_AC = New ArmorSystem.ButtonActionAC(xml_armor) With {.dSize = 31, .Tag = xml_armor.ParentNode.BoxName}
         ' Button_AC must exist before ShortString is set, because AdjustLabelWidths measures
         ' against its width.
         Controls.Add(Button_AC)

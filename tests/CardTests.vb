@@ -90,4 +90,27 @@ Public Class CardTests
                  Assert.Equal(worn, AC)
              End Sub)
     End Sub
+
+    <Fact>
+    Public Sub ArmourQuestionNamesTheEntrysCard()
+        OnUi(Sub()
+                 Dim spell = Card(Form1.SpellPage_FlowControls, "Shield")
+                 Dim setEntry = Sub(kind As String)
+                                    Dim editor = OpenEditor(Of SpellEditor)(spell)
+                                    editor.Flow_DiceTray.Controls.OfType(Of ArmorTextEdit).Single.TitleEdit.Text = kind
+                                    editor.Item_Save.PerformClick()
+                                End Sub
+                 setEntry("Armor")
+                 ' The spell's armour entry is put on, then the Breastplate is taken off and put on again.
+                 Dim entry = Descendants(Of ArmorText)(Form1.Flow_Reaction).Single.Button_AC
+                 Dim breastplate = Card(Form1.EquipmentPage_FlowControls, "Breastplate").Controls.OfType(Of ArmorSystem.ButtonActionAC).Single
+                 Click(entry)
+                 Click(breastplate)
+                 Click(breastplate)
+                 Assert.Equal("Overwrite Armor effects from Shield?", Closed.Last)
+                 Click(entry)
+                 setEntry("Bonus")
+                 Assert.Equal(18D, AC)
+             End Sub)
+    End Sub
 End Class
