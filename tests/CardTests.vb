@@ -1,0 +1,116 @@
+''' <summary>
+''' The equipment and spell cards: their slots, their editors and their armour entries.
+''' </summary>
+Public Class CardTests
+    Private Shared Function OpenEditor(Of T As Form)(card As CardBox) As T
+        Click(card.Box_button)
+        Return Application.OpenForms.OfType(Of T).Last
+    End Function
+
+    Private Shared Function AC() As Decimal
+        Return Form1.AcDisplay1.AC_val.Value
+    End Function
+
+    <Fact>
+    Public Sub RemovedSlotLowersTheSlotCount()
+        OnUi(Sub()
+                 For Each page In {(xml:=Spell_methods.SpellXml, flow:=Form1.SpellPage_FlowControls, add:=Form1.SpellAdd, remove:=Form1.SpellSub),
+                                   (xml:=Equipment_methods.EquipmentXml, flow:=Form1.EquipmentPage_FlowControls, add:=Form1.EquipmentAdd, remove:=Form1.EquipmentSub)}
+                     Dim slots = page.xml.GetAttribute("slots")
+                     page.add.PerformClick()
+                     OpenMenu(page.flow.Controls(page.flow.Controls.Count - 1))
+                     page.remove.PerformClick()
+                     CType(page.remove.Owner, ContextMenuStrip).Close()
+                     Assert.Equal(slots, page.xml.GetAttribute("slots"))
+                 Next
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SpellEditorSavesTheCastTime()
+        OnUi(Sub()
+                 Dim burning = Card(Form1.SpellPage_FlowControls, "Burning Hands")
+                 Dim spell = CType(burning.BoxInfo, XmlSpell)
+                 Try
+                     For Each casttime In {"Bonus Action", "Action"}
+                         Dim editor = OpenEditor(Of SpellEditor)(burning)
+                         editor.Option_casttime.SelectedItem = casttime
+                         Assert.NotEqual(casttime, spell.Xml_CastTime)
+                         editor.Item_Save.PerformClick()
+                         Assert.Equal(casttime, spell.Xml_CastTime)
+                     Next
+                 Finally
+                     spell.Xml_CastTime = "Action"
+                 End Try
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub UntickedItemArmourIsRemoved()
+        OnUi(Sub()
+                 Dim shield = CType(Card(Form1.EquipmentPage_FlowControls, "Shield"), EquipmentBox)
+                 Dim armour = shield.BoxInfo.xmldoc.SelectSingleNode("parmor").OuterXml
+                 Dim editor = OpenEditor(Of EquipmentEditor)(shield)
+                 editor.Check_shield.Checked = False
+                 editor.Item_Save.PerformClick()
+                 Assert.Null(shield.ItemInfo.PArmor)
+                 Assert.Empty(shield.Controls.OfType(Of ArmorSystem.ButtonActionAC))
+                 editor = OpenEditor(Of EquipmentEditor)(shield)
+                 editor.Check_shield.Checked = True
+                 editor.Val_BaseAC.Value = 2
+                 editor.Item_Save.PerformClick()
+                 Click(shield.Controls.OfType(Of ArmorSystem.ButtonActionAC).Single)
+                 Assert.Equal(armour, shield.BoxInfo.xmldoc.SelectSingleNode("parmor").OuterXml)
+                 Assert.Equal(18D, AC)
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub EmptySlotTakesPrepEntriesArmourAndBoxes()
+        OnUi(Sub()
+                 Dim ring = Form1.EquipmentPage_FlowControls.Controls.OfType(Of EquipmentBox).First(Function(c) c.isEmpty)
+                 Dim worn = AC
+                 Dim editor = OpenEditor(Of EquipmentEditor)(ring)
+                 editor.ItemEditor_Name.Text = "Ring of Protection"
+                 editor.Check_Bonus.Checked = True
+                 editor.Check_misc.Checked = True
+                 editor.Val_BaseAC.Value = 1
+                 editor.MenuItem_AddEffect.PerformClick()
+                 editor.Item_Save.PerformClick()
+                 Click(ring.Controls.OfType(Of ArmorSystem.ButtonActionAC).Single)
+                 Assert.Contains(ring, Form1.BonusSys.List_Actions)
+                 Assert.Equal(worn + 1, AC)
+                 ' Clear All, then Save.
+                 editor = OpenEditor(Of EquipmentEditor)(ring)
+                 editor.Item_Clear.PerformClick()
+                 editor.Item_Save.PerformClick()
+                 Assert.DoesNotContain(ring, Form1.BonusSys.List_Actions)
+                 Assert.Equal("name long prep", String.Join(" ", ring.BoxInfo.xmldoc.ChildNodes.Cast(Of XmlNode).Select(Function(n) n.Name)))
+                 Assert.Equal("", ring.BoxInfo.xmldoc.InnerText)
+                 Assert.Equal(worn, AC)
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ArmourQuestionNamesTheEntrysCard()
+        OnUi(Sub()
+                 Dim spell = Card(Form1.SpellPage_FlowControls, "Shield")
+                 Dim setEntry = Sub(kind As String)
+                                    Dim editor = OpenEditor(Of SpellEditor)(spell)
+                                    editor.Flow_DiceTray.Controls.OfType(Of ArmorTextEdit).Single.TitleEdit.Text = kind
+                                    editor.Item_Save.PerformClick()
+                                End Sub
+                 setEntry("Armor")
+                 ' The spell's armour entry is put on, then the Breastplate is taken off and put on again.
+                 Dim entry = Descendants(Of ArmorText)(Form1.Flow_Reaction).Single.Button_AC
+                 Dim breastplate = Card(Form1.EquipmentPage_FlowControls, "Breastplate").Controls.OfType(Of ArmorSystem.ButtonActionAC).Single
+                 Click(entry)
+                 Click(breastplate)
+                 Click(breastplate)
+                 Assert.Equal("Overwrite Armor effects from Shield?", Closed.Last)
+                 Click(entry)
+                 setEntry("Bonus")
+                 Assert.Equal(18D, AC)
+             End Sub)
+    End Sub
+End Class
