@@ -29,15 +29,6 @@ Public Class ResourceTests
                End Sub
     End Function
 
-    ''' <summary>
-    ''' Drags a box by its grab square dx pixels sideways, through the grab's mouse events.
-    ''' </summary>
-    Private Shared Sub Drag(grab As Label, dx As Integer)
-        For Each handler In {"OnMouseDown", "OnMouseMove", "OnMouseUp"}
-            GetType(Control).GetMethod(handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grab, {New MouseEventArgs(MouseButtons.Left, 1, If(handler = "OnMouseDown", 2, 2 + dx), 2, 0)})
-        Next
-    End Sub
-
     <Fact>
     Public Sub CastUsesASlotOfTheSpinnersLevelAndTalliesIt()
         OnUi(Sub()
@@ -96,7 +87,7 @@ Public Class ResourceTests
                  Dim boxes = Function() flow.Controls.OfType(Of ResourceBox)
                  Dim restore = KeepCombatColour()
                  Dim lucky = boxes().First(Function(b) b.ResName = "Lucky")
-                 Drag(lucky.BoxGrab, -lucky.Left - 20)
+                 Drag(lucky.BoxGrab, -lucky.Left - 20, 0)
                  Try
                      Assert.Equal("Lucky", CType(Form1.Current_Character.ResCombatInfo.xmldoc.FirstChild, XmlElement).GetAttribute("name"))
                      PickColour(Form1.Current_Character.CombatEdit.Button_MainOn, 4)
@@ -104,7 +95,7 @@ Public Class ResourceTests
                  Finally
                      restore()
                      lucky = boxes().First(Function(b) b.ResName = "Lucky")
-                     Drag(lucky.BoxGrab, flow.Width - lucky.Left)
+                     Drag(lucky.BoxGrab, flow.Width - lucky.Left, 0)
                  End Try
                  Assert.Equal({"Action Surge", "Second Wind", "Lucky"}, boxes().Select(Function(b) b.ResName))
              End Sub)

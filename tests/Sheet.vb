@@ -81,6 +81,16 @@ Public Module Sheet
         GetType(Control).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control, {menuKey})
     End Sub
 
+    ''' <summary>
+    ''' Drags a box by its grab square dx pixels sideways and dy down, through the grab's mouse events.
+    ''' </summary>
+    Public Sub Drag(grab As Control, dx As Integer, dy As Integer)
+        For Each handler In {"OnMouseDown", "OnMouseMove", "OnMouseUp"}
+            Dim at = If(handler = "OnMouseDown", New Point(2, 2), New Point(2 + dx, 2 + dy))
+            GetType(Control).GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grab, {New MouseEventArgs(MouseButtons.Left, 1, at.X, at.Y, 0)})
+        Next
+    End Sub
+
     Public Function SaveSheet() As String
         Dim path = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString & ".xml")
         Handlers.Enqueue(ChooseFile(path))

@@ -138,18 +138,12 @@ Public Class SlipTests
                  Dim names = Function() Form1.Flow_CharStat.Controls.OfType(Of StatBox).Select(Function(b) b.StatName).ToList
                  Dim start = names()
                  Dim grab = Form1.Flow_CharStat.Controls.OfType(Of StatBox).First(Function(b) b.StatName = "Initiative").BoxGrab
-                 Dim mouse = Sub(name As String, x As Integer, y As Integer) GetType(Control).GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grab, {New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)})
-                 Dim drag = Sub(x As Integer, y As Integer)
-                                mouse("OnMouseDown", 2, 2)
-                                mouse("OnMouseMove", 2 + x, 2 + y)
-                                mouse("OnMouseUp", 2 + x, 2 + y)
-                            End Sub
                  Try
                      ' 30 px down and 3 px left: below Passive Perception, in the same column.
-                     drag(-3, 30)
+                     Drag(grab, -3, 30)
                      Assert.Equal({"Proficiency Bonus", "Speed", "Passive Perception", "Initiative"}, names().Take(4))
                  Finally
-                     drag(3, -30)
+                     Drag(grab, 3, -30)
                  End Try
                  Assert.Equal(start, names())
              End Sub)
