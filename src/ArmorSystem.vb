@@ -5,6 +5,8 @@ Public Class ArmorSystem
     Public Class ButtonActionAC
         Inherits PictureBox
         Public ArmorInfo As XmlArmor
+        ' The bonus added when this button was selected, so deselecting takes off the same amount.
+        Public AddedAC As Integer = 0
         ''' <summary>
         ''' Setting this keeps the control square, and reading it returns the width.
         ''' </summary>
@@ -370,9 +372,10 @@ Public Class ArmorSystem
         Dim xButt As ButtonActionAC = sender
         ' Selected has already been toggled by the button's own Click handler.
         If xButt.Selected Then
-            ACDisp.BonusAc += xButt.ArmorInfo.DynamicAC.Invoke
+            xButt.AddedAC = xButt.ArmorInfo.DynamicAC.Invoke
+            ACDisp.BonusAc += xButt.AddedAC
         Else
-            ACDisp.BonusAc -= xButt.ArmorInfo.DynamicAC.Invoke
+            ACDisp.BonusAc -= xButt.AddedAC
         End If
         RecalculateAC()
     End Sub
