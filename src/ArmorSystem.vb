@@ -360,7 +360,8 @@ Public Class ArmorSystem
             ACDisp.PBoxes("armor").BackColor = Color.MediumSpringGreen
             ACDisp("armor") = True
             TempArmor = xButt
-        Else
+        ElseIf xButt Is TempArmor Then
+            ' Deselecting an earlier temporary armor leaves the one shown in place.
             TempArmor = Nothing
             ' TempArmor is cleared first, so the recalculation restores equipped armor without the
             ' overwrite prompt.
