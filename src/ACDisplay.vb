@@ -36,9 +36,10 @@ Public Class ACDisplay
         Set(value As Boolean)
             If value = True Then
                 PBoxes(key).Enabled = False
-                ' Gray reads as not up, so Current_AC skips a disabled box. Re-enabling it keeps
-                ' the Gray until it is clicked.
+                ' Gray reads as not up, so Current_AC skips a disabled box and the shown AC drops
+                ' its amount. Re-enabling it keeps the Gray until it is clicked.
                 PBoxes(key).BackColor = Color.Gray
+                AC_val.Value = Current_AC + BonusAc
             Else
                 PBoxes(key).Enabled = True
             End If
