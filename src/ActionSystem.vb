@@ -249,11 +249,9 @@ Public Class ActionSystem
         End Property
         Public ReadOnly Property selectedMod As String
             Get
-                ' Taking the condition box out first keeps its empty-text checked state out of the
-                ' joined list. It is not added back, so later reads never include it.
-                Me.Controls.Remove(check_condition)
-
-                Dim checklist = Controls.OfType(Of CheckBox)().Where(Function(x) x.Checked).Select(Function(x) x.Text.ToLower).ToList
+                ' The condition box is skipped, so its empty-text checked state stays out of the
+                ' joined list and the box stays on the panel.
+                Dim checklist = Controls.OfType(Of CheckBox)().Where(Function(x) x.Checked AndAlso x IsNot check_condition).Select(Function(x) x.Text.ToLower).ToList
                 Return String.Join(",", checklist)
             End Get
         End Property
