@@ -205,10 +205,9 @@ Public Class ActionBox
                 Dim xUpcastDice = spellScaling(1).Replace(" ", "")
                 'Gets level of spell cast
                 Dim levelCastAt As Integer = CInt(Regex.Match(xUpcastDice, levelRegex).Groups(1).Value)
-                ' Val_spellLevel.Value is Decimal, so the division is exact and the assignment to
-                ' Integer rounds half to even. Example: level 5, Minimum 3, levelCastAt 1 gives 2;
-                ' at the base level it gives 0. A levelCastAt of 0 throws.
-                Dim levelUpcast As Integer = (Val_spellLevel.Value - Val_spellLevel.Minimum) / levelCastAt
+                ' Only whole steps count. Example: level 6, Minimum 3, levelCastAt 2 gives 1; at
+                ' the base level it gives 0. A levelCastAt of 0 throws.
+                Dim levelUpcast As Integer = (Val_spellLevel.Value - Val_spellLevel.Minimum) \ levelCastAt
                 Dim listScaling As New List(Of String)
                 Dim basicDice = spellScaling(0).Replace(" ", "")
                 Dim matchDice = Regex.Matches(basicDice, upcastRegex)
