@@ -272,9 +272,10 @@ Public Class Actions
         Dim Rownum As Integer = 1
 
         For Each con In Panel1.Controls
-            ' Counts every Handlab, quiver rows included, so the suffix is count+1. For example, 3
-            ' rows give 4. The suffix pairs this row with its buttons.
-            If con.Name.StartsWith("Handlab") Then Rownum += 1
+            ' The suffix is one past the highest Handlab suffix, quiver rows included, so a removed
+            ' row's number is never given again. For example, rows 0, 2 and 3 give 4. The suffix
+            ' pairs this row with its buttons.
+            If con.Name.StartsWith("Handlab") Then Rownum = Math.Max(Rownum, CInt(con.Name.Replace("Handlab", "")) + 1)
         Next
 
         Dim Nlab As New TextBox With {
@@ -432,9 +433,10 @@ Public Class Actions
             If Rangelab(i) = "A" AndAlso Val(Rolllab(i)) < Val(Dmglab(i)) Then Dmglab(i) = Rolllab(i)
 
             Dim ChangeLabTemp As String = "{" & Action_lab(i) & "," & Rolllab(i) & "," & Dmglab(i) & "," & Rangelab(i) & "}"
-            ' Rows whose fields are all blank or spaces, such as "{ , , , }", are dropped. A new
-            ' quiver row holds "0","0","A", so it is kept.
-            If ChangeLabTemp.Replace(" ", "") <> "{,,,}" Then
+            ' Rows whose fields are all blank or spaces, such as "{ , , , }", are dropped, unless a
+            ' quiver row follows, as it must stay under its attack row. A new quiver row holds
+            ' "0","0","A", so it is kept.
+            If ChangeLabTemp.Replace(" ", "") <> "{,,,}" OrElse (i < Action_lab.Count - 1 AndAlso Rangelab(i + 1) = "A") Then
                 List_Change.Add(ChangeLabTemp)
             End If
         Next
@@ -519,7 +521,7 @@ Public Class Actions
             If Rangelab(i) = "A" AndAlso Val(Rolllab(i)) < Val(Dmglab(i)) Then Dmglab(i) = Rolllab(i)
 
             Dim ChangeLabTemp As String = "{" & Action_lab(i) & "," & Rolllab(i) & "," & Dmglab(i) & "," & Rangelab(i) & "}"
-            If ChangeLabTemp.Replace(" ", "") <> "{,,,}" Then
+            If ChangeLabTemp.Replace(" ", "") <> "{,,,}" OrElse (i < Action_lab.Count - 1 AndAlso Rangelab(i + 1) = "A") Then
                 List_Change.Add(ChangeLabTemp)
             End If
         Next
@@ -551,7 +553,9 @@ Public Class Actions
 
         Dim Rownum As Integer = 1
         For Each con In Panel1.Controls
-            If con.Name.StartsWith("Handlab") Then Rownum += 1
+            ' One past the highest suffix, as in AddOption_Click, so the quiver never shares an
+            ' attack row's suffix.
+            If con.Name.StartsWith("Handlab") Then Rownum = Math.Max(Rownum, CInt(con.Name.Replace("Handlab", "")) + 1)
         Next
 
         Dim ColorSet As Color = ActionName_Text.BackColor
