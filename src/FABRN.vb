@@ -407,7 +407,8 @@ Public Class FABRN
 
         ' The comparison stops the two ammo handlers from re-triggering each other. Setting the
         ' text box fires Ammotype, which finds the bar already at that value and does nothing.
-        If Integer.Parse(ammoval.Text) <> sender.Value Then
+        ' Text that is blank or not a number differs too, so it is replaced by the bar's value.
+        If ammoval.Text <> sender.Value.ToString Then
             ammoval.Text = sender.Value.ToString
 
             ' wpnidx is the 1-based position parsed from the control name, so this finds the right
@@ -451,7 +452,8 @@ Public Class FABRN
             pgeidx = 8
         End If
 
-        If (Integer.Parse(sender.Text) <> ammostack.Value) And Integer.Parse(sender.Text) <= ammostack.Maximum Then
+        ' A count below the bar's minimum is ignored, as text that is not a number is.
+        If (Integer.Parse(sender.Text) <> ammostack.Value) And Integer.Parse(sender.Text) <= ammostack.Maximum And Integer.Parse(sender.Text) >= ammostack.Minimum Then
 
             ' Setting the bar fires Ammochange, which sees the text already matches and skips its
             ' own write, so the store is written once, below.
