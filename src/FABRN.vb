@@ -473,7 +473,17 @@ Public Class FABRN
     End Sub
 
     Public Shared Sub FeaturePanelReset(xpage As Control)
+        ' The panel's to-hit labels leave the shared lists with their base values, and the removed
+        ' controls are disposed.
+        For idx = ToHitMLab.Count - 1 To 0 Step -1
+            If xpage.Contains(ToHitMLab(idx)) Then ToHitM.RemoveAt(idx) : ToHitMLab.RemoveAt(idx)
+        Next
+        For idx = ToHitRLab.Count - 1 To 0 Step -1
+            If xpage.Contains(ToHitRLab(idx)) Then ToHitR.RemoveAt(idx) : ToHitRLab.RemoveAt(idx)
+        Next
+        Dim removed As New List(Of Control)(xpage.Controls.Cast(Of Control))
         xpage.Controls.Clear()
+        removed.ForEach(Sub(x) x.Dispose())
     End Sub
 
     Public Shared Sub FABRN_Additem_Click(sender As ToolStripMenuItem, e As EventArgs)
@@ -555,7 +565,7 @@ Public Class FABRN
             For Each note In notes
                 Form1.PlayerStat(13).Add(note.Key, note.Value)
             Next
-            Form1.NotePage.Controls.Clear()
+            FeaturePanelReset(Form1.NotePage)
             ExtraNotesInitalise()
 
 
