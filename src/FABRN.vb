@@ -473,14 +473,7 @@ Public Class FABRN
     End Sub
 
     Public Shared Sub FeaturePanelReset(xpage As Control)
-        ' The panel's to-hit labels leave the shared lists with their base values, and the removed
-        ' controls are disposed.
-        For idx = ToHitMLab.Count - 1 To 0 Step -1
-            If xpage.Contains(ToHitMLab(idx)) Then ToHitM.RemoveAt(idx) : ToHitMLab.RemoveAt(idx)
-        Next
-        For idx = ToHitRLab.Count - 1 To 0 Step -1
-            If xpage.Contains(ToHitRLab(idx)) Then ToHitR.RemoveAt(idx) : ToHitRLab.RemoveAt(idx)
-        Next
+        ' The removed controls are disposed.
         Dim removed As New List(Of Control)(xpage.Controls.Cast(Of Control))
         xpage.Controls.Clear()
         removed.ForEach(Sub(x) x.Dispose())
