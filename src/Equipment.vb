@@ -8,14 +8,19 @@ Public Class Equipment
     Private Sub Item_Save_Click(sender As Object, e As EventArgs) Handles Item_Save.Click
         Dim EmptySlot As String = EquipmentSlot.Text
         Dim ItemName As String = ItemEditor_Name.Text
-        Dim ToolTip_Text As String = ItemEditor_Short.Text
+        ' Items are kept by name, so a name that another slot holds is refused.
+        If ItemName <> EmptySlot AndAlso Form1.PlayerStat(10).ContainsKey(ItemName) Then
+            MessageBox.Show("Another slot already holds an item of this name.")
+            Exit Sub
+        End If
+        Dim ToolTip_Text As String = ItemEditor_Short.Text.Replace("|", "-").Replace("^", "*").Replace(":", "-")
         Dim TextItemEditor As String = ""
         Dim itmNotesList As List(Of String) = New List(Of String)
 
         For Each line As String In ItemEditor_Long.Lines
             ' Carets separate lines in the stored text, so a caret typed by the player becomes
-            ' "*"; colons become dashes.
-            itmNotesList.Add(line.Replace("^", "*").Replace(":", "-"))
+            ' "*"; colons and pipes, which separate the record's fields, become dashes.
+            itmNotesList.Add(line.Replace("^", "*").Replace(":", "-").Replace("|", "-"))
         Next
 
         If ItemEditor_Long.Lines.Count > 0 Then
@@ -69,6 +74,7 @@ Public Class Equipment
         Dim slotNumber As Integer = EquipmentSlot.Name.Split("_")(1)
         EquipmentSlot.Text = "Empty_" & slotNumber
         Form1.ToolTip1.SetToolTip(EquipmentSlot, "")
+        Equipment_methods.EquipmentLong.Remove(EmptySlot)
 
         Dim UpdatedDictionary As New Dictionary(Of String, Object)
         For Each i As KeyValuePair(Of String, Object) In Form1.PlayerStat(10)
@@ -141,7 +147,7 @@ Public Class Equipment
 
     Private Sub FontDown_Click(sender As Object, e As EventArgs) Handles FontDown.Click
         Dim cSiz As Single = ItemEditor_Long.Font.Size
-        ' At size 1 this asks for size 0, which the Font constructor rejects.
-        ItemEditor_Long.Font = New Font(ItemEditor_Long.Font.FontFamily, cSiz - 1)
+        ' A font needs a size above 0, so the text stops shrinking at its last size above 1.
+        If cSiz > 1 Then ItemEditor_Long.Font = New Font(ItemEditor_Long.Font.FontFamily, cSiz - 1)
     End Sub
 End Class
