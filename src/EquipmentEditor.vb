@@ -95,19 +95,11 @@ Public Class EquipmentEditor
             If isReady Then
                 ItemInfo.prepAs = value
             Else
-                ' Substring tests on the comma-separated list. This setter only checks boxes and
-                ' never unchecks them.
-                If value.Contains("action") Then
-                    Check_Action.Checked = True
-                End If
-
-                If value.Contains("bonus") Then
-                    Check_Bonus.Checked = True
-                End If
-
-                If value.Contains("react") Then
-                    Check_Reaction.Checked = True
-                End If
+                ' Substring tests on the comma-separated list. A box whose type is not in the list
+                ' is unticked.
+                Check_Action.Checked = value.Contains("action")
+                Check_Bonus.Checked = value.Contains("bonus")
+                Check_Reaction.Checked = value.Contains("react")
             End If
         End Set
     End Property
@@ -310,7 +302,10 @@ Public Class EquipmentEditor
     Private Sub ColorButton_Click(sender As Button, e As EventArgs) Handles ColorButton.Click
         Dim ammoBox = ItemEditor_Color
         ammoBox = Form1.SheetColObj.AskInput(ammoBox)
+        ' With isReady off the setter fills only the controls; Save writes the colour to ItemInfo.
+        isReady = False
         ItemEditor_Color = ammoBox
+        isReady = True
         ItemEditor_Name.BackColor = ammoBox
         ColorButton.BackColor = ammoBox
 
@@ -331,7 +326,8 @@ Public Class EquipmentEditor
 
     Private Sub FontDown_Click(sender As Object, e As EventArgs) Handles FontDown.Click
         Dim cSize = ItemEditor_Long.Font.Size
-        ItemEditor_Long.Font = New Font(ItemEditor_Long.Font.FontFamily, cSize - 1)
+        ' A font needs a size above 0, so the text stops shrinking at its last size above 1.
+        If cSize > 1 Then ItemEditor_Long.Font = New Font(ItemEditor_Long.Font.FontFamily, cSize - 1)
     End Sub
 
     ''' <summary>

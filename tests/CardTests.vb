@@ -66,6 +66,32 @@ Public Class CardTests
     End Sub
 
     <Fact>
+    Public Sub ResetAndClearUntickUsageTheItemHasNot()
+        OnUi(Sub()
+                 Dim editor = OpenEditor(Of EquipmentEditor)(Card(Form1.EquipmentPage_FlowControls, "Longsword"))
+                 editor.Check_Bonus.Checked = True
+                 editor.Item_Reset.PerformClick()
+                 Assert.False(editor.Check_Bonus.Checked)
+                 Assert.True(editor.Check_Action.Checked)
+                 editor.Item_Clear.PerformClick()
+                 Assert.False(editor.Check_Action.Checked)
+                 editor.Close()
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub FontDownStopsAtSizeOne()
+        OnUi(Sub()
+                 Dim editor = OpenEditor(Of EquipmentEditor)(Card(Form1.EquipmentPage_FlowControls, "Longsword"))
+                 For press = 1 To 10
+                     editor.FontDown.PerformClick()
+                 Next
+                 Assert.Equal(1.0F, editor.ItemEditor_Long.Font.Size)
+                 editor.Close()
+             End Sub)
+    End Sub
+
+    <Fact>
     Public Sub EmptySlotTakesPrepEntriesArmourAndBoxes()
         OnUi(Sub()
                  Dim ring = Form1.EquipmentPage_FlowControls.Controls.OfType(Of EquipmentBox).First(Function(c) c.isEmpty)
