@@ -52,7 +52,7 @@ Public Class Equipment_methods
         ' again.
         EquipmentXml.SetAttribute("slots", CStr(CDbl(EquipmentXml.GetAttribute("slots")) + 1))
         Create_Empty(BoxId)
-        Form1.EquipmentPage_FlowControls.VerticalScroll.Value = Form1.EquipmentPage.VerticalScroll.Maximum
+        Form1.EquipmentPage_FlowControls.ScrollControlIntoView(Form1.EquipmentPage_FlowControls.Controls(BoxId - 1))
     End Sub
 
     Public Shared Sub EquipmentMenu_Opening(sender As Object, e As EventArgs)
@@ -157,7 +157,7 @@ Public Class Equipment_methods
         End If
         Dim ListOfBoxes As List(Of EquipmentBox) = Form1.EquipmentPage_FlowControls.Controls.OfType(Of EquipmentBox).ToList
         'Orders by Top, then by Left
-        ListOfBoxes = ListOfBoxes.OrderBy(Function(x) Math.Abs(Math.Floor(x.Top / x.Height))).ThenBy(Function(x) x.Left).ToList
+        ListOfBoxes = ListOfBoxes.OrderBy(Function(x) Math.Floor(x.Top / x.Height)).ThenBy(Function(x) x.Left).ToList
 
         ' The panel lays out in collection order, so the controls are re-added sorted, then ids
         ' and XML follow the same order.

@@ -92,6 +92,39 @@ Public Class CardTests
     End Sub
 
     <Fact>
+    Public Sub AddedSlotIsScrolledIntoView()
+        OnUi(Sub()
+                 Dim flow = Form1.EquipmentPage_FlowControls
+                 Dim slots = Equipment_methods.EquipmentXml.GetAttribute("slots")
+                 Card(flow, "Shield")
+                 ' Nine cards a row: slot 37 opens a fifth row, below the panel's lower edge.
+                 While flow.Controls.Count < 37
+                     Form1.EquipmentAdd.PerformClick()
+                 End While
+                 Assert.True(flow.ClientRectangle.Contains(flow.Controls(36).Bounds))
+                 While Equipment_methods.EquipmentXml.GetAttribute("slots") <> slots
+                     OpenMenu(flow.Controls(flow.Controls.Count - 1))
+                     Form1.EquipmentSub.PerformClick()
+                     Form1.EquipmentMenuStrip.Close()
+                 End While
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub CardDraggedAboveThePanelComesFirst()
+        OnUi(Sub()
+                 Dim flow = Form1.EquipmentPage_FlowControls
+                 Dim sheet = Equipment_methods.EquipmentXml.OuterXml
+                 For Each name In {"Shield", "Breastplate"}
+                     Dim box = Card(flow, name)
+                     Drag(box.Box_id, 0, -box.Height)
+                     Assert.Same(box, flow.Controls(0))
+                 Next
+                 Assert.Equal(sheet, Equipment_methods.EquipmentXml.OuterXml)
+             End Sub)
+    End Sub
+
+    <Fact>
     Public Sub EmptySlotTakesPrepEntriesArmourAndBoxes()
         OnUi(Sub()
                  Dim ring = Form1.EquipmentPage_FlowControls.Controls.OfType(Of EquipmentBox).First(Function(c) c.isEmpty)
