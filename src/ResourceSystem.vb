@@ -76,8 +76,8 @@ Public Class ResourceSystem
         End If
         Dim S_List = FlowDisp.Controls.OfType(Of ResourceBox).ToList
         ' Boxes sort by row, Top divided by Height and floored, then by Left. With Height 50, Top
-        ' 120 is row 2. A box dragged to Top -30 gives -1, which Math.Abs turns into row 1.
-        S_List = (From Box In S_List Order By Math.Abs(Math.Floor(Box.Top / Box.Height)) Ascending, Box.Left Ascending).ToList
+        ' 120 is row 2. A box dragged to Top -30 gives -1, so it sorts before the first row.
+        S_List = (From Box In S_List Order By Math.Floor(Box.Top / Box.Height) Ascending, Box.Left Ascending).ToList
 
         FlowDisp.Controls.Clear()
         FlowDisp.Controls.AddRange(S_List.ToArray)

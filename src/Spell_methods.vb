@@ -148,9 +148,10 @@ Public Class Spell_methods
         Next
         ' The row index is Top divided by the box's own Height, rounded down, and boxes in the
         ' same row are then ordered by Left. With Height 100, a box dropped at Top 230 lands in
-        ' row 2, ahead of any row-2 box with a larger Left. The / operator gives a Double here, so
-        ' Floor does the rounding.
-        tmplist = tmplist.OrderBy(Function(c) Math.Abs(Math.Floor(c.Top / c.Height))).ThenBy(Function(c) c.Left).ToList()
+        ' row 2, ahead of any row-2 box with a larger Left, and one dropped above the top (Top -30)
+        ' in row -1, before the first row. The / operator gives a Double here, so Floor does the
+        ' rounding.
+        tmplist = tmplist.OrderBy(Function(c) Math.Floor(c.Top / c.Height)).ThenBy(Function(c) c.Left).ToList()
         ' The flow panel lays out its children in collection order, so clearing and re-adding them
         ' in sorted order is what makes the drop stick. Layout is still suspended, so the panel
         ' places them once, at ResumeLayout below.

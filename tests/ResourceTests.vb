@@ -100,4 +100,20 @@ Public Class ResourceTests
                  Assert.Equal({"Action Surge", "Second Wind", "Lucky"}, boxes().Select(Function(b) b.ResName))
              End Sub)
     End Sub
+
+    <Fact>
+    Public Sub BoxDraggedAboveThePanelGoesFirst()
+        OnUi(Sub()
+                 Dim flow = Form1.Flow_ResCombatDisp
+                 Dim names = Function() flow.Controls.OfType(Of ResourceBox).Select(Function(b) b.ResName)
+                 Dim lucky = flow.Controls.OfType(Of ResourceBox).First(Function(b) b.ResName = "Lucky")
+                 Drag(lucky.BoxGrab, 0, -lucky.Top - 20)
+                 Try
+                     Assert.Equal({"Lucky", "Action Surge", "Second Wind"}, names())
+                 Finally
+                     Drag(lucky.BoxGrab, flow.Width - lucky.Left, 0)
+                 End Try
+                 Assert.Equal({"Action Surge", "Second Wind", "Lucky"}, names())
+             End Sub)
+    End Sub
 End Class
