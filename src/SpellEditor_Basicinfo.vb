@@ -242,8 +242,9 @@ Public Class SpellEditor_Basicinfo
     End Property
     ''' <summary>
     ''' Each property is assigned to itself, so this copies XML into the controls before isReady is
-    ''' set, and controls into the XML after it. isCantrip comes last so its level handling runs
-    ''' after the level has been loaded.
+    ''' set, and controls into the XML after it. isCantrip comes before the level, so its level
+    ''' handling sets the level's minimum before the level is loaded: a stored cantrip's 0 then fits
+    ''' also after unticking cantrip has raised the minimum to 1.
     ''' </summary>
     Public Sub ReadBasic()
         Me.SpellEditor_Color = SpellEditor_Color
@@ -252,11 +253,11 @@ Public Class SpellEditor_Basicinfo
         Me.SpellEditor_Duration = SpellEditor_Duration
         Me.SpellEditor_Castinfo = SpellEditor_Castinfo
         Me.SpellEditor_Long = SpellEditor_Long
+        Me.isCantrip = Me.isCantrip
         Me.SpellEditor_Level = SpellEditor_Level
         Me.SpellEditor_Concentration = SpellEditor_Concentration
         Me.whichCasttime = whichCasttime
         Me.prepAs = prepAs
-        Me.isCantrip = Me.isCantrip
     End Sub
 
     ''' <summary>

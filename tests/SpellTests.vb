@@ -3,6 +3,22 @@
 ''' </summary>
 Public Class SpellTests
     <Fact>
+    Public Sub ResetAfterUntickingCantripLoadsTheCantrip()
+        OnUi(Sub()
+                 Click(Card(Form1.SpellPage_FlowControls, "Fire Bolt").Box_button)
+                 Dim editor = Application.OpenForms.OfType(Of SpellEditor).Last
+                 Try
+                     editor.Check_isCantrip.Checked = False
+                     Click(editor.ResetButton)
+                     Assert.True(editor.Check_isCantrip.Checked)
+                     Assert.Equal(0D, editor.Val_spelllevel.Value)
+                 Finally
+                     editor.Close()
+                 End Try
+             End Sub)
+    End Sub
+
+    <Fact>
     Public Sub CardDraggedAboveThePanelGoesFirst()
         OnUi(Sub()
                  Dim flow = Form1.SpellPage_FlowControls
