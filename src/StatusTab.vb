@@ -228,7 +228,8 @@ Private Sub Create_Stat()
 End Sub
 
 Private Sub Remove_Stat()
-	DirectCast(DropMenu.SourceControl, StatBox).Stat_Remove
+	' Opened on the panel's empty area, the menu has the panel as its source and removes nothing.
+	TryCast(DropMenu.SourceControl, StatBox)?.Stat_Remove
 End Sub
 
 Public Sub Initialise_One(xres As XmlStat)

@@ -40,6 +40,17 @@ Public Class SlipTests
     End Sub
 
     <Fact>
+    Public Sub RemoveItemOnThePanelsEmptyAreaRemovesNothing()
+        OnUi(Sub()
+                 Dim stats = Form1.Flow_CharStat.Controls.Count
+                 OpenMenu(Form1.Flow_CharStat)
+                 Form1.StatSys.DropMenu.Items(1).PerformClick()
+                 Form1.StatSys.DropMenu.Close()
+                 Assert.Equal(stats, Form1.Flow_CharStat.Controls.Count)
+             End Sub)
+    End Sub
+
+    <Fact>
     Public Sub SaveWritesCharacterInfo()
         OnUi(Sub()
                  Dim character = Form1.Current_Character
