@@ -12,7 +12,6 @@ Public Class Spells
     Public SpellnameIni As String = ""
 
     Private Sub Item_Save_Click(sender As Object, e As EventArgs) Handles Item_Save.Click
-        Form1.CastingSpell -= 1
         SpellSlotUnFreezer()
         ' Stored keys are the spell name plus suffixes such as "-Land", and the text lines are
         ' joined with "^". So hyphens, colons and carets are removed from the user's text before
@@ -34,6 +33,13 @@ Public Class Spells
             Spellinfo4.Text = ""
             Spelllong.Text = " "
         End If
+        ' The stored keys start with the card's name, so a rename to another card's name is
+        ' refused and the window stays open, with the slots locked again.
+        If Spellname.Text <> SpellnameIni AndAlso Form1.PlayerStat(12).ContainsKey(Spellname.Text) Then
+            MessageBox.Show("Another spell card already has this name.")
+            SpellSlotFreezer()
+            Exit Sub
+        End If
         SpellModify()
         SpellReset()
         If Form1.CastingSpell > 0 Then
@@ -44,8 +50,8 @@ Public Class Spells
 
     Private Sub Item_Close_Click(sender As Object, e As EventArgs) Handles Item_Close.Click
         ' Each exit path re-enables all slot buttons, then freezes them again while the counter is
-        ' still above zero, so other open spell windows keep them locked.
-        Form1.CastingSpell -= 1
+        ' still above zero, so other open spell windows keep them locked. The counter itself goes
+        ' down once, in SpellCast_Close, which Me.Close() reaches.
         SpellSlotUnFreezer()
         If Form1.CastingSpell > 0 Then
             SpellSlotFreezer()
@@ -53,7 +59,6 @@ Public Class Spells
         Me.Close()
     End Sub
     Private Sub Item_Remove_Click(sender As Object, e As EventArgs) Handles Item_Remove.Click
-        Form1.CastingSpell -= 1
         SpellSlotUnFreezer()
         Dim SlotNum As String = SpellSlot.Name.Split("_")(1)
         SelectedColor = Color.Gray
@@ -75,7 +80,6 @@ Public Class Spells
     End Sub
 
     Private Sub SpellCast_Click(sender As Object, e As EventArgs) Handles SpellCast.Click
-        Form1.CastingSpell -= 1
         Form1.MonsterPage.SelectTab(2)
         SpellSlotUnFreezer()
         SpellCasted()
@@ -168,7 +172,9 @@ Public Class Spells
     Private Sub DownCast_Click(sender As Object, e As EventArgs) Handles DownCast.Click
         If Integer.Parse(UpcastCurrLvl.Text) > Minlevel Then
             UpcastCurrLvl.Text = Integer.Parse(UpcastCurrLvl.Text) - 1
-            If (Integer.Parse(UpcastCurrLvl.Text) - Minlevel) Mod LevelStep = 0 Then
+            ' The bonus drops when the level left (one above) was a step level: with Minlevel 1
+            ' and LevelStep 2, from 5 to 4 it goes from +2 to +1.
+            If (Integer.Parse(UpcastCurrLvl.Text) + 1 - Minlevel) Mod LevelStep = 0 Then
                 UpcastDmgPlus.Text = Math.Floor((UpcastCurrLvl.Text - Minlevel) / LevelStep) * DiceStep
             End If
         End If
@@ -300,14 +306,16 @@ Public Class Spells
             End Try
             Form1.PlayerStat(12)(SpellnameIni + "-Dice") = DiceValue
             Form1.PlayerStat(12)(SpellnameIni + "-Color") = SelectedColor.ToArgb()
-            ' The user enters "a-b-c", which is stored as "a;b;c". The check only requires at
-            ' least three parts. "--" gives ";;", which is the entry for no upcasting. The prompt
-            ' repeats until the check passes.
+            ' The user enters "a-b-c", which is stored as "a;b;c". "--" gives ";;", which is the
+            ' entry for no upcasting. Otherwise the window reads the three parts with CInt when it
+            ' opens and takes Mod by the level step c, so each must be a number and c not 0. The
+            ' prompt repeats until the check passes.
             Dim PromptMessage As String = InputBox("Enter Information on Upcasting" + vbCrLf + "Dice Increase-Minimum level-Level Increments Required. Enter -- for cantrip", "Upcasting information", UpcastInfo(0) + "-" + UpcastInfo(1) + "-" + UpcastInfo(2))
             Dim Fail As Boolean = False
             While Not Fail
                 Try
                     Dim y = PromptMessage.Split("-")(2)
+                    If PromptMessage.Split("-")(0) <> "" AndAlso PromptMessage.Split("-").Take(3).Select(Function(p) CInt(p)).ToArray()(2) = 0 Then Throw New FormatException()
                     Form1.PlayerStat(12)(SpellnameIni + "-Upcast") = PromptMessage.Replace("-", ";")
                     Fail = True
                 Catch ex As Exception
@@ -316,8 +324,8 @@ Public Class Spells
             End While
         Else
             ' On a rename, the dictionary is rebuilt rather than changed during the loop, because
-            ' changing a Dictionary while enumerating it throws. If the new name already exists as
-            ' a key, Add throws.
+            ' changing a Dictionary while enumerating it throws. Item_Save_Click refuses a new name
+            ' that another card already has.
             Dim Res As New Dictionary(Of String, String)
             For Each item In Form1.PlayerStat(12)
                 If item.Key = SpellnameIni Then
@@ -344,6 +352,7 @@ Public Class Spells
                     While Not Fail
                         Try
                             Dim y = PromptMessage.Split("-")(2)
+                            If PromptMessage.Split("-")(0) <> "" AndAlso PromptMessage.Split("-").Take(3).Select(Function(p) CInt(p)).ToArray()(2) = 0 Then Throw New FormatException()
                             Res.Add(Spellname.Text + "-Upcast", PromptMessage.Replace("-", ";"))
                             Fail = True
                         Catch ex As Exception
@@ -426,8 +435,8 @@ Public Class Spells
     End Sub
     Private Sub FontDown_Click(sender As Object, e As EventArgs) Handles FontDown.Click
         Dim fontSize = Spelllong.Font.Size
-        ' Font sizes of zero or less make the Font constructor throw.
-        Spelllong.Font = New Font(Spelllong.Font.FontFamily, fontSize - 1)
+        ' Font sizes of zero or less make the Font constructor throw, so a size of 1 or less stays.
+        If fontSize > 1 Then Spelllong.Font = New Font(Spelllong.Font.FontFamily, fontSize - 1)
     End Sub
 
 End Class
