@@ -6,6 +6,11 @@ Public Class SpellScalingEdit
     Inherits ActionText
     Public toEdit As ActionBox
     Public tmp_diceTexts As New List(Of DiceText)
+    ''' <summary>
+    ''' One font serves every row's label and text box, so building the grid and each Reset make no
+    ''' new fonts that removing the rows would leave undisposed.
+    ''' </summary>
+    Private Shared ReadOnly RowFont As New Font("Microsoft Sans Serif", 9)
 
     Public Overrides Function EditingTextGen() As ActionText
         Return Nothing
@@ -56,10 +61,10 @@ Public Class SpellScalingEdit
         End If
         For Each dicetext As DiceText In damageTexts
             Dim tmpdamage As XmlSpellDamage = CType(dicetext.TextXml, XmlSpellDamage)
-            Dim Label_tmp As New Label With {.Text = tmpdamage.Xml_diceDescription, .Name = $"Label_{tmpdamage.Xml_diceDescription}", .Font = New Font("Microsoft Sans Serif", 9), .Margin = New Padding(0), .TextAlign = ContentAlignment.MiddleLeft, .Width = L_Width, .Location = New Point(grid_x, grid_y), .Tag = dicetext}
+            Dim Label_tmp As New Label With {.Text = tmpdamage.Xml_diceDescription, .Name = $"Label_{tmpdamage.Xml_diceDescription}", .Font = RowFont, .Margin = New Padding(0), .TextAlign = ContentAlignment.MiddleLeft, .Width = L_Width, .Location = New Point(grid_x, grid_y), .Tag = dicetext}
             ' The text box Tag points to its label, and the label Tag points to its DiceText.
             ' Reset and Update_Xml rely on this chain.
-            Dim Tbox_tmp As New TextBox With {.Text = tmpdamage.Xml_scaling, .Name = $"Text_{tmpdamage.Xml_diceDescription}", .Font = New Font("Microsoft Sans Serif", 9), .Margin = New Padding(0), .Width = T_Width, .Location = New Point(grid_x + L_Width + 2, grid_y), .Tag = Label_tmp}
+            Dim Tbox_tmp As New TextBox With {.Text = tmpdamage.Xml_scaling, .Name = $"Text_{tmpdamage.Xml_diceDescription}", .Font = RowFont, .Margin = New Padding(0), .Width = T_Width, .Location = New Point(grid_x + L_Width + 2, grid_y), .Tag = Label_tmp}
             ' Rows advance by the label height, so the text box must not be taller than its label.
             grid_y += Label_tmp.Height
             Me.Controls.Add(Label_tmp)

@@ -66,11 +66,11 @@ Public Class Spell_methods
         Next
 
         ' count starts at 1 and the loop below runs 0 To diff, so the two extra counts cancel
-        ' whenever diff > 0. With slots = 6 and 4 saved items, count ends at 5, diff is 1 and two
-        ' empty slots are added, giving 6. The "slots" attribute must hold numeric text for the
-        ' subtraction.
+        ' whenever diff >= 0. With slots = 6 and 4 saved items, count ends at 5, diff is 1 and two
+        ' empty slots are added, giving 6; with 5 saved items diff is 0 and one is added. The
+        ' "slots" attribute must hold numeric text for the subtraction.
         Dim diff As Integer = SpellXml.GetAttribute("slots") - count
-        If diff > 0 Then
+        If diff >= 0 Then
             For i = 0 To diff
                 Create_Empty()
             Next
@@ -251,64 +251,64 @@ Public Class Spell_methods
             ' have LF endings, which give one entry per line on both. RemoveEmptyEntries drops
             ' empty lines.
             For Each spell As String In My.Resources.cantrips_lib.Split(Environment.NewLine.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
-                ' Each _lib line is "name:text". Matching is by prefix, so every line starting
-                ' with the picked name is taken, and two such lines with the same text before the
-                ' first colon make Add throw. Text after a second colon is dropped.
-                If spell.StartsWith(pickedname) Then
+                ' Each _lib line is "name:text", and the line taken is the one whose name is the
+                ' picked name, not one that only starts with it. Two lines with the same name make
+                ' Add throw. Text after a second colon is dropped.
+                If spell.StartsWith(pickedname & ":") Then
                     storestring.Add(spell.Split(":")(0), spell.Split(":")(1))
                 End If
             Next
         ElseIf samesource.StartsWith("1st Level") Then
             For Each spell As String In My.Resources._1stspell_lib.Split(Environment.NewLine.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
-                If spell.StartsWith(pickedname) Then
+                If spell.StartsWith(pickedname & ":") Then
                     storestring.Add(spell.Split(":")(0), spell.Split(":")(1))
                 End If
             Next
         ElseIf samesource.StartsWith("2nd Level") Then
             For Each spell As String In My.Resources._2ndspell_lib.Split(Environment.NewLine.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
-                If spell.StartsWith(pickedname) Then
+                If spell.StartsWith(pickedname & ":") Then
                     storestring.Add(spell.Split(":")(0), spell.Split(":")(1))
                 End If
             Next
         ElseIf samesource.StartsWith("3rd Level") Then
             For Each spell As String In My.Resources._3rdspell_lib.Split(Environment.NewLine.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
-                If spell.StartsWith(pickedname) Then
+                If spell.StartsWith(pickedname & ":") Then
                     storestring.Add(spell.Split(":")(0), spell.Split(":")(1))
                 End If
             Next
         ElseIf samesource.StartsWith("4th Level") Then
             For Each spell As String In My.Resources._4thspell_lib.Split(Environment.NewLine.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
-                If spell.StartsWith(pickedname) Then
+                If spell.StartsWith(pickedname & ":") Then
                     storestring.Add(spell.Split(":")(0), spell.Split(":")(1))
                 End If
             Next
         ElseIf samesource.StartsWith("5th Level") Then
             For Each spell As String In My.Resources._5thspell_lib.Split(Environment.NewLine.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
-                If spell.StartsWith(pickedname) Then
+                If spell.StartsWith(pickedname & ":") Then
                     storestring.Add(spell.Split(":")(0), spell.Split(":")(1))
                 End If
             Next
         ElseIf samesource.StartsWith("6th Level") Then
             For Each spell As String In My.Resources._6thspell_lib.Split(Environment.NewLine.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
-                If spell.StartsWith(pickedname) Then
+                If spell.StartsWith(pickedname & ":") Then
                     storestring.Add(spell.Split(":")(0), spell.Split(":")(1))
                 End If
             Next
         ElseIf samesource.StartsWith("7th Level") Then
             For Each spell As String In My.Resources._7thspell_lib.Split(Environment.NewLine.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
-                If spell.StartsWith(pickedname) Then
+                If spell.StartsWith(pickedname & ":") Then
                     storestring.Add(spell.Split(":")(0), spell.Split(":")(1))
                 End If
             Next
         ElseIf samesource.StartsWith("8th Level") Then
             For Each spell As String In My.Resources._8thspell_lib.Split(Environment.NewLine.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
-                If spell.StartsWith(pickedname) Then
+                If spell.StartsWith(pickedname & ":") Then
                     storestring.Add(spell.Split(":")(0), spell.Split(":")(1))
                 End If
             Next
         ElseIf samesource.StartsWith("9th Level") Then
             For Each spell As String In My.Resources._9thspell_lib.Split(Environment.NewLine.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
-                If spell.StartsWith(pickedname) Then
+                If spell.StartsWith(pickedname & ":") Then
                     storestring.Add(spell.Split(":")(0), spell.Split(":")(1))
                 End If
             Next
@@ -438,7 +438,7 @@ Public Class Spell_methods
     ''' call adds the items and the handler again, so it must run once per menu. The names shown
     ''' here come from the plain lists (cantrips, _1stspella and so on), while InsertPickedSpell
     ''' looks them up in the _lib resources. So each name here must start a line of the matching
-    ''' _lib.
+    ''' _lib, followed by its colon.
     ''' </summary>
     Public Shared Sub SpellLibraryLoad()
         For Each i As String In My.Resources.cantrips.Split(Environment.NewLine.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
