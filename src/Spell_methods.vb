@@ -170,7 +170,8 @@ Public Class Spell_methods
         ' The attribute and the new XML item change together.
         SpellXml.SetAttribute("slots", CDbl(SpellXml.GetAttribute("slots")) + 1)
         Create_Empty()
-        Form1.SpellPage_FlowControls.VerticalScroll.Value = Form1.CombatSpellPage.VerticalScroll.Maximum
+        ' The flow's own range, so the new slot at the bottom comes into view.
+        Form1.SpellPage_FlowControls.VerticalScroll.Value = Form1.SpellPage_FlowControls.VerticalScroll.Maximum
     End Sub
     Public Shared Sub SpellSlotSub(sender As Object, e As EventArgs)
         Dim source As Control = Form1.SpellMenuStrip.SourceControl
