@@ -66,11 +66,11 @@ Public Class Spell_methods
         Next
 
         ' count starts at 1 and the loop below runs 0 To diff, so the two extra counts cancel
-        ' whenever diff > 0. With slots = 6 and 4 saved items, count ends at 5, diff is 1 and two
-        ' empty slots are added, giving 6. The "slots" attribute must hold numeric text for the
-        ' subtraction.
+        ' whenever diff >= 0. With slots = 6 and 4 saved items, count ends at 5, diff is 1 and two
+        ' empty slots are added, giving 6; with 5 saved items diff is 0 and one is added. The
+        ' "slots" attribute must hold numeric text for the subtraction.
         Dim diff As Integer = SpellXml.GetAttribute("slots") - count
-        If diff > 0 Then
+        If diff >= 0 Then
             For i = 0 To diff
                 Create_Empty()
             Next
@@ -148,9 +148,10 @@ Public Class Spell_methods
         Next
         ' The row index is Top divided by the box's own Height, rounded down, and boxes in the
         ' same row are then ordered by Left. With Height 100, a box dropped at Top 230 lands in
-        ' row 2, ahead of any row-2 box with a larger Left. The / operator gives a Double here, so
-        ' Floor does the rounding.
-        tmplist = tmplist.OrderBy(Function(c) Math.Abs(Math.Floor(c.Top / c.Height))).ThenBy(Function(c) c.Left).ToList()
+        ' row 2, ahead of any row-2 box with a larger Left, and one dropped above the top (Top -30)
+        ' in row -1, before the first row. The / operator gives a Double here, so Floor does the
+        ' rounding.
+        tmplist = tmplist.OrderBy(Function(c) Math.Floor(c.Top / c.Height)).ThenBy(Function(c) c.Left).ToList()
         ' The flow panel lays out its children in collection order, so clearing and re-adding them
         ' in sorted order is what makes the drop stick. Layout is still suspended, so the panel
         ' places them once, at ResumeLayout below.
@@ -169,7 +170,8 @@ Public Class Spell_methods
         ' The attribute and the new XML item change together.
         SpellXml.SetAttribute("slots", CDbl(SpellXml.GetAttribute("slots")) + 1)
         Create_Empty()
-        Form1.SpellPage_FlowControls.VerticalScroll.Value = Form1.CombatSpellPage.VerticalScroll.Maximum
+        ' The flow's own range, so the new slot at the bottom comes into view.
+        Form1.SpellPage_FlowControls.VerticalScroll.Value = Form1.SpellPage_FlowControls.VerticalScroll.Maximum
     End Sub
     Public Shared Sub SpellSlotSub(sender As Object, e As EventArgs)
         Dim source As Control = Form1.SpellMenuStrip.SourceControl
@@ -250,64 +252,64 @@ Public Class Spell_methods
             ' have LF endings, which give one entry per line on both. RemoveEmptyEntries drops
             ' empty lines.
             For Each spell As String In My.Resources.cantrips_lib.Split(Environment.NewLine.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
-                ' Each _lib line is "name:text". Matching is by prefix, so every line starting
-                ' with the picked name is taken, and two such lines with the same text before the
-                ' first colon make Add throw. Text after a second colon is dropped.
-                If spell.StartsWith(pickedname) Then
+                ' Each _lib line is "name:text", and the line taken is the one whose name is the
+                ' picked name, not one that only starts with it. Two lines with the same name make
+                ' Add throw. Text after a second colon is dropped.
+                If spell.StartsWith(pickedname & ":") Then
                     storestring.Add(spell.Split(":")(0), spell.Split(":")(1))
                 End If
             Next
         ElseIf samesource.StartsWith("1st Level") Then
             For Each spell As String In My.Resources._1stspell_lib.Split(Environment.NewLine.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
-                If spell.StartsWith(pickedname) Then
+                If spell.StartsWith(pickedname & ":") Then
                     storestring.Add(spell.Split(":")(0), spell.Split(":")(1))
                 End If
             Next
         ElseIf samesource.StartsWith("2nd Level") Then
             For Each spell As String In My.Resources._2ndspell_lib.Split(Environment.NewLine.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
-                If spell.StartsWith(pickedname) Then
+                If spell.StartsWith(pickedname & ":") Then
                     storestring.Add(spell.Split(":")(0), spell.Split(":")(1))
                 End If
             Next
         ElseIf samesource.StartsWith("3rd Level") Then
             For Each spell As String In My.Resources._3rdspell_lib.Split(Environment.NewLine.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
-                If spell.StartsWith(pickedname) Then
+                If spell.StartsWith(pickedname & ":") Then
                     storestring.Add(spell.Split(":")(0), spell.Split(":")(1))
                 End If
             Next
         ElseIf samesource.StartsWith("4th Level") Then
             For Each spell As String In My.Resources._4thspell_lib.Split(Environment.NewLine.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
-                If spell.StartsWith(pickedname) Then
+                If spell.StartsWith(pickedname & ":") Then
                     storestring.Add(spell.Split(":")(0), spell.Split(":")(1))
                 End If
             Next
         ElseIf samesource.StartsWith("5th Level") Then
             For Each spell As String In My.Resources._5thspell_lib.Split(Environment.NewLine.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
-                If spell.StartsWith(pickedname) Then
+                If spell.StartsWith(pickedname & ":") Then
                     storestring.Add(spell.Split(":")(0), spell.Split(":")(1))
                 End If
             Next
         ElseIf samesource.StartsWith("6th Level") Then
             For Each spell As String In My.Resources._6thspell_lib.Split(Environment.NewLine.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
-                If spell.StartsWith(pickedname) Then
+                If spell.StartsWith(pickedname & ":") Then
                     storestring.Add(spell.Split(":")(0), spell.Split(":")(1))
                 End If
             Next
         ElseIf samesource.StartsWith("7th Level") Then
             For Each spell As String In My.Resources._7thspell_lib.Split(Environment.NewLine.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
-                If spell.StartsWith(pickedname) Then
+                If spell.StartsWith(pickedname & ":") Then
                     storestring.Add(spell.Split(":")(0), spell.Split(":")(1))
                 End If
             Next
         ElseIf samesource.StartsWith("8th Level") Then
             For Each spell As String In My.Resources._8thspell_lib.Split(Environment.NewLine.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
-                If spell.StartsWith(pickedname) Then
+                If spell.StartsWith(pickedname & ":") Then
                     storestring.Add(spell.Split(":")(0), spell.Split(":")(1))
                 End If
             Next
         ElseIf samesource.StartsWith("9th Level") Then
             For Each spell As String In My.Resources._9thspell_lib.Split(Environment.NewLine.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
-                If spell.StartsWith(pickedname) Then
+                If spell.StartsWith(pickedname & ":") Then
                     storestring.Add(spell.Split(":")(0), spell.Split(":")(1))
                 End If
             Next
@@ -437,7 +439,7 @@ Public Class Spell_methods
     ''' call adds the items and the handler again, so it must run once per menu. The names shown
     ''' here come from the plain lists (cantrips, _1stspella and so on), while InsertPickedSpell
     ''' looks them up in the _lib resources. So each name here must start a line of the matching
-    ''' _lib.
+    ''' _lib, followed by its colon.
     ''' </summary>
     Public Shared Sub SpellLibraryLoad()
         For Each i As String In My.Resources.cantrips.Split(Environment.NewLine.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
