@@ -170,8 +170,7 @@ Public Class Spell_methods
         ' The attribute and the new XML item change together.
         SpellXml.SetAttribute("slots", CDbl(SpellXml.GetAttribute("slots")) + 1)
         Create_Empty()
-        ' The flow's own range, so the new slot at the bottom comes into view.
-        Form1.SpellPage_FlowControls.VerticalScroll.Value = Form1.SpellPage_FlowControls.VerticalScroll.Maximum
+        Form1.SpellPage_FlowControls.ScrollControlIntoView(Form1.SpellPage_FlowControls.Controls(Form1.SpellPage_FlowControls.Controls.Count - 1))
     End Sub
     Public Shared Sub SpellSlotSub(sender As Object, e As EventArgs)
         Dim source As Control = Form1.SpellMenuStrip.SourceControl
