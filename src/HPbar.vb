@@ -110,7 +110,8 @@ Public Class HPbar
     End Property
     ''' <summary>
     ''' oldMax receives the previous aid value. With isReady False the current-HP change skips the
-    ''' change handler and the log. Example: aid 5 to 8 with current 20 below the maximum gives 23.
+    ''' change handler and its log tick, so the new current is then written to the sheet through
+    ''' CurrHp; it never goes below 0. Example: aid 5 to 8 with current 20 below the maximum gives 23.
     ''' </summary>
     Private Sub MakeConsistent_Hp(value As Integer, oldMax As Integer)
         If isUndoing = False Then
@@ -118,9 +119,10 @@ Public Class HPbar
             If Val_CurrHp.Value = Val_CurrHp.Maximum Then
                 Val_CurrHp.Value += 0
             Else
-                Val_CurrHp.Value += value - (oldMax)
+                Val_CurrHp.Value = Math.Max(Val_CurrHp.Minimum, Val_CurrHp.Value + value - (oldMax))
             End If
             isReady = True
+            CurrHp = Val_CurrHp.Value
         End If
     End Sub
     Private Property TempHp As Integer
@@ -142,6 +144,8 @@ Public Class HPbar
         End Set
     End Property
     Public Sub getHpLog()
+        ' A sheet without a log gets an empty one, which UpdateHpLog then appends to.
+        If HPXml.SelectSingleNode("log") Is Nothing Then HPXml.AppendChild(HPXml.OwnerDocument.CreateElement("log"))
         If HPXml.SelectSingleNode("log") Is Nothing OrElse Not HPXml.SelectSingleNode("log").HasChildNodes Then
             Dim AidHpDisp As String
             AidHpDisp = If(AidHp < 0, $"{AidHp}", $"+{AidHp}")

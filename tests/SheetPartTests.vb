@@ -51,6 +51,43 @@ Public Class HpBarTests
                  Assert.Equal(sheet, Form1.HPbar1.HPXml.OuterXml)
              End Sub)
     End Sub
+
+    <Fact>
+    Public Sub AidMovesCurrentHpInTheSheetButNotBelowZero()
+        Dim sheet As String = Nothing
+        OnUi(Sub()
+                 sheet = Form1.HPbar1.HPXml.OuterXml
+                 ' 31 HP and 5 aid: current rises to 36.
+                 Form1.HPbar1.Val_AidHp.Value = 5
+                 Assert.Equal("36", Hp("current"))
+                 Form1.HPbar1.Val_CurrHp.Value = 3
+             End Sub)
+        Settle()
+        OnUi(Sub()
+                 Form1.HPbar1.Val_AidHp.Value = 0
+                 Assert.Equal("0", Hp("current"))
+             End Sub)
+        Settle()
+        OnUi(Sub()
+                 Form1.HPbar1.Button_Undo.PerformClick()
+                 Form1.HPbar1.Button_Undo.PerformClick()
+                 Assert.Equal(sheet, Form1.HPbar1.HPXml.OuterXml)
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SheetWithoutLogLoads()
+        OnUi(Sub()
+                 Dim hpinfo As XmlElement = Form1.HPbar1.HPXml.CloneNode(True)
+                 hpinfo.RemoveChild(hpinfo.SelectSingleNode("log"))
+                 Dim shown = Form1.HpChange_Log.Text
+                 Using loaded As New HPbar With {.HPXml = hpinfo}
+                     loaded.HPBar_Loaded()
+                     Assert.Equal("New Load: 31/38 +0 (0)", Form1.HpChange_Log.Text)
+                 End Using
+                 Form1.HpChange_Log.Text = shown
+             End Sub)
+    End Sub
 End Class
 
 Public Class GoldTabTests
