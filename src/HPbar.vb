@@ -254,13 +254,17 @@ Public Class HPbar
         HPbar_main.BackColor = Color.Transparent
         If isReady = True Then
             Dim GreenStrip As New Rectangle(0, 0, Hp_to_Px(CurrHp), HPbar_main.Height)
-            e.Graphics.DrawRectangle(New Pen(Color.LimeGreen, 2), GreenStrip)
-            e.Graphics.FillRectangle(New SolidBrush(Color.LimeGreen), GreenStrip)
+            Using StripPen As New Pen(Color.LimeGreen, 2), StripBrush As New SolidBrush(Color.LimeGreen)
+                e.Graphics.DrawRectangle(StripPen, GreenStrip)
+                e.Graphics.FillRectangle(StripBrush, GreenStrip)
+            End Using
             ' The gold strip starts where max plus aid ends and runs past the right edge, which
             ' the control clips.
             Dim YellowStrip As New Rectangle(Hp_to_Px(TotalHp - TempHp), 0, HPbar_main.Width, HPbar_main.Height)
-            e.Graphics.DrawRectangle(New Pen(Color.Gold, 2), YellowStrip)
-            e.Graphics.FillRectangle(New SolidBrush(Color.Gold), YellowStrip)
+            Using StripPen As New Pen(Color.Gold, 2), StripBrush As New SolidBrush(Color.Gold)
+                e.Graphics.DrawRectangle(StripPen, YellowStrip)
+                e.Graphics.FillRectangle(StripBrush, YellowStrip)
+            End Using
 
             ' - - - - - - - - - - - 
             Dim TextToPrint As String = CurrHp
@@ -275,6 +279,8 @@ Public Class HPbar
 
             ' Draw the text on the PictureBox using Graphics object
             e.Graphics.DrawString(TextToPrint, fontToWrite, brush, x, y)
+            fontToWrite.Dispose()
+            brush.Dispose()
 
         End If
     End Sub
@@ -401,6 +407,7 @@ Public Class HPbar
             Else
                 MessageBox.Show("Error in log. Cannot Undo.")
                 isReady = True
+                isUndoing = False
                 Exit Sub
             End If
             HpState.RemoveAt(HpState.Count - 1)
@@ -428,6 +435,8 @@ Public Class HPbar
         Val_AidHp.Value = 0
         Val_TempHp.Value = 0
         Val_CurrHp.Value = TotalHp
+        ' At full HP with no aid or temp nothing changed, so no entry is pending to take the label.
+        If isChanging = False Then isLongRest = False
         HPbar_main.Invalidate()
     End Sub
 End Class
