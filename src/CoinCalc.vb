@@ -304,6 +304,9 @@ Public Class CoinCalc
     Private Sub Val_Conv_ValueChanged(sender As Object, e As EventArgs) Handles Val_ConvPP.ValueChanged, Val_ConvGP.ValueChanged, Val_ConvCP.ValueChanged, Val_ConvSP.ValueChanged
         If ignoreConvValues Then Exit Sub
         ignoreConvValues = True
+        ' A lower coin is bought in whole master coins, so an amount typed between its steps drops
+        ' to the step below: with GP as master, 25 SP becomes 20 SP for 2 GP.
+        sender.Value -= sender.Value Mod sender.Increment
         Dim colorstr As String = Label_ConvertStatus.Tag
         Dim xmaster As NumericUpDown = CoinPage_Convert.Controls.Item($"Val_Conv{colorstr}")
         Dim xcalc As List(Of String) = Dict_ConvRank.Keys.ToList
@@ -314,7 +317,7 @@ Public Class CoinCalc
             Dim xctrl As NumericUpDown = CoinPage_Convert.Controls.Item($"Val_Conv{col}")
             Dim cctr As Integer = Dict_ConvRank.Item(xctrl.Tag)
             ' Cost of this target in master coins, since rank difference is the exponent. With
-            ' conv 10 and GP as master, 25 SP costs 25 × 10^-1 = 2.5 GP and 1 PP costs 10 GP.
+            ' conv 10 and GP as master, 20 SP costs 20 × 10^-1 = 2 GP and 1 PP costs 10 GP.
             vds += xctrl.Value * (conv ^ (cctr - masterrank))
         Next
         ' The bank stays untouched until Confirm; the master box only previews what would remain.

@@ -163,6 +163,21 @@ Public Class GoldTabTests
                  End Try
              End Sub)
     End Sub
+
+    <Fact>
+    Public Sub GoldToSilverTakesWholeGold()
+        OnUi(Sub()
+                 Dim gold = GoldTab()
+                 gold.CoinPages.SelectedIndex = 1
+                 gold.Button_SetConvGP.PerformClick()
+                 ' 25 SP would cost 2.5 GP: the box drops to 20 SP for 2 GP.
+                 gold.Val_ConvSP.Value = 25
+                 gold.Button_ConvOk.PerformClick()
+                 Assert.Equal("35 32 146 2", Coins())
+                 gold.Button_ConvUndo.PerformClick()
+                 Assert.Equal("35 12 148 2", Coins())
+             End Sub)
+    End Sub
 End Class
 
 Public Class FeatureAndNoteTests
