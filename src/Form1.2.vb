@@ -219,7 +219,7 @@ Partial Public Class Form1
         Dim X = Nothing
 
         ' This removes the last control whose name does not start with "Owl", which is the browser
-        ' added at launch. If none exists, X stays Nothing and Dispose throws.
+        ' added at launch. If none exists, X stays Nothing and there is nothing to dispose.
         For Each X1 In ChromePage.Controls
             If Not X1.Name.StartsWith("Owl") Then
                 X = X1
@@ -227,7 +227,7 @@ Partial Public Class Form1
         Next
 
         ChromePage.Controls.Remove(X)
-        X.Dispose()
+        If X IsNot Nothing Then X.Dispose()
         OwlbearLaunch.Visible = True
         OwlBearText.Visible = True
     End Sub

@@ -248,6 +248,8 @@ Public Class BrowserTests
                  Assert.Equal("https://vtt.example/room/7", vtt.GetAttribute("link"))
 
                  Form1.OwlBearKill.PerformClick()
+                 ' A second X finds no browser to remove.
+                 Form1.OwlBearKill.PerformClick()
                  Assert.Empty(Form1.ChromePage.Controls.OfType(Of CefSharp.WinForms.ChromiumWebBrowser))
                  Assert.True(Form1.OwlbearLaunch.Visible)
                  vtt.SetAttribute("link", link)
