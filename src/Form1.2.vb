@@ -83,8 +83,10 @@ Partial Public Class Form1
             Try
                 CharStat.Load(selectedFilePath)
             Catch ex As Exception
-                ' If the chosen file fails to load, nothing is built and owlbearlink keeps its
-                ' previous value.
+                ' If the chosen file fails to load, the error is shown and the dialog opens again,
+                ' where Cancel loads dnd_stat.xml.
+                MessageBox.Show($"The sheet could not be loaded: {ex.Message}")
+                NewLoad()
                 Exit Sub
             End Try
         Else
