@@ -11,6 +11,12 @@ Public Class PlayerInfo
         Public Sub New(arr_string As List(Of String))
             dict_filetoinfo = New Dictionary(Of String, Object) From {{"AC_val", base_ac}, {"AC_extra", extra_ac}, {"Currhp", now_hp}, {"Maxhp", max_hp}, {"Temphp", temp_hp}}
             Read_fromFileString(arr_string)
+            ' The dictionary holds copies of the fields, so the values read are copied back.
+            base_ac = dict_filetoinfo("AC_val")
+            extra_ac = dict_filetoinfo("AC_extra")
+            now_hp = dict_filetoinfo("Currhp")
+            max_hp = dict_filetoinfo("Maxhp")
+            temp_hp = dict_filetoinfo("Temphp")
         End Sub
     End Class
     Public Class CoinInfo
@@ -29,8 +35,9 @@ Public Class PlayerInfo
             Dim arr_filestring As String()
             For Each S As String In arr_string
                 arr_filestring = S.Split(":")
-                ' Text after a second colon is dropped, and a repeated key makes Add throw.
-                dict_miscstat.Add(arr_filestring(0), arr_filestring(1))
+                ' Text after a second colon is dropped, a line without a colon (such as a blank
+                ' line) is skipped, and a repeated key makes Add throw.
+                If arr_filestring.Length > 1 Then dict_miscstat.Add(arr_filestring(0), arr_filestring(1))
             Next
         End Sub
 
@@ -40,8 +47,8 @@ Public Class PlayerInfo
                     Return dict_miscstat.Item("Prof. Bonus")
                 Else
                     Dim inhead As Integer
-                    ' An empty or non-numeric answer makes Integer.Parse throw.
-                    inhead = Integer.Parse(InputBox("What is the character's level", "Proficiency Calculator", 1))
+                    ' An empty or non-numeric answer, as on Cancel, counts as the prompt's level 1.
+                    If Not Integer.TryParse(InputBox("What is the character's level", "Proficiency Calculator", 1), inhead) Then inhead = 1
                     Dim holder As Integer
                     ' The level is rounded up in steps of four, so level 1 gives 2, level 5 gives
                     ' 3 and level 17 gives 6. "/" is floating division, so Ceiling sees the
