@@ -426,8 +426,8 @@ Public Class HP_calculator_methods
     ''' Input is "&lt;amount&gt;&lt;from&gt;&gt;&lt;to&gt;", for example "3pp&gt;gp".
     ''' </summary>
     Public Shared Sub CurrencyConvert(xstring As String)
-        Dim xcurrency_from As String = xstring.Split(">")(0).ToLower
-        Dim xcurrency_to As String = xstring.Split(">")(1).ToLower
+        Dim xcurrency_from As String = xstring.Replace(" ", "").Split(">")(0).ToLower
+        Dim xcurrency_to As String = xstring.Replace(" ", "").Split(">")(1).ToLower
         ' Find is not recursive, so the *_val labels must be direct children of GoldPage.
         Dim xsource = Form1.GoldPage.Controls.Find($"{xcurrency_to}_val", False).FirstOrDefault
         Dim xfinal As Label = Nothing
@@ -436,26 +436,34 @@ Public Class HP_calculator_methods
         Dim xvalue_after_conversion As Integer = 0
 
         If xcurrency_from.Contains("cp") Then
-            xconvert_value = Integer.Parse(xcurrency_from.Replace("cp", ""))
+            Integer.TryParse(xcurrency_from.Replace("cp", ""), xconvert_value)
             xconvert_factor = GoldConversion("cp", xcurrency_to)
             xfinal = Form1.GoldPage.Controls.Find("cp_val", False).FirstOrDefault
         ElseIf xcurrency_from.Contains("sp") Then
-            xconvert_value = Integer.Parse(xcurrency_from.Replace("sp", ""))
+            Integer.TryParse(xcurrency_from.Replace("sp", ""), xconvert_value)
             xconvert_factor = GoldConversion("sp", xcurrency_to)
             xfinal = Form1.GoldPage.Controls.Find("sp_val", False).FirstOrDefault
         ElseIf xcurrency_from.Contains("gp") Then
-            xconvert_value = Integer.Parse(xcurrency_from.Replace("gp", ""))
+            Integer.TryParse(xcurrency_from.Replace("gp", ""), xconvert_value)
             xconvert_factor = GoldConversion("gp", xcurrency_to)
             xfinal = Form1.GoldPage.Controls.Find("gp_val", False).FirstOrDefault
         ElseIf xcurrency_from.Contains("pp") Then
-            xconvert_value = Integer.Parse(xcurrency_from.Replace("pp", ""))
+            Integer.TryParse(xcurrency_from.Replace("pp", ""), xconvert_value)
             xconvert_factor = GoldConversion("pp", xcurrency_to)
             xfinal = Form1.GoldPage.Controls.Find("pp_val", False).FirstOrDefault
         End If
+        ' A coin name that names no *_val label converts nothing; clearing money_amount keeps the
+        ' caller from reading the text as coins to add or subtract.
+        If xsource Is Nothing OrElse xfinal Is Nothing Then
+            MessageBox.Show("Incorrect Inputs!")
+            Form1.money_amount.Clear()
+            Exit Sub
+        End If
 
-        ' The amount taken from the source is worked back from the rounded result. For 3pp>gp:
-        ' factor 10, 30 gp added, 30 / 10 = 3 pp removed.
-        xvalue_after_conversion = CInt(xconvert_value * xconvert_factor)
+        ' Only whole target coins are made, and the amount taken from the source is worked back
+        ' from them. For 3pp>gp: factor 10, 30 gp added, 30 / 10 = 3 pp removed. For 150cp>gp: 1 gp
+        ' added, 100 cp removed.
+        xvalue_after_conversion = Math.Floor(xconvert_value * xconvert_factor)
         xfinal.Text -= xvalue_after_conversion / xconvert_factor
         xsource.Text += xvalue_after_conversion
         Form1.money_amount.Clear()
@@ -498,7 +506,8 @@ Public Class HP_calculator_methods
 
     Public Shared Function Currency_Overflow(xover As Integer, xcurrency As Label, xtotal As Integer, convert_factor As Integer)
         'If not enough gold, asks the user if they want to convert 
-        If xover * convert_factor > xtotal Then
+        ' The purse must cover the whole amount, that is the shortfall plus the coins held.
+        If (xover + Integer.Parse(xcurrency.Text)) * convert_factor > xtotal Then
             MessageBox.Show($"You are {xover}{xcurrency.Name.Split("_")(0)} short to complete this transaction!")
             Return False
         End If
@@ -533,6 +542,11 @@ Public Class HP_calculator_methods
         If Not (Form1.money_amount.Text = "" Or Not Form1.money_amount.Text.ToLower.Contains("p") Or Form1.split_ways.Text = "") Then
             Dim xways As Integer = 1
             Integer.TryParse(Form1.split_ways.Text, xways)
+            ' A count that is 0 or does not parse (TryParse then gives 0) would divide by zero.
+            If xways = 0 Then
+                MessageBox.Show("Cannot split between 0 members")
+                Exit Sub
+            End If
             Dim xeach As Integer() = New Integer(3) {}
             Dim xleft As Integer() = New Integer(3) {}
             Dim xsplit As String() = Form1.money_amount.Text.Replace(" ", "").ToLower.Replace("o", "p").Split("p"c)
@@ -641,6 +655,11 @@ Public Class HP_calculator_methods
         If Not (Form1.money_amount.Text = "" Or Not Form1.money_amount.Text.ToLower.Contains("p") Or Form1.split_ways.Text = "") Then
             Dim xways As Integer = 1
             Integer.TryParse(Form1.split_ways.Text, xways)
+            ' A count that is 0 or does not parse (TryParse then gives 0) would divide by zero.
+            If xways = 0 Then
+                MessageBox.Show("Cannot split between 0 members")
+                Exit Sub
+            End If
             Dim xeach As Integer() = New Integer(3) {}
             Dim xleft As Integer() = New Integer(3) {}
             ' Unlike Split_Click, "o" is not mapped to "p" here.
