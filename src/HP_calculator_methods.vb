@@ -1,8 +1,8 @@
 Public Class HP_calculator_methods
 
     ''' <summary>
-    ''' One entry per applied HP change, holding the five HP slots as they were before that change;
-    ''' Undo_Click pops the last one.
+    ''' One entry per applied HP change, holding the five HP slots as they were before that change and
+    ''' the Infobox line count before its log lines; Undo_Click pops the last one.
     ''' </summary>
     Public Shared History As List(Of Integer()) = New List(Of Integer())()
 
@@ -139,12 +139,13 @@ Public Class HP_calculator_methods
     End Function
 
     ''' <summary>
-    ''' Slot layout for all arrays here: 0 max, 1 bonus max, 2 current, 3 bonus current, 4 temp.
+    ''' Slot layout for all arrays here: 0 max, 1 bonus max, 2 current, 3 bonus current, 4 temp; x
+    ''' also holds in 5 the Infobox line count before this change's log lines.
     ''' </summary>
     Public Shared Sub Hpupdate_Click(sender As Object, e As EventArgs)
         'Reads values form text boxes and calculates the sum of the initial increase to HP and changes based on chosen checkboxes HP type to release correct Infobox message and modify HP based on user preferernces
 
-        Dim x As Integer() = New Integer(4) {}
+        Dim x As Integer() = New Integer(5) {}
         Dim newxarray As Integer() = New Integer(4) {}
         Dim newxchange As Integer() = New Integer(4) {}
         Dim newxval As Integer = 0
@@ -162,6 +163,7 @@ Public Class HP_calculator_methods
 
             Integer.TryParse(Form1.Temphp.Lines(0), x(4))
             Integer.TryParse(Form1.Hpchangeamount.Text, newxval)
+            x(5) = Form1.Infobox.Lines.Length
 
             If Form1.Temp.Checked Then
                 ' Temp HP do not stack: the new value only tops up to the amount received. Temp 3,
@@ -283,11 +285,10 @@ Public Class HP_calculator_methods
         'Undos the last change in the HP calculator
         If History.Count > 0 Then
             Hpbox_update(History(History.Count - 1))
+            ' Drops the lines the undone change logged, which followed its saved line count; after a
+            ' Clear there are none.
+            Form1.Infobox.Lines = Form1.Infobox.Lines.Take(History(History.Count - 1)(5)).ToArray()
             History.RemoveAt(History.Count - 1)
-
-            ' Drops the log line whose index equals the remaining history count, so this expects
-            ' one log line per history entry, in order.
-            Form1.Infobox.Lines = Form1.Infobox.Lines.Where(Function(line, index) index <> History.Count).ToArray()
         End If
     End Sub
 
@@ -517,10 +518,11 @@ Public Class HP_calculator_methods
             xcurrency.Tag = xover
 
             Dim currencyForm As Editor = New Editor With {
-                .Edit_Function = xcurrency
+                .Edit_Function = xcurrency,
+                .TopMost = True
             }
             currencyForm.ShowDialog()
-            currencyForm.TopMost = True
+            currencyForm.Dispose()
 
             ' Returns True only if the Editor dialog leaves Tag at -99999; declining or any other
             ' Tag value returns False.
