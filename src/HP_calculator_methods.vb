@@ -1,8 +1,8 @@
 Public Class HP_calculator_methods
 
     ''' <summary>
-    ''' One entry per applied HP change, holding the five HP slots as they were before that change;
-    ''' Undo_Click pops the last one.
+    ''' One entry per applied HP change, holding the five HP slots as they were before that change and
+    ''' the Infobox line count before its log lines; Undo_Click pops the last one.
     ''' </summary>
     Public Shared History As List(Of Integer()) = New List(Of Integer())()
 
@@ -139,12 +139,13 @@ Public Class HP_calculator_methods
     End Function
 
     ''' <summary>
-    ''' Slot layout for all arrays here: 0 max, 1 bonus max, 2 current, 3 bonus current, 4 temp.
+    ''' Slot layout for all arrays here: 0 max, 1 bonus max, 2 current, 3 bonus current, 4 temp; x
+    ''' also holds in 5 the Infobox line count before this change's log lines.
     ''' </summary>
     Public Shared Sub Hpupdate_Click(sender As Object, e As EventArgs)
         'Reads values form text boxes and calculates the sum of the initial increase to HP and changes based on chosen checkboxes HP type to release correct Infobox message and modify HP based on user preferernces
 
-        Dim x As Integer() = New Integer(4) {}
+        Dim x As Integer() = New Integer(5) {}
         Dim newxarray As Integer() = New Integer(4) {}
         Dim newxchange As Integer() = New Integer(4) {}
         Dim newxval As Integer = 0
@@ -162,6 +163,7 @@ Public Class HP_calculator_methods
 
             Integer.TryParse(Form1.Temphp.Lines(0), x(4))
             Integer.TryParse(Form1.Hpchangeamount.Text, newxval)
+            x(5) = Form1.Infobox.Lines.Length
 
             If Form1.Temp.Checked Then
                 ' Temp HP do not stack: the new value only tops up to the amount received. Temp 3,
@@ -283,11 +285,10 @@ Public Class HP_calculator_methods
         'Undos the last change in the HP calculator
         If History.Count > 0 Then
             Hpbox_update(History(History.Count - 1))
+            ' Drops the lines the undone change logged, which followed its saved line count; after a
+            ' Clear there are none.
+            Form1.Infobox.Lines = Form1.Infobox.Lines.Take(History(History.Count - 1)(5)).ToArray()
             History.RemoveAt(History.Count - 1)
-
-            ' Drops the log line whose index equals the remaining history count, so this expects
-            ' one log line per history entry, in order.
-            Form1.Infobox.Lines = Form1.Infobox.Lines.Where(Function(line, index) index <> History.Count).ToArray()
         End If
     End Sub
 
@@ -426,8 +427,8 @@ Public Class HP_calculator_methods
     ''' Input is "&lt;amount&gt;&lt;from&gt;&gt;&lt;to&gt;", for example "3pp&gt;gp".
     ''' </summary>
     Public Shared Sub CurrencyConvert(xstring As String)
-        Dim xcurrency_from As String = xstring.Split(">")(0).ToLower
-        Dim xcurrency_to As String = xstring.Split(">")(1).ToLower
+        Dim xcurrency_from As String = xstring.Replace(" ", "").Split(">")(0).ToLower
+        Dim xcurrency_to As String = xstring.Replace(" ", "").Split(">")(1).ToLower
         ' Find is not recursive, so the *_val labels must be direct children of GoldPage.
         Dim xsource = Form1.GoldPage.Controls.Find($"{xcurrency_to}_val", False).FirstOrDefault
         Dim xfinal As Label = Nothing
@@ -436,26 +437,34 @@ Public Class HP_calculator_methods
         Dim xvalue_after_conversion As Integer = 0
 
         If xcurrency_from.Contains("cp") Then
-            xconvert_value = Integer.Parse(xcurrency_from.Replace("cp", ""))
+            Integer.TryParse(xcurrency_from.Replace("cp", ""), xconvert_value)
             xconvert_factor = GoldConversion("cp", xcurrency_to)
             xfinal = Form1.GoldPage.Controls.Find("cp_val", False).FirstOrDefault
         ElseIf xcurrency_from.Contains("sp") Then
-            xconvert_value = Integer.Parse(xcurrency_from.Replace("sp", ""))
+            Integer.TryParse(xcurrency_from.Replace("sp", ""), xconvert_value)
             xconvert_factor = GoldConversion("sp", xcurrency_to)
             xfinal = Form1.GoldPage.Controls.Find("sp_val", False).FirstOrDefault
         ElseIf xcurrency_from.Contains("gp") Then
-            xconvert_value = Integer.Parse(xcurrency_from.Replace("gp", ""))
+            Integer.TryParse(xcurrency_from.Replace("gp", ""), xconvert_value)
             xconvert_factor = GoldConversion("gp", xcurrency_to)
             xfinal = Form1.GoldPage.Controls.Find("gp_val", False).FirstOrDefault
         ElseIf xcurrency_from.Contains("pp") Then
-            xconvert_value = Integer.Parse(xcurrency_from.Replace("pp", ""))
+            Integer.TryParse(xcurrency_from.Replace("pp", ""), xconvert_value)
             xconvert_factor = GoldConversion("pp", xcurrency_to)
             xfinal = Form1.GoldPage.Controls.Find("pp_val", False).FirstOrDefault
         End If
+        ' A coin name that names no *_val label converts nothing; clearing money_amount keeps the
+        ' caller from reading the text as coins to add or subtract.
+        If xsource Is Nothing OrElse xfinal Is Nothing Then
+            MessageBox.Show("Incorrect Inputs!")
+            Form1.money_amount.Clear()
+            Exit Sub
+        End If
 
-        ' The amount taken from the source is worked back from the rounded result. For 3pp>gp:
-        ' factor 10, 30 gp added, 30 / 10 = 3 pp removed.
-        xvalue_after_conversion = CInt(xconvert_value * xconvert_factor)
+        ' Only whole target coins are made, and the amount taken from the source is worked back
+        ' from them. For 3pp>gp: factor 10, 30 gp added, 30 / 10 = 3 pp removed. For 150cp>gp: 1 gp
+        ' added, 100 cp removed.
+        xvalue_after_conversion = Math.Floor(xconvert_value * xconvert_factor)
         xfinal.Text -= xvalue_after_conversion / xconvert_factor
         xsource.Text += xvalue_after_conversion
         Form1.money_amount.Clear()
@@ -498,7 +507,8 @@ Public Class HP_calculator_methods
 
     Public Shared Function Currency_Overflow(xover As Integer, xcurrency As Label, xtotal As Integer, convert_factor As Integer)
         'If not enough gold, asks the user if they want to convert 
-        If xover * convert_factor > xtotal Then
+        ' The purse must cover the whole amount, that is the shortfall plus the coins held.
+        If (xover + Integer.Parse(xcurrency.Text)) * convert_factor > xtotal Then
             MessageBox.Show($"You are {xover}{xcurrency.Name.Split("_")(0)} short to complete this transaction!")
             Return False
         End If
@@ -508,10 +518,11 @@ Public Class HP_calculator_methods
             xcurrency.Tag = xover
 
             Dim currencyForm As Editor = New Editor With {
-                .Edit_Function = xcurrency
+                .Edit_Function = xcurrency,
+                .TopMost = True
             }
             currencyForm.ShowDialog()
-            currencyForm.TopMost = True
+            currencyForm.Dispose()
 
             ' Returns True only if the Editor dialog leaves Tag at -99999; declining or any other
             ' Tag value returns False.
@@ -533,6 +544,11 @@ Public Class HP_calculator_methods
         If Not (Form1.money_amount.Text = "" Or Not Form1.money_amount.Text.ToLower.Contains("p") Or Form1.split_ways.Text = "") Then
             Dim xways As Integer = 1
             Integer.TryParse(Form1.split_ways.Text, xways)
+            ' A count that is 0 or does not parse (TryParse then gives 0) would divide by zero.
+            If xways = 0 Then
+                MessageBox.Show("Cannot split between 0 members")
+                Exit Sub
+            End If
             Dim xeach As Integer() = New Integer(3) {}
             Dim xleft As Integer() = New Integer(3) {}
             Dim xsplit As String() = Form1.money_amount.Text.Replace(" ", "").ToLower.Replace("o", "p").Split("p"c)
@@ -641,6 +657,11 @@ Public Class HP_calculator_methods
         If Not (Form1.money_amount.Text = "" Or Not Form1.money_amount.Text.ToLower.Contains("p") Or Form1.split_ways.Text = "") Then
             Dim xways As Integer = 1
             Integer.TryParse(Form1.split_ways.Text, xways)
+            ' A count that is 0 or does not parse (TryParse then gives 0) would divide by zero.
+            If xways = 0 Then
+                MessageBox.Show("Cannot split between 0 members")
+                Exit Sub
+            End If
             Dim xeach As Integer() = New Integer(3) {}
             Dim xleft As Integer() = New Integer(3) {}
             ' Unlike Split_Click, "o" is not mapped to "p" here.

@@ -110,7 +110,8 @@ Public Class HPbar
     End Property
     ''' <summary>
     ''' oldMax receives the previous aid value. With isReady False the current-HP change skips the
-    ''' change handler and the log. Example: aid 5 to 8 with current 20 below the maximum gives 23.
+    ''' change handler and its log tick, so the new current is then written to the sheet through
+    ''' CurrHp; it never goes below 0. Example: aid 5 to 8 with current 20 below the maximum gives 23.
     ''' </summary>
     Private Sub MakeConsistent_Hp(value As Integer, oldMax As Integer)
         If isUndoing = False Then
@@ -118,9 +119,10 @@ Public Class HPbar
             If Val_CurrHp.Value = Val_CurrHp.Maximum Then
                 Val_CurrHp.Value += 0
             Else
-                Val_CurrHp.Value += value - (oldMax)
+                Val_CurrHp.Value = Math.Max(Val_CurrHp.Minimum, Val_CurrHp.Value + value - (oldMax))
             End If
             isReady = True
+            CurrHp = Val_CurrHp.Value
         End If
     End Sub
     Private Property TempHp As Integer
@@ -142,6 +144,8 @@ Public Class HPbar
         End Set
     End Property
     Public Sub getHpLog()
+        ' A sheet without a log gets an empty one, which UpdateHpLog then appends to.
+        If HPXml.SelectSingleNode("log") Is Nothing Then HPXml.AppendChild(HPXml.OwnerDocument.CreateElement("log"))
         If HPXml.SelectSingleNode("log") Is Nothing OrElse Not HPXml.SelectSingleNode("log").HasChildNodes Then
             Dim AidHpDisp As String
             AidHpDisp = If(AidHp < 0, $"{AidHp}", $"+{AidHp}")
@@ -250,13 +254,17 @@ Public Class HPbar
         HPbar_main.BackColor = Color.Transparent
         If isReady = True Then
             Dim GreenStrip As New Rectangle(0, 0, Hp_to_Px(CurrHp), HPbar_main.Height)
-            e.Graphics.DrawRectangle(New Pen(Color.LimeGreen, 2), GreenStrip)
-            e.Graphics.FillRectangle(New SolidBrush(Color.LimeGreen), GreenStrip)
+            Using StripPen As New Pen(Color.LimeGreen, 2), StripBrush As New SolidBrush(Color.LimeGreen)
+                e.Graphics.DrawRectangle(StripPen, GreenStrip)
+                e.Graphics.FillRectangle(StripBrush, GreenStrip)
+            End Using
             ' The gold strip starts where max plus aid ends and runs past the right edge, which
             ' the control clips.
             Dim YellowStrip As New Rectangle(Hp_to_Px(TotalHp - TempHp), 0, HPbar_main.Width, HPbar_main.Height)
-            e.Graphics.DrawRectangle(New Pen(Color.Gold, 2), YellowStrip)
-            e.Graphics.FillRectangle(New SolidBrush(Color.Gold), YellowStrip)
+            Using StripPen As New Pen(Color.Gold, 2), StripBrush As New SolidBrush(Color.Gold)
+                e.Graphics.DrawRectangle(StripPen, YellowStrip)
+                e.Graphics.FillRectangle(StripBrush, YellowStrip)
+            End Using
 
             ' - - - - - - - - - - - 
             Dim TextToPrint As String = CurrHp
@@ -271,6 +279,8 @@ Public Class HPbar
 
             ' Draw the text on the PictureBox using Graphics object
             e.Graphics.DrawString(TextToPrint, fontToWrite, brush, x, y)
+            fontToWrite.Dispose()
+            brush.Dispose()
 
         End If
     End Sub
@@ -397,6 +407,7 @@ Public Class HPbar
             Else
                 MessageBox.Show("Error in log. Cannot Undo.")
                 isReady = True
+                isUndoing = False
                 Exit Sub
             End If
             HpState.RemoveAt(HpState.Count - 1)
@@ -424,6 +435,8 @@ Public Class HPbar
         Val_AidHp.Value = 0
         Val_TempHp.Value = 0
         Val_CurrHp.Value = TotalHp
+        ' At full HP with no aid or temp nothing changed, so no entry is pending to take the label.
+        If isChanging = False Then isLongRest = False
         HPbar_main.Invalidate()
     End Sub
 End Class

@@ -51,6 +51,43 @@ Public Class HpBarTests
                  Assert.Equal(sheet, Form1.HPbar1.HPXml.OuterXml)
              End Sub)
     End Sub
+
+    <Fact>
+    Public Sub AidMovesCurrentHpInTheSheetButNotBelowZero()
+        Dim sheet As String = Nothing
+        OnUi(Sub()
+                 sheet = Form1.HPbar1.HPXml.OuterXml
+                 ' 31 HP and 5 aid: current rises to 36.
+                 Form1.HPbar1.Val_AidHp.Value = 5
+                 Assert.Equal("36", Hp("current"))
+                 Form1.HPbar1.Val_CurrHp.Value = 3
+             End Sub)
+        Settle()
+        OnUi(Sub()
+                 Form1.HPbar1.Val_AidHp.Value = 0
+                 Assert.Equal("0", Hp("current"))
+             End Sub)
+        Settle()
+        OnUi(Sub()
+                 Form1.HPbar1.Button_Undo.PerformClick()
+                 Form1.HPbar1.Button_Undo.PerformClick()
+                 Assert.Equal(sheet, Form1.HPbar1.HPXml.OuterXml)
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SheetWithoutLogLoads()
+        OnUi(Sub()
+                 Dim hpinfo As XmlElement = Form1.HPbar1.HPXml.CloneNode(True)
+                 hpinfo.RemoveChild(hpinfo.SelectSingleNode("log"))
+                 Dim shown = Form1.HpChange_Log.Text
+                 Using loaded As New HPbar With {.HPXml = hpinfo}
+                     loaded.HPBar_Loaded()
+                     Assert.Equal("New Load: 31/38 +0 (0)", Form1.HpChange_Log.Text)
+                 End Using
+                 Form1.HpChange_Log.Text = shown
+             End Sub)
+    End Sub
 End Class
 
 Public Class GoldTabTests
@@ -126,6 +163,21 @@ Public Class GoldTabTests
                  End Try
              End Sub)
     End Sub
+
+    <Fact>
+    Public Sub GoldToSilverTakesWholeGold()
+        OnUi(Sub()
+                 Dim gold = GoldTab()
+                 gold.CoinPages.SelectedIndex = 1
+                 gold.Button_SetConvGP.PerformClick()
+                 ' 25 SP would cost 2.5 GP: the box drops to 20 SP for 2 GP.
+                 gold.Val_ConvSP.Value = 25
+                 gold.Button_ConvOk.PerformClick()
+                 Assert.Equal("35 32 146 2", Coins())
+                 gold.Button_ConvUndo.PerformClick()
+                 Assert.Equal("35 12 148 2", Coins())
+             End Sub)
+    End Sub
 End Class
 
 Public Class FeatureAndNoteTests
@@ -195,6 +247,8 @@ Public Class BrowserTests
                  Assert.False(Form1.OwlbearLaunch.Visible)
                  Assert.Equal("https://vtt.example/room/7", vtt.GetAttribute("link"))
 
+                 Form1.OwlBearKill.PerformClick()
+                 ' A second X finds no browser to remove.
                  Form1.OwlBearKill.PerformClick()
                  Assert.Empty(Form1.ChromePage.Controls.OfType(Of CefSharp.WinForms.ChromiumWebBrowser))
                  Assert.True(Form1.OwlbearLaunch.Visible)
