@@ -27,7 +27,7 @@ Public Class AttributeDisplay
                 Me.SkillXml.SetAttribute("roll", "none")
             End If
             If Me.SkillXml.Attributes("prof") Is Nothing Then
-                Me.SkillXml.SetAttribute("prof", "none")
+                Me.SkillXml.SetAttribute("prof", "no")
             End If
 
         End Sub
@@ -42,8 +42,8 @@ Public Class AttributeDisplay
         End Sub
 
         Public Sub Update_Values(mod_val As Integer)
-            ' A prof value missing from Dict_ProfMult, including the default "none", uses
-            ' multiplier 1.
+            ' A prof value missing from Dict_ProfMult uses multiplier 1. A skill with no prof
+            ' attribute got "no" from the constructor.
             Dim prof_val As String = Me.SkillXml.Attributes("prof").Value
             Dim prof_mult As Integer
             If Dict_ProfMult.ContainsKey(prof_val) Then

@@ -295,7 +295,7 @@ Partial Public Class AttributeEditor
             SkillXml = xinfo
             ' Missing attributes are written into the XML itself, not just defaulted in memory.
             If SkillXml.Attributes("roll") Is Nothing Then SkillXml.SetAttribute("roll", "none")
-            If SkillXml.Attributes("prof") Is Nothing Then SkillXml.SetAttribute("prof", "none")
+            If SkillXml.Attributes("prof") Is Nothing Then SkillXml.SetAttribute("prof", "no")
         End Sub
 
         Public ReadOnly Property Objs As List(Of Control)

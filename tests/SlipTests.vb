@@ -133,6 +133,39 @@ Public Class SlipTests
     End Sub
 
     <Fact>
+    Public Sub SkillWithoutProfIsNotProficient()
+        OnUi(Sub()
+                 Dim cha = Form1.AttributesPage.Controls.OfType(Of AttributeDisplay).First(Function(d) d.StatXml.Name = "cha")
+                 Dim skill = DirectCast(cha.StatXml.SelectNodes("skill").Cast(Of Xml.XmlElement).First(Function(s) s.InnerText = "Performance"), Xml.XmlElement)
+                 Dim edited = -1D
+                 Dim clicked = ""
+                 Try
+                     ' A sheet's skill with no prof attribute: CHA 10, so the skill shows 0.
+                     skill.RemoveAttribute("prof")
+                     Handlers.Enqueue(Sub(dialog)
+                                          edited = Descendants(Of NumericUpDown)(dialog).First(Function(n) n.Name = "Val_mod_Performance").Value
+                                          Dim prof = Descendants(Of Button)(dialog).First(Function(b) b.Name = "Button_prof_Performance")
+                                          Try
+                                              Click(prof)
+                                              clicked = skill.GetAttribute("prof")
+                                              Click(prof)
+                                              Click(prof)
+                                          Catch ex As Exception
+                                              clicked = ex.InnerException.Message
+                                          End Try
+                                          dialog.Close()
+                                      End Sub)
+                     cha.ViewAllEditToolStripMenuItem.PerformClick()
+                     Assert.Equal(0D, edited)
+                     Assert.Equal("yes", clicked)
+                     Assert.Equal("0", Descendants(Of Label)(cha).First(Function(l) l.Name = "Button_mod_Performance").Text)
+                 Finally
+                     skill.SetAttribute("prof", "no")
+                 End Try
+             End Sub)
+    End Sub
+
+    <Fact>
     Public Sub StatDraggedDownWithDriftKeepsItsColumn()
         OnUi(Sub()
                  Dim names = Function() Form1.Flow_CharStat.Controls.OfType(Of StatBox).Select(Function(b) b.StatName).ToList
