@@ -99,7 +99,8 @@ Partial Public Class AttributeEditor
     End Sub
 
     Private Sub Button_Reset_Click(sender As Object, e As EventArgs) Handles Button_Reset.Click
-        Dim x_old = StatXml.SelectNodes("skill")
+        ' Copied to a list first: removing a node of the lazy SelectNodes list ends its loop.
+        Dim x_old = StatXml.SelectNodes("skill").Cast(Of Xml.XmlNode).ToList()
         For Each x As Xml.XmlNode In x_old
             StatXml.RemoveChild(x)
         Next
