@@ -237,9 +237,16 @@ Public Class AttributeDisplay
     End Sub
 
     Private Sub ViewAllEditToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ViewAllEditToolStripMenuItem.Click
-        Dim sd = New AttributeEditor(Me.StatXml)
-        sd.ShowDialog()
-        ' Old skill rows are removed so Populate_Skills can lay them out again from the top.
+        Using sd = New AttributeEditor(Me.StatXml)
+            sd.ShowDialog()
+        End Using
+        ' Old skill rows are disposed and removed so Populate_Skills can lay them out again from
+        ' the top.
+        For Each tmpskillstruct In Me.list_modlabels
+            tmpskillstruct.Mod_Label.Dispose()
+            tmpskillstruct.Name_Label.Dispose()
+        Next
+        Me.list_modlabels.Clear()
         Me.Panel1.Controls.Clear()
         Me.Populate_Skills()
         Me.Populate_Values()
