@@ -110,6 +110,11 @@ Partial Public Class AttributeEditor
             ' restored; score, bonuses and colcode keep their edited values.
             StatXml.AppendChild(x.Clone())
         Next
+        For Each skill In list_skills
+            skill.Objs.ForEach(Sub(c) c.Dispose())
+            skill.Label_Name.Font.Dispose()
+            skill.Val_ModValue.Font.Dispose()
+        Next
         Panel_skills.Controls.Clear()
         list_skills.Clear()
         Initialise_Skills()
@@ -141,6 +146,11 @@ Partial Public Class AttributeEditor
         Button_Save.Enabled = False
         Button_Reset.Enabled = False
 
+        For Each skill In list_skills
+            skill.Objs.ForEach(Sub(c) c.Dispose())
+            skill.Label_Name.Font.Dispose()
+            skill.Val_ModValue.Font.Dispose()
+        Next
         Panel_skills.Controls.Clear()
         Dim tb As New RichTextBox With {.Font = New Font("Microsoft Sans Serif", 13.5), .Dock = DockStyle.Fill}
         Panel_skills.Controls.Add(tb)
@@ -192,6 +202,7 @@ Partial Public Class AttributeEditor
 
         Panel_skills.Controls.Clear()
         tb.Dispose()
+        tb.Font.Dispose()
 
         Initialise_Skills()
         Populate_Values()
