@@ -26,7 +26,7 @@ Public Class Attribute_methods
                     ' 2.
                     Xmod = Math.Floor((Xscore - 10) / 2)
                 Else '# mod needs to specified
-                    Integer.TryParse(prop.Split("=")(1).Replace("}", "").Replace("A", "").Replace("D", ""), Xmod)
+                    Integer.TryParse(prop.Split("=")(1).Split("}")(0).Replace("A", "").Replace("D", "").Replace("@", "").Replace("$", ""), Xmod)
                 End If
                 ' Extra is the text after the closing brace, parsed with its sign: "{Mod=x}+2"
                 ' splits into "{Mod=x" and "+2", giving 2. A sign inside the braces alone leaves
@@ -385,7 +385,7 @@ Public Class Attribute_methods
             If Xscorename.BackColor = Color.Cyan Then Xadvantage = "@" Else If Xscorename.BackColor = Color.FromArgb(255, 255, 51, 56) Then Xadvantage = "$"
             ' Produces entries such as "{Score=14}", "{Mod=x@}+2" and "{Color=-16744448}". Mod is
             ' always written as "x", so a reload recalculates it from Score.
-            Dim Xparentdict As New List(Of String) From {"{Score=" & Xscore & "}", "{Mod=x" & Xadvantage & "}+" & Xextra, "{Color=" & Xcolor & "}"}
+            Dim Xparentdict As New List(Of String) From {"{Score=" & Xscore & "}", "{Mod=x" & Xadvantage & "}" & If(Xextra < 0, "", "+") & Xextra, "{Color=" & Xcolor & "}"}
 
             '# Skill Parent Writing Section
             For Each cntrl In xpanel.Controls
@@ -402,7 +402,7 @@ Public Class Attribute_methods
                     Dim Xproficiency = ""
                     If Skills(Xskill).Proficient_Status Then Xproficiency = "*" Else If Skills(Xskill).Expert_Status Then Xproficiency = "**"
                     ' E.g. "{Stealth=*@}+1", the same form SkillReader parses.
-                    Dim XsubDictItem = "{" & String.Format("{0}={1}{2}", Xskill.Replace(XattributeKey, ""), Xproficiency, Xadvantage) & "}+" & Skills(Xskill).Extra
+                    Dim XsubDictItem = "{" & String.Format("{0}={1}{2}", Xskill.Replace(XattributeKey, ""), Xproficiency, Xadvantage) & "}" & If(Skills(Xskill).Extra < 0, "", "+") & Skills(Xskill).Extra
 
                     Xparentdict.Add(XsubDictItem)
                 End If
