@@ -320,8 +320,12 @@ Public Class Attribute_methods
         Next
 
         For c = 0 To unclearedPanels.Count - 1
+            For Each xcntrl As Control In unclearedPanels(c).Controls.Cast(Of Control).ToList()
+                xcntrl.Dispose()
+            Next
             unclearedPanels(c).controls.clear()
             Form1.AttributesPage.Controls.Remove(unclearedPanels(c))
+            unclearedPanels(c).Dispose()
         Next
 
     End Sub
@@ -338,6 +342,9 @@ Public Class Attribute_methods
             ' "_".
             Dim XattributeKey = Xpanel.Name.Split("_")(1) '# We can call the key directly because we are actively naming the panels, so we know their formats
             'Here we clear the panel and populate the panel with the new skill values
+            For Each xcntrl As Control In Xpanel.Controls.Cast(Of Control).ToList()
+                xcntrl.Dispose()
+            Next
             Xpanel.Controls.Clear()
             SkillsPopulate(xdict:=Attributes(XattributeKey), xpanel:=Xpanel, PanelWidth:=Xpanel.Width, SkillLabelWidth:=70, SkillValueWidth:=26, SkillLabeHeight:=13)
             AttributePanelPopulate(xdict:=Attributes(XattributeKey), xpanel:=Xpanel)
