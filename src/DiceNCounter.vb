@@ -23,7 +23,7 @@ Public Class DiceNCounter : Inherits GroupBox
         End Get
         Set(value As Color)
             Me._dicecol = value
-            Me.Invalidate()
+            Me.Invalidate(True)
         End Set
     End Property
 
