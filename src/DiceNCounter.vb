@@ -120,7 +120,9 @@ Public Class DiceNCounter : Inherits GroupBox
             pts20(i) = New PointF(x, y)
         Next
         'lightblue
-        g1.FillPolygon(Me.dicebrush, pts20)
+        Using xbrush = Me.dicebrush
+            g1.FillPolygon(xbrush, pts20)
+        End Using
         'black
         g1.DrawPolygon(Me.dicepen, pts20)
         'Draw the triangle inside the hexagon
@@ -172,7 +174,7 @@ Public Class DiceNCounter : Inherits GroupBox
         ' by an amount that grows with the panel size.
         Dim text20 = New PointF((ctr20 - sz20.Width / 2) * 1.02, (ctr20 - sz20.Height / 2) * 1.15)
 
-        g1.DrawString("20", font20, New SolidBrush(Color.Black), text20)
+        g1.DrawString("20", font20, Brushes.Black, text20)
     End Sub
     Public Sub Draw_d12(e As PaintEventArgs)
         Dim g1 = e.Graphics
@@ -191,7 +193,9 @@ Public Class DiceNCounter : Inherits GroupBox
             pts12(i) = New PointF(x, y)
         Next
         'lightblue
-        g1.FillPolygon(Me.dicebrush, pts12)
+        Using xbrush = Me.dicebrush
+            g1.FillPolygon(xbrush, pts12)
+        End Using
         'black
         g1.DrawPolygon(Me.dicepen, pts12)
 
@@ -226,7 +230,7 @@ Public Class DiceNCounter : Inherits GroupBox
         Dim font12 = New Font("Arial", Int32.Parse(Math.Floor(20 * Me.PanelSize)), FontStyle.Bold)
         Dim sz12 = e.Graphics.MeasureString("12", font12)
         Dim text12 = New PointF((ctr12 - sz12.Width / 2) * 1.02, (ctr12 - sz12.Height / 2) * 1.15)
-        g1.DrawString("12", font12, New SolidBrush(Color.Black), text12)
+        g1.DrawString("12", font12, Brushes.Black, text12)
     End Sub
     Public Sub Draw_d10(e As PaintEventArgs)
         Dim g10 = e.Graphics
@@ -245,7 +249,9 @@ Public Class DiceNCounter : Inherits GroupBox
             pts10(i) = New PointF(x, y)
         Next
         'lightblue
-        g10.FillPolygon(Me.dicebrush, pts10)
+        Using xbrush = Me.dicebrush
+            g10.FillPolygon(xbrush, pts10)
+        End Using
         'black
         g10.DrawPolygon(Me.dicepen, pts10)
 
@@ -284,7 +290,7 @@ Public Class DiceNCounter : Inherits GroupBox
         Dim sz10 = e.Graphics.MeasureString("10", font10)
         ' Subtracting four-fifths of the label height instead of half raises "10" above centre.
         Dim text10 = New PointF((ctr10 - sz10.Width / 2) * 1.02, (ctr10 - 4 * sz10.Height / 5) * 1.15)
-        g10.DrawString("10", font10, New SolidBrush(Color.Black), text10)
+        g10.DrawString("10", font10, Brushes.Black, text10)
     End Sub
     Public Sub Draw_d8(e As PaintEventArgs)
         Dim g8 = e.Graphics
@@ -303,7 +309,9 @@ Public Class DiceNCounter : Inherits GroupBox
             Dim y As Single = ctr8 + (r8 * -1) * Math.Cos(theta)
             pts8(i) = New PointF(x, y)
         Next
-        g8.FillPolygon(Me.dicebrush, pts8)
+        Using xbrush = Me.dicebrush
+            g8.FillPolygon(xbrush, pts8)
+        End Using
 
         'black
         g8.DrawPolygon(Me.dicepen, pts8)
@@ -323,7 +331,7 @@ Public Class DiceNCounter : Inherits GroupBox
         Dim font8 = New Font("Arial", Int32.Parse(Math.Floor(20 * Me.PanelSize)), FontStyle.Bold)
         Dim sz8 = e.Graphics.MeasureString("8", font8)
         Dim text8 = New PointF((ctr8 - sz8.Width / 2) * 1.02, (ctr8 - (4 * sz8.Height / 7)) * 1.15)
-        g8.DrawString("8", font8, New SolidBrush(Color.Black), text8)
+        g8.DrawString("8", font8, Brushes.Black, text8)
     End Sub
     Public Sub Draw_d6(e As PaintEventArgs)
         Dim g6 = e.Graphics
@@ -343,14 +351,16 @@ Public Class DiceNCounter : Inherits GroupBox
             pts6(i) = New PointF(x, y)
         Next
         'lightblue
-        g6.FillPolygon(Me.dicebrush, pts6)
+        Using xbrush = Me.dicebrush
+            g6.FillPolygon(xbrush, pts6)
+        End Using
         'black
         g6.DrawPolygon(Me.dicepen, pts6)
         '6
         Dim font6 = New Font("Arial", Int32.Parse(Math.Floor(20 * Me.PanelSize)), FontStyle.Bold)
         Dim sz6 = e.Graphics.MeasureString("6", font6)
         Dim text6 = New PointF((ctr6 - sz6.Width / 2) * 1.02, (ctr6 - sz6.Height / 2) * 1.15)
-        g6.DrawString("6", font6, New SolidBrush(Color.Black), text6)
+        g6.DrawString("6", font6, Brushes.Black, text6)
     End Sub
     Public Sub Draw_d4(e As PaintEventArgs)
         Dim g4 = e.Graphics
@@ -383,7 +393,9 @@ Public Class DiceNCounter : Inherits GroupBox
         Next
 
         'lightblue
-        g4.FillPolygon(Me.dicebrush, pts4)
+        Using xbrush = Me.dicebrush
+            g4.FillPolygon(xbrush, pts4)
+        End Using
         'black
         g4.DrawPolygon(Me.dicepen, pts4)
 
@@ -398,7 +410,7 @@ Public Class DiceNCounter : Inherits GroupBox
         Next
 
         Dim text4 = New PointF((ctr4 - sz4.Width / 2) * 1.02, (ctr4 - sz4.Height / 2) * 1.15)
-        g4.DrawString("4", font4, New SolidBrush(Color.Black), text4)
+        g4.DrawString("4", font4, Brushes.Black, text4)
     End Sub
 
     Private Sub dicecol_paint(sender As Object, e As PaintEventArgs)
