@@ -24,9 +24,14 @@ Public Class CharacterInfoDisp
         CharInfo = New XmlCharInfo(xinfo.DocumentElement)
 
         ' A missing image file or a missing token element raises an exception that is dropped
-        ' here, so the token image is left as it was.
+        ' here, so the token image is left as it was. The file is copied and closed, and the
+        ' image it replaces is disposed.
         Try
-            Form1.PBox_CharToken.BackgroundImage = Bitmap.FromFile(CharInfo.Xml_CharImage)
+            Using tokenfile = Bitmap.FromFile(CharInfo.Xml_CharImage)
+                Dim replaced = Form1.PBox_CharToken.BackgroundImage
+                Form1.PBox_CharToken.BackgroundImage = New Bitmap(tokenfile)
+                replaced?.Dispose()
+            End Using
         Catch ex As Exception
 
         End Try
