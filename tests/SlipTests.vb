@@ -136,7 +136,7 @@ Public Class SlipTests
     Public Sub SkillWithoutProfIsNotProficient()
         OnUi(Sub()
                  Dim cha = Form1.AttributesPage.Controls.OfType(Of AttributeDisplay).First(Function(d) d.StatXml.Name = "cha")
-                 Dim skill = DirectCast(cha.StatXml.SelectNodes("skill").Cast(Of Xml.XmlElement).First(Function(s) s.InnerText = "Performance"), Xml.XmlElement)
+                 Dim skill = cha.StatXml.SelectNodes("skill").Cast(Of Xml.XmlElement).First(Function(s) s.InnerText = "Performance")
                  Dim edited = -1D
                  Dim clicked = ""
                  Try
