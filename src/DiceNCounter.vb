@@ -54,9 +54,10 @@ Public Class DiceNCounter : Inherits GroupBox
 
     Private Property PanelSize As Double
         Get
-            ' PanelWidth, not Width (PanelWidth + 10), so setting 1.0 reads back 1.0 and the label
-            ' fonts become Floor(20 * 1.0) = 20 points.
-            Return Me.PanelWidth / 100
+            ' This reads Width, which Initalise set to PanelWidth + 10, so it returns more than
+            ' was set. Setting 1.0 reads back 1.1, and the label fonts become Floor(20 * 1.1) = 22
+            ' points.
+            Return Me.Width / 100
         End Get
         Set(value As Double)
             Me.PanelWidth = value * 100
