@@ -27,7 +27,7 @@ Public Class AttributeDisplay
                 Me.SkillXml.SetAttribute("roll", "none")
             End If
             If Me.SkillXml.Attributes("prof") Is Nothing Then
-                Me.SkillXml.SetAttribute("prof", "none")
+                Me.SkillXml.SetAttribute("prof", "no")
             End If
 
         End Sub
@@ -42,8 +42,8 @@ Public Class AttributeDisplay
         End Sub
 
         Public Sub Update_Values(mod_val As Integer)
-            ' A prof value missing from Dict_ProfMult, including the default "none", uses
-            ' multiplier 1.
+            ' A prof value missing from Dict_ProfMult uses multiplier 1. A skill with no prof
+            ' attribute got "no" from the constructor.
             Dim prof_val As String = Me.SkillXml.Attributes("prof").Value
             Dim prof_mult As Integer
             If Dict_ProfMult.ContainsKey(prof_val) Then
@@ -237,9 +237,16 @@ Public Class AttributeDisplay
     End Sub
 
     Private Sub ViewAllEditToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ViewAllEditToolStripMenuItem.Click
-        Dim sd = New AttributeEditor(Me.StatXml)
-        sd.ShowDialog()
-        ' Old skill rows are removed so Populate_Skills can lay them out again from the top.
+        Using sd = New AttributeEditor(Me.StatXml)
+            sd.ShowDialog()
+        End Using
+        ' Old skill rows are disposed and removed so Populate_Skills can lay them out again from
+        ' the top.
+        For Each tmpskillstruct In Me.list_modlabels
+            tmpskillstruct.Mod_Label.Dispose()
+            tmpskillstruct.Name_Label.Dispose()
+        Next
+        Me.list_modlabels.Clear()
         Me.Panel1.Controls.Clear()
         Me.Populate_Skills()
         Me.Populate_Values()

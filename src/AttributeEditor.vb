@@ -99,7 +99,8 @@ Partial Public Class AttributeEditor
     End Sub
 
     Private Sub Button_Reset_Click(sender As Object, e As EventArgs) Handles Button_Reset.Click
-        Dim x_old = StatXml.SelectNodes("skill")
+        ' Copied to a list first: removing a node of the lazy SelectNodes list ends its loop.
+        Dim x_old = StatXml.SelectNodes("skill").Cast(Of Xml.XmlNode).ToList()
         For Each x As Xml.XmlNode In x_old
             StatXml.RemoveChild(x)
         Next
@@ -108,6 +109,11 @@ Partial Public Class AttributeEditor
             ' Clones are appended so BkupXml stays intact for later resets. Only skill nodes are
             ' restored; score, bonuses and colcode keep their edited values.
             StatXml.AppendChild(x.Clone())
+        Next
+        For Each skill In list_skills
+            skill.Objs.ForEach(Sub(c) c.Dispose())
+            skill.Label_Name.Font.Dispose()
+            skill.Val_ModValue.Font.Dispose()
         Next
         Panel_skills.Controls.Clear()
         list_skills.Clear()
@@ -140,6 +146,11 @@ Partial Public Class AttributeEditor
         Button_Save.Enabled = False
         Button_Reset.Enabled = False
 
+        For Each skill In list_skills
+            skill.Objs.ForEach(Sub(c) c.Dispose())
+            skill.Label_Name.Font.Dispose()
+            skill.Val_ModValue.Font.Dispose()
+        Next
         Panel_skills.Controls.Clear()
         Dim tb As New RichTextBox With {.Font = New Font("Microsoft Sans Serif", 13.5), .Dock = DockStyle.Fill}
         Panel_skills.Controls.Add(tb)
@@ -191,6 +202,7 @@ Partial Public Class AttributeEditor
 
         Panel_skills.Controls.Clear()
         tb.Dispose()
+        tb.Font.Dispose()
 
         Initialise_Skills()
         Populate_Values()
@@ -295,7 +307,7 @@ Partial Public Class AttributeEditor
             SkillXml = xinfo
             ' Missing attributes are written into the XML itself, not just defaulted in memory.
             If SkillXml.Attributes("roll") Is Nothing Then SkillXml.SetAttribute("roll", "none")
-            If SkillXml.Attributes("prof") Is Nothing Then SkillXml.SetAttribute("prof", "none")
+            If SkillXml.Attributes("prof") Is Nothing Then SkillXml.SetAttribute("prof", "no")
         End Sub
 
         Public ReadOnly Property Objs As List(Of Control)
