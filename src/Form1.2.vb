@@ -387,64 +387,64 @@ Partial Public Class Form1
         Dim SpellCollection As New Dictionary(Of String, String)
         If ImproperSpell.StartsWith("Cantrip") Then
             ' Library lines are "name:text", one per LF-ended line (NewLine is LF alone under Mono).
-            ' The match is by prefix, so several spells can match, and a repeated name throws on
-            ' Add.
+            ' The line taken is the one whose name is the picked name, not one that only starts
+            ' with it; a repeated name throws on Add.
             For Each line In My.Resources.cantrips_lib.Split(Environment.NewLine.ToCharArray(), StringSplitOptions.RemoveEmptyEntries)
-                If line.StartsWith(SpellSearch) Then
+                If line.StartsWith(SpellSearch & ":") Then
                     SpellCollection.Add(line.Split(":"c)(0), line.Split(":"c)(1))
                 End If
             Next
         ElseIf ImproperSpell.StartsWith("1st Level") Then
             For Each line In My.Resources._1stspell_lib.Split(Environment.NewLine.ToCharArray(), StringSplitOptions.RemoveEmptyEntries)
-                If line.StartsWith(SpellSearch) Then
+                If line.StartsWith(SpellSearch & ":") Then
                     SpellCollection.Add(line.Split(":"c)(0), line.Split(":"c)(1))
                 End If
             Next
         ElseIf ImproperSpell.StartsWith("2nd Level") Then
             For Each line In My.Resources._2ndspell_lib.Split(Environment.NewLine.ToCharArray(), StringSplitOptions.RemoveEmptyEntries)
-                If line.StartsWith(SpellSearch) Then
+                If line.StartsWith(SpellSearch & ":") Then
                     SpellCollection.Add(line.Split(":"c)(0), line.Split(":"c)(1))
                 End If
             Next
         ElseIf ImproperSpell.StartsWith("3rd Level") Then
             For Each line In My.Resources._3rdspell_lib.Split(Environment.NewLine.ToCharArray(), StringSplitOptions.RemoveEmptyEntries)
-                If line.StartsWith(SpellSearch) Then
+                If line.StartsWith(SpellSearch & ":") Then
                     SpellCollection.Add(line.Split(":"c)(0), line.Split(":"c)(1))
                 End If
             Next
         ElseIf ImproperSpell.StartsWith("4th Level") Then
             For Each line In My.Resources._4thspell_lib.Split(Environment.NewLine.ToCharArray(), StringSplitOptions.RemoveEmptyEntries)
-                If line.StartsWith(SpellSearch) Then
+                If line.StartsWith(SpellSearch & ":") Then
                     SpellCollection.Add(line.Split(":"c)(0), line.Split(":"c)(1))
                 End If
             Next
         ElseIf ImproperSpell.StartsWith("5th Level") Then
             For Each line In My.Resources._5thspell_lib.Split(Environment.NewLine.ToCharArray(), StringSplitOptions.RemoveEmptyEntries)
-                If line.StartsWith(SpellSearch) Then
+                If line.StartsWith(SpellSearch & ":") Then
                     SpellCollection.Add(line.Split(":"c)(0), line.Split(":"c)(1))
                 End If
             Next
         ElseIf ImproperSpell.StartsWith("6th Level") Then
             For Each line In My.Resources._6thspell_lib.Split(Environment.NewLine.ToCharArray(), StringSplitOptions.RemoveEmptyEntries)
-                If line.StartsWith(SpellSearch) Then
+                If line.StartsWith(SpellSearch & ":") Then
                     SpellCollection.Add(line.Split(":"c)(0), line.Split(":"c)(1))
                 End If
             Next
         ElseIf ImproperSpell.StartsWith("7th Level") Then
             For Each line In My.Resources._7thspell_lib.Split(Environment.NewLine.ToCharArray(), StringSplitOptions.RemoveEmptyEntries)
-                If line.StartsWith(SpellSearch) Then
+                If line.StartsWith(SpellSearch & ":") Then
                     SpellCollection.Add(line.Split(":"c)(0), line.Split(":"c)(1))
                 End If
             Next
         ElseIf ImproperSpell.StartsWith("8th Level") Then
             For Each line In My.Resources._8thspell_lib.Split(Environment.NewLine.ToCharArray(), StringSplitOptions.RemoveEmptyEntries)
-                If line.StartsWith(SpellSearch) Then
+                If line.StartsWith(SpellSearch & ":") Then
                     SpellCollection.Add(line.Split(":"c)(0), line.Split(":"c)(1))
                 End If
             Next
         ElseIf ImproperSpell.StartsWith("9th Level") Then
             For Each line In My.Resources._9thspell_lib.Split(Environment.NewLine.ToCharArray(), StringSplitOptions.RemoveEmptyEntries)
-                If line.StartsWith(SpellSearch) Then
+                If line.StartsWith(SpellSearch & ":") Then
                     SpellCollection.Add(line.Split(":"c)(0), line.Split(":"c)(1))
                 End If
             Next

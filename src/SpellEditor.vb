@@ -88,8 +88,9 @@ Public Class SpellEditor
     End Sub
     Private Sub FontUp_Click(sender As Object, e As EventArgs) Handles FontUp.Click, FontDown.Click
         Dim cur_Font As Single = RichText_Long.Font.Size
-        ' Tag is "1" or "-1", so a 10pt font becomes 11 or 9.
-        RichText_Long.Font = New Font(RichText_Long.Font.FontFamily, (cur_Font + 1 * Integer.Parse(sender.Tag)))
+        ' Tag is "1" or "-1", so a 10pt font becomes 11 or 9. A Font needs a size above 0, so the
+        ' text stops shrinking at its last size above 1.
+        If cur_Font + Integer.Parse(sender.Tag) > 0 Then RichText_Long.Font = New Font(RichText_Long.Font.FontFamily, (cur_Font + 1 * Integer.Parse(sender.Tag)))
     End Sub
 
     'more Option

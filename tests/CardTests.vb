@@ -88,6 +88,12 @@ Public Class CardTests
                  Next
                  Assert.Equal(1.0F, editor.ItemEditor_Long.Font.Size)
                  editor.Close()
+                 Dim spellEditor = OpenEditor(Of SpellEditor)(Card(Form1.SpellPage_FlowControls, "Shield"))
+                 For press = 1 To 10
+                     spellEditor.FontDown.PerformClick()
+                 Next
+                 Assert.InRange(spellEditor.RichText_Long.Font.Size, 0.1F, 1.0F)
+                 spellEditor.Close()
              End Sub)
     End Sub
 
