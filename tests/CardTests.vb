@@ -7,6 +7,15 @@ Public Class CardTests
         Return Application.OpenForms.OfType(Of T).Last
     End Function
 
+    ''' <summary>
+    ''' Changes the card's armour entry in its spell editor and saves it.
+    ''' </summary>
+    Private Shared Sub EditArmourEntry(card As CardBox, change As Action(Of ArmorTextEdit))
+        Dim editor = OpenEditor(Of SpellEditor)(card)
+        change(editor.Flow_DiceTray.Controls.OfType(Of ArmorTextEdit).Single)
+        editor.Item_Save.PerformClick()
+    End Sub
+
     Private Shared Function AC() As Decimal
         Return Form1.AcDisplay1.AC_val.Value
     End Function
@@ -100,19 +109,22 @@ Public Class CardTests
     <Fact>
     Public Sub AddedSlotIsScrolledIntoView()
         OnUi(Sub()
-                 Dim flow = Form1.EquipmentPage_FlowControls
-                 Dim slots = Equipment_methods.EquipmentXml.GetAttribute("slots")
-                 Card(flow, "Shield")
-                 ' Nine cards a row: slot 37 opens a fifth row, below the panel's lower edge.
-                 While flow.Controls.Count < 37
-                     Form1.EquipmentAdd.PerformClick()
-                 End While
-                 Assert.True(flow.ClientRectangle.Contains(flow.Controls(36).Bounds))
-                 While Equipment_methods.EquipmentXml.GetAttribute("slots") <> slots
-                     OpenMenu(flow.Controls(flow.Controls.Count - 1))
-                     Form1.EquipmentSub.PerformClick()
-                     Form1.EquipmentMenuStrip.Close()
-                 End While
+                 For Each page In {(Form1.EquipmentPage_FlowControls, Equipment_methods.EquipmentXml, Form1.EquipmentAdd, Form1.EquipmentSub, Form1.EquipmentMenuStrip),
+                                   (Form1.SpellPage_FlowControls, Spell_methods.SpellXml, Form1.SpellAdd, Form1.SpellSub, Form1.SpellMenuStrip)}
+                     Dim flow = page.Item1
+                     Dim slots = page.Item2.GetAttribute("slots")
+                     Card(flow, "Shield")
+                     ' Nine cards a row: slot 37 opens a fifth row, below the panel's lower edge.
+                     While flow.Controls.Count < 37
+                         page.Item3.PerformClick()
+                     End While
+                     Assert.True(flow.ClientRectangle.Contains(flow.Controls(36).Bounds))
+                     While page.Item2.GetAttribute("slots") <> slots
+                         OpenMenu(flow.Controls(flow.Controls.Count - 1))
+                         page.Item4.PerformClick()
+                         page.Item5.Close()
+                     End While
+                 Next
              End Sub)
     End Sub
 
@@ -160,12 +172,7 @@ Public Class CardTests
     Public Sub ArmourQuestionNamesTheEntrysCard()
         OnUi(Sub()
                  Dim spell = Card(Form1.SpellPage_FlowControls, "Shield")
-                 Dim setEntry = Sub(kind As String)
-                                    Dim editor = OpenEditor(Of SpellEditor)(spell)
-                                    editor.Flow_DiceTray.Controls.OfType(Of ArmorTextEdit).Single.TitleEdit.Text = kind
-                                    editor.Item_Save.PerformClick()
-                                End Sub
-                 setEntry("Armor")
+                 EditArmourEntry(spell, Sub(entryEdit) entryEdit.TitleEdit.Text = "Armor")
                  ' The spell's armour entry is put on, then the Breastplate is taken off and put on again.
                  Dim entry = Descendants(Of ArmorText)(Form1.Flow_Reaction).Single.Button_AC
                  Dim breastplate = Card(Form1.EquipmentPage_FlowControls, "Breastplate").Controls.OfType(Of ArmorSystem.ButtonActionAC).Single
@@ -174,7 +181,26 @@ Public Class CardTests
                  Click(breastplate)
                  Assert.Equal("Overwrite Armor effects from Shield?", Closed.Last)
                  Click(entry)
-                 setEntry("Bonus")
+                 EditArmourEntry(spell, Sub(entryEdit) entryEdit.TitleEdit.Text = "Bonus")
+                 Assert.Equal(18D, AC)
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub BonusEntryTakesOffWhatItPutOn()
+        OnUi(Sub()
+                 Dim spell = Card(Form1.SpellPage_FlowControls, "Shield")
+                 Dim setDex = Sub(ticked As Boolean) EditArmourEntry(spell, Sub(entryEdit) CType(entryEdit.ACModEdit.Controls("Check_dex"), CheckBox).Checked = ticked)
+                 Dim dex = Form1.AttributesPage.Controls.OfType(Of AttributeDisplay).First(Function(d) d.StatXml.Name = "dex")
+                 setDex(True)
+                 Dim entry = Descendants(Of ArmorText)(Form1.Flow_Reaction).Single.Button_AC
+                 ' 18 + Shield's 5 + DEX 2.
+                 Click(entry)
+                 Assert.Equal(25D, AC)
+                 dex.Val_Mod.Value = 3
+                 Click(entry)
+                 dex.Val_Mod.Value = 2
+                 setDex(False)
                  Assert.Equal(18D, AC)
              End Sub)
     End Sub

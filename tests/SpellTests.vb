@@ -35,22 +35,4 @@ Public Class SpellTests
                  Assert.Equal(start, flow.Controls.Cast(Of Control))
              End Sub)
     End Sub
-
-    <Fact>
-    Public Sub AddedSlotIsScrolledIntoView()
-        OnUi(Sub()
-                 Dim flow = Form1.SpellPage_FlowControls
-                 Dim slots = Spell_methods.SpellXml.GetAttribute("slots")
-                 Card(flow, "Shield")
-                 While flow.Controls.Count < 37
-                     Form1.SpellAdd.PerformClick()
-                 End While
-                 Assert.True(flow.ClientRectangle.Contains(flow.Controls(36).Bounds))
-                 While Spell_methods.SpellXml.GetAttribute("slots") <> slots
-                     OpenMenu(flow.Controls(flow.Controls.Count - 1))
-                     Form1.SpellSub.PerformClick()
-                     Form1.SpellMenuStrip.Close()
-                 End While
-             End Sub)
-    End Sub
 End Class
