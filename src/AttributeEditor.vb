@@ -99,8 +99,7 @@ Partial Public Class AttributeEditor
     End Sub
 
     Private Sub Button_Reset_Click(sender As Object, e As EventArgs) Handles Button_Reset.Click
-        ' Copied to a list first: removing a node of the lazy SelectNodes list ends its loop.
-        Dim x_old = StatXml.SelectNodes("skill").Cast(Of Xml.XmlNode).ToList()
+        Dim x_old = StatXml.SelectNodes("skill")
         For Each x As Xml.XmlNode In x_old
             StatXml.RemoveChild(x)
         Next
