@@ -146,7 +146,7 @@ Public Class HPbar
     Public Sub getHpLog()
         ' A sheet without a log gets an empty one, which UpdateHpLog then appends to.
         If HPXml.SelectSingleNode("log") Is Nothing Then HPXml.AppendChild(HPXml.OwnerDocument.CreateElement("log"))
-        If HPXml.SelectSingleNode("log") Is Nothing OrElse Not HPXml.SelectSingleNode("log").HasChildNodes Then
+        If Not HPXml.SelectSingleNode("log").HasChildNodes Then
             Dim AidHpDisp As String
             AidHpDisp = If(AidHp < 0, $"{AidHp}", $"+{AidHp}")
             HpState.Add($"{CurrHp}/{MaxHp} {AidHpDisp} ({TempHp})")
