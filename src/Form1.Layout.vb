@@ -3,39 +3,37 @@ Imports System.Xml
 Partial Public Class Form1
 	Inherits System.Windows.Forms.Form
 
-	'Required by the Windows Form Designer
-
 	Private Sub Invert_Button_Click(sender As Object, e As EventArgs) Handles Invert_Button.Click
-		Dim largeLayoutStyles() As Object = {
+		Dim normalColumnStyles() As Object = {
 		New ColumnStyle(SizeType.Percent, 58.8),
 		New ColumnStyle(SizeType.Percent, 14.54),
 		New ColumnStyle(SizeType.Percent, 26.67),
 		New ColumnStyle(SizeType.Absolute, 361)
 		}
 
-		Dim smallLayoutStyles() As Object = {
+		Dim invertedColumnStyles() As Object = {
 		New ColumnStyle(SizeType.Absolute, 366),
 		New ColumnStyle(SizeType.Percent, 58.8),
 		New ColumnStyle(SizeType.Percent, 14.54),
 		New ColumnStyle(SizeType.Percent, 26.67)
 		}
 
-		' The current layout is recognised only by an exact match with largeLayoutStyles. Any
-		' other column set, including the two-column full sheet, takes the Else branch.
-		Dim isLargeLayout As Boolean = AreColumnStylesEqual(TableLayoutPanel1.ColumnStyles, largeLayoutStyles)
+		' The current layout is recognised only by an exact match with normalColumnStyles. Any
+		' other column set, including the two-column In-Person sheet, takes the Else branch.
+		Dim isNormalOrder As Boolean = AreColumnStylesEqual(TableLayoutPanel1.ColumnStyles, normalColumnStyles)
 
 		Dim targetStyles() As Object
 		Dim newOrder() As Object
 
-		If isLargeLayout Then
-			targetStyles = smallLayoutStyles
+		If isNormalOrder Then
+			targetStyles = invertedColumnStyles
 			' Array.IndexOf turns an old column into its new index. Old column 3 moves to 0, and
 			' old columns 0, 1 and 2 move to 1, 2 and 3.
 			newOrder = {3, 0, 1, 2}
 			' This matches the 366-pixel absolute column that now sits first.
 			Attribute_expand_offset = 366
 		Else
-			targetStyles = largeLayoutStyles
+			targetStyles = normalColumnStyles
 			newOrder = {0, 1, 2, 3}
 			Attribute_expand_offset = 0
 		End If
@@ -88,18 +86,18 @@ Partial Public Class Form1
 		Return False
 	End Function
 	Private Sub Person_Button_Click(sender As Object, e As EventArgs) Handles Person_Button.Click
-		Dim smallLayoutStyles0() As Object = {
+		Dim fullSheetColumnStyles() As Object = {
 		New ColumnStyle(SizeType.Percent, 58.8),
 		New ColumnStyle(SizeType.Percent, 14.54),
 		New ColumnStyle(SizeType.Percent, 26.67),
 		New ColumnStyle(SizeType.Absolute, 361)
 		}
-		Dim largeLayoutStyles0() As Object = {
+		Dim inPersonColumnStyles() As Object = {
 		New ColumnStyle(SizeType.Absolute, 414),
 		New ColumnStyle(SizeType.Percent, 100)
 		}
 
-		Dim smallLayoutStyles1() As Object = {
+		Dim fullSheetRowStyles() As Object = {
 		New RowStyle(SizeType.Absolute, 148),
 			New RowStyle(SizeType.Absolute, 36),
 			New RowStyle(SizeType.Absolute, 8),
@@ -107,7 +105,7 @@ Partial Public Class Form1
 			New RowStyle(SizeType.Percent, 100)
 		}
 
-		Dim largeLayoutStyles1() As Object = {
+		Dim inPersonRowStyles() As Object = {
 		New RowStyle(SizeType.Absolute, 148),
 			New RowStyle(SizeType.Absolute, 186),
 			New RowStyle(SizeType.Percent, 50),
@@ -116,10 +114,10 @@ Partial Public Class Form1
 			New RowStyle(SizeType.Absolute, 280)
 		}
 
-		' smallLayoutStyles0 is the same set as Invert's largeLayoutStyles. The sheet goes compact
-		' only from the non-inverted compact column order, and any other state restores the full
-		' sheet.
-		Dim isSmallLayout As Boolean = AreColumnStylesEqual(TableLayoutPanel1.ColumnStyles, smallLayoutStyles0)
+		' fullSheetColumnStyles is the same set as Invert's normalColumnStyles. The sheet goes to
+		' In-Person Mode only from the full sheet in its normal column order, and any other state
+		' restores the full sheet.
+		Dim isFullSheetLayout As Boolean = AreColumnStylesEqual(TableLayoutPanel1.ColumnStyles, fullSheetColumnStyles)
 		Dim TargetColumn(), TargetRow(), NewColumn(), NewRow(), ColumnSpan(), RowSpan() As Object
 		' These controls are hidden in the compact sheet and shown again in the full sheet. They
 		' are separate from the list of controls that get repositioned.
@@ -132,9 +130,9 @@ Partial Public Class Form1
 			OptionalCheckList,
 			Invert_Button}
 
-		If isSmallLayout Then
-			TargetColumn = largeLayoutStyles0
-			TargetRow = largeLayoutStyles1
+		If isFullSheetLayout Then
+			TargetColumn = inPersonColumnStyles
+			TargetRow = inPersonRowStyles
 			' Entry i of NewColumn, NewRow, ColumnSpan and RowSpan applies to controlPositions(i).
 			' Each array needs at least controlPositions.Count entries.
 			NewColumn = {1, 0, 0, 0, 1, 1, 1, 1}
@@ -148,8 +146,8 @@ Partial Public Class Form1
 			Next
 			Person_Button.Location = New Point(6, 38)
 		Else
-			TargetColumn = smallLayoutStyles0
-			TargetRow = smallLayoutStyles1
+			TargetColumn = fullSheetColumnStyles
+			TargetRow = fullSheetRowStyles
 			NewColumn = {0, 0, 3, 1, 3, 3}
 			NewRow = {1, 0, 4, 0, 3, 0}
 			ColumnSpan = {3, 1, 1, 2, 1, 1}
