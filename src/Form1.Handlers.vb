@@ -30,7 +30,7 @@ Partial Public Class Form1
                 Dim windowTitle As New String(" "c, 256)
                 GetWindowText(hwnd, windowTitle, windowTitle.Length)
 
-                If windowTitle.ToString().Contains(partialName) Then
+                If windowTitle.Contains(partialName) Then
                     Return hwnd
                 End If
             End If
@@ -53,13 +53,10 @@ Partial Public Class Form1
 
         ' NewLoad sets owlbearlink, so it must run before the link is checked.
         NewLoad()
-        Dim owlBearAddress As String = ""
-
         If Not owlbearlink = "" Then
-            owlBearAddress = owlbearlink
             OwlBearText.Visible = False
             OwlbearLaunch.Visible = False
-            Dim ChromeTab As New CefSharp.WinForms.ChromiumWebBrowser(owlBearAddress)
+            Dim ChromeTab As New CefSharp.WinForms.ChromiumWebBrowser(owlbearlink)
             ChromePage.Controls.Add(ChromeTab)
             ' Item 8 of the important list is the tabletop step, so that list needs at least nine
             ' items.
@@ -133,7 +130,7 @@ Partial Public Class Form1
 
             ' Entries are keyed by the attribute's element name. GetMod finds the display by a
             ' control name ending in that stat.
-            StatModsSys.Add(Temp_attribute_XL.Name, New StatModSystem((Temp_attribute_XL.Name), statdisp.Val_Mod))
+            StatModsSys.Add(Temp_attribute_XL.Name, New StatModSystem(Temp_attribute_XL.Name, statdisp.Val_Mod))
         Next
 
         Color_Initialise(CharStat.DocumentElement)
@@ -153,11 +150,11 @@ Partial Public Class Form1
     End Function
 
     Private Sub Form1_Closing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        BigAppControl.SelectedIndex = 1
+        BigAppControl.SelectedTab = DiscordPage
         CloseDiscord.PerformClick()
         If Not Notepadx Is Nothing Then
             Try
-                BigAppControl.SelectedIndex = 2
+                BigAppControl.SelectedTab = DataPage
 
                 ' A failed Kill, for example because the process has already exited, is ignored.
                 Notepadx.Kill()
@@ -169,15 +166,15 @@ Partial Public Class Form1
     End Sub
 
     Private Sub SaveAdv_Click(sender As Object, e As EventArgs) Handles SaveAdv.Click
-        Dim openFileDialog As New SaveFileDialog With {
+        Dim saveFileDialog As New SaveFileDialog With {
         .InitialDirectory = Application.StartupPath,
         .Filter = "Xml Files (*.xml)|*.xml|All Files (*.*)|*.*",
         .FilterIndex = 1,
         .FileName = "dnd_stat.xml"
     }
-        Dim result As DialogResult = openFileDialog.ShowDialog()
+        Dim result As DialogResult = saveFileDialog.ShowDialog()
         If result = DialogResult.OK Then
-            Dim selectedFilePath As String = openFileDialog.FileName
+            Dim selectedFilePath As String = saveFileDialog.FileName
             Dim xmlData As XmlDocument = Current_Character.CharXml
             Current_Character.Read_Character()
             xmlData.Save(selectedFilePath)
@@ -378,73 +375,73 @@ Partial Public Class Form1
 
     Private Sub PickSearch_DropDownItemClicked(sender As ToolStripMenuItem, e As ToolStripItemClickedEventArgs) Handles PickSearch.DropDownItemClicked
         ' Item text is expected as "<level>-<space><name>". For example, "1st Level- Shield" gives
-        ' ImproperSpell "1st Level" and SpellSearch "Shield". A name containing "-" is cut at that
+        ' caption "1st Level" and pickedname "Shield". A name containing "-" is cut at that
         ' hyphen.
-        Dim SpellSearch As String = e.ClickedItem.Text.Split("-"c)(1).Substring(1)
-        Dim Control As Control = SpellMenuStrip.SourceControl
-        Dim ImproperSpell As String = e.ClickedItem.Text.Split("-"c)(0)
+        Dim pickedname As String = e.ClickedItem.Text.Split("-"c)(1).Substring(1)
+        Dim source As Control = SpellMenuStrip.SourceControl
+        Dim caption As String = e.ClickedItem.Text.Split("-"c)(0)
 
         Dim SpellCollection As New Dictionary(Of String, String)
-        If ImproperSpell.StartsWith("Cantrip") Then
+        If caption.StartsWith("Cantrip") Then
             ' Library lines are "name:text", one per LF-ended line (NewLine is LF alone under Mono).
             ' The line taken is the one whose name is the picked name, not one that only starts
             ' with it; a repeated name throws on Add.
             For Each line In My.Resources.cantrips_lib.Split(Environment.NewLine.ToCharArray(), StringSplitOptions.RemoveEmptyEntries)
-                If line.StartsWith(SpellSearch & ":") Then
+                If line.StartsWith(pickedname & ":") Then
                     SpellCollection.Add(line.Split(":"c)(0), line.Split(":"c)(1))
                 End If
             Next
-        ElseIf ImproperSpell.StartsWith("1st Level") Then
+        ElseIf caption.StartsWith("1st Level") Then
             For Each line In My.Resources._1stspell_lib.Split(Environment.NewLine.ToCharArray(), StringSplitOptions.RemoveEmptyEntries)
-                If line.StartsWith(SpellSearch & ":") Then
+                If line.StartsWith(pickedname & ":") Then
                     SpellCollection.Add(line.Split(":"c)(0), line.Split(":"c)(1))
                 End If
             Next
-        ElseIf ImproperSpell.StartsWith("2nd Level") Then
+        ElseIf caption.StartsWith("2nd Level") Then
             For Each line In My.Resources._2ndspell_lib.Split(Environment.NewLine.ToCharArray(), StringSplitOptions.RemoveEmptyEntries)
-                If line.StartsWith(SpellSearch & ":") Then
+                If line.StartsWith(pickedname & ":") Then
                     SpellCollection.Add(line.Split(":"c)(0), line.Split(":"c)(1))
                 End If
             Next
-        ElseIf ImproperSpell.StartsWith("3rd Level") Then
+        ElseIf caption.StartsWith("3rd Level") Then
             For Each line In My.Resources._3rdspell_lib.Split(Environment.NewLine.ToCharArray(), StringSplitOptions.RemoveEmptyEntries)
-                If line.StartsWith(SpellSearch & ":") Then
+                If line.StartsWith(pickedname & ":") Then
                     SpellCollection.Add(line.Split(":"c)(0), line.Split(":"c)(1))
                 End If
             Next
-        ElseIf ImproperSpell.StartsWith("4th Level") Then
+        ElseIf caption.StartsWith("4th Level") Then
             For Each line In My.Resources._4thspell_lib.Split(Environment.NewLine.ToCharArray(), StringSplitOptions.RemoveEmptyEntries)
-                If line.StartsWith(SpellSearch & ":") Then
+                If line.StartsWith(pickedname & ":") Then
                     SpellCollection.Add(line.Split(":"c)(0), line.Split(":"c)(1))
                 End If
             Next
-        ElseIf ImproperSpell.StartsWith("5th Level") Then
+        ElseIf caption.StartsWith("5th Level") Then
             For Each line In My.Resources._5thspell_lib.Split(Environment.NewLine.ToCharArray(), StringSplitOptions.RemoveEmptyEntries)
-                If line.StartsWith(SpellSearch & ":") Then
+                If line.StartsWith(pickedname & ":") Then
                     SpellCollection.Add(line.Split(":"c)(0), line.Split(":"c)(1))
                 End If
             Next
-        ElseIf ImproperSpell.StartsWith("6th Level") Then
+        ElseIf caption.StartsWith("6th Level") Then
             For Each line In My.Resources._6thspell_lib.Split(Environment.NewLine.ToCharArray(), StringSplitOptions.RemoveEmptyEntries)
-                If line.StartsWith(SpellSearch & ":") Then
+                If line.StartsWith(pickedname & ":") Then
                     SpellCollection.Add(line.Split(":"c)(0), line.Split(":"c)(1))
                 End If
             Next
-        ElseIf ImproperSpell.StartsWith("7th Level") Then
+        ElseIf caption.StartsWith("7th Level") Then
             For Each line In My.Resources._7thspell_lib.Split(Environment.NewLine.ToCharArray(), StringSplitOptions.RemoveEmptyEntries)
-                If line.StartsWith(SpellSearch & ":") Then
+                If line.StartsWith(pickedname & ":") Then
                     SpellCollection.Add(line.Split(":"c)(0), line.Split(":"c)(1))
                 End If
             Next
-        ElseIf ImproperSpell.StartsWith("8th Level") Then
+        ElseIf caption.StartsWith("8th Level") Then
             For Each line In My.Resources._8thspell_lib.Split(Environment.NewLine.ToCharArray(), StringSplitOptions.RemoveEmptyEntries)
-                If line.StartsWith(SpellSearch & ":") Then
+                If line.StartsWith(pickedname & ":") Then
                     SpellCollection.Add(line.Split(":"c)(0), line.Split(":"c)(1))
                 End If
             Next
-        ElseIf ImproperSpell.StartsWith("9th Level") Then
+        ElseIf caption.StartsWith("9th Level") Then
             For Each line In My.Resources._9thspell_lib.Split(Environment.NewLine.ToCharArray(), StringSplitOptions.RemoveEmptyEntries)
-                If line.StartsWith(SpellSearch & ":") Then
+                If line.StartsWith(pickedname & ":") Then
                     SpellCollection.Add(line.Split(":"c)(0), line.Split(":"c)(1))
                 End If
             Next
@@ -454,7 +451,7 @@ Partial Public Class Form1
             MessageBox.Show("Spell not found in library. Sytator must have forgotten, please remind him.")
             Exit Sub
         End If
-        Spell_methods.FillPickedSpell(Control, ImproperSpell, SpellCollection.First)
+        Spell_methods.FillPickedSpell(source, caption, SpellCollection.First)
 
     End Sub
 
