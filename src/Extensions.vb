@@ -6,22 +6,22 @@ Public Class Extensions
         ' This reads every *.xml file in Extensions beside the executable; malformed XML throws
         ' out of this method.
         If System.IO.Directory.Exists(Application.StartupPath & "\Extensions") Then
-            For Each e In System.IO.Directory.GetFiles(Application.StartupPath & "\Extensions", "*.xml")
+            For Each xfile In System.IO.Directory.GetFiles(Application.StartupPath & "\Extensions", "*.xml")
 
                 Dim xDoc = New XmlDocument
-                Dim xstring As String = System.IO.File.ReadAllText(e)
+                Dim xstring As String = System.IO.File.ReadAllText(xfile)
                 xDoc.LoadXml(xstring)
                 Dim xroot As XmlNode = xDoc.DocumentElement
                 Dim xinstruction As XmlNode = Nothing
                 Try
                     xinstruction = xroot.SelectSingleNode("instruction")
                 Catch ex As Exception
-                    MessageBox.Show("No instruction level found in xml file " & e & ", ensure correct formatting")
+                    MessageBox.Show("No instruction level found in xml file " & xfile & ", ensure correct formatting")
                     ' Exit For ends the whole scan, so later files are not loaded.
                     Exit For
                 End Try
                 If xinstruction Is Nothing Then
-                    MessageBox.Show("No instruction level found in xml file " & e & ", ensure correct formatting")
+                    MessageBox.Show("No instruction level found in xml file " & xfile & ", ensure correct formatting")
                     Exit For
                 End If
                 If Not xinstruction.SelectSingleNode("type") Is Nothing AndAlso xinstruction.SelectSingleNode("type").InnerText = "Equipment Extension" Then
@@ -30,17 +30,17 @@ Public Class Extensions
                     Dim xmethod As String = XMLNode_checker(xinstruction, "method")
 
                     If xdllPath = "" Or xmethod = "" Or xNamespace = "" Then
-                        MessageBox.Show("Instruction incomplete in xml file " & e & ", ensure correct formatting")
+                        MessageBox.Show("Instruction incomplete in xml file " & xfile & ", ensure correct formatting")
                         Exit Sub
                     End If
                     ' dllpath is appended with no separator, so it needs a leading backslash, as
                     ' in "\Extensions\ext.dll"; "namespace" must be the full type name.
                     Dim xtype As Type = System.Reflection.Assembly.LoadFrom(Application.StartupPath & xdllPath).GetType(xNamespace)
-                    Dim xivt As Object = Activator.CreateInstance(xtype)
-                    Dim printMethodInfo As MethodInfo = xtype.GetMethod(xmethod)
+                    Dim xinstance As Object = Activator.CreateInstance(xtype)
+                    Dim xmethodInfo As MethodInfo = xtype.GetMethod(xmethod)
                     ' The type needs a public parameterless constructor and a public method taking
                     ' DataPage, SaveAdv and Statfile in that order.
-                    printMethodInfo.Invoke(xivt, New Object() {Form1.DataPage, Form1.SaveAdv, Form1.Statfile})
+                    xmethodInfo.Invoke(xinstance, New Object() {Form1.DataPage, Form1.SaveAdv, Form1.Statfile})
 
                 End If
             Next

@@ -2,7 +2,6 @@ Imports System.IO.Path
 Imports System.Net.NetworkInformation
 Imports System.Security.Cryptography
 Imports CefSharp.WinForms
-Imports DND_HP.CharDets
 Imports Microsoft.Win32
 
 Partial Public Class Form1

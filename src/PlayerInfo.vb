@@ -46,14 +46,14 @@ Public Class PlayerInfo
                 If dict_miscstat.Keys.Contains("Prof. Bonus") Then
                     Return dict_miscstat.Item("Prof. Bonus")
                 Else
-                    Dim inhead As Integer
+                    Dim level As Integer
                     ' An empty or non-numeric answer, as on Cancel, counts as the prompt's level 1.
-                    If Not Integer.TryParse(InputBox("What is the character's level", "Proficiency Calculator", 1), inhead) Then inhead = 1
+                    If Not Integer.TryParse(InputBox("What is the character's level", "Proficiency Calculator", 1), level) Then level = 1
                     Dim holder As Integer
                     ' The level is rounded up in steps of four, so level 1 gives 2, level 5 gives
                     ' 3 and level 17 gives 6. "/" is floating division, so Ceiling sees the
                     ' fraction.
-                    holder = 1 + Math.Ceiling(inhead / 4)
+                    holder = 1 + Math.Ceiling(level / 4)
                     ' Storing the result means the level is not asked again while the key stays.
                     dict_miscstat.Add("Prof. Bonus", holder)
                     Return dict_miscstat.Item("Prof. Bonus")
