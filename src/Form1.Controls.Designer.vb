@@ -6,7 +6,7 @@ Partial Class Form1
     Friend WithEvents ActionPage As TabPage
     Friend WithEvents FeaturePage As TabPage
     Friend WithEvents SaveAdv As Button
-    Friend WithEvents MonsterPage As TabControl
+    Friend WithEvents ResourceTabs As TabControl
     Friend WithEvents ResourcePage As TabPage
     Friend WithEvents GoldPage As TabPage
     Friend WithEvents AdventuringPage As TabPage

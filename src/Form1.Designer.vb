@@ -21,7 +21,7 @@ Partial Class Form1
         Me.NotePage = New System.Windows.Forms.TabPage()
         Me.Flow_NotesDisp = New System.Windows.Forms.FlowLayoutPanel()
         Me.SaveAdv = New System.Windows.Forms.Button()
-        Me.MonsterPage = New System.Windows.Forms.TabControl()
+        Me.ResourceTabs = New System.Windows.Forms.TabControl()
         Me.ResourcePage = New System.Windows.Forms.TabPage()
         Me.Flow_ResCombatDisp = New System.Windows.Forms.FlowLayoutPanel()
         Me.AdventuringPage = New System.Windows.Forms.TabPage()
@@ -207,7 +207,7 @@ Partial Class Form1
         Me.ReactionPage.SuspendLayout()
         Me.FeaturePage.SuspendLayout()
         Me.NotePage.SuspendLayout()
-        Me.MonsterPage.SuspendLayout()
+        Me.ResourceTabs.SuspendLayout()
         Me.ResourcePage.SuspendLayout()
         Me.AdventuringPage.SuspendLayout()
         Me.SpellSlotPage.SuspendLayout()
@@ -367,20 +367,20 @@ Partial Class Form1
         Me.SaveAdv.Text = "Save Sheet"
         Me.SaveAdv.UseVisualStyleBackColor = True
         '
-        'MonsterPage
+        'ResourceTabs
         '
-        Me.MonsterPage.Controls.Add(Me.ResourcePage)
-        Me.MonsterPage.Controls.Add(Me.AdventuringPage)
-        Me.MonsterPage.Controls.Add(Me.SpellSlotPage)
-        Me.MonsterPage.Controls.Add(Me.GoldPage)
-        Me.MonsterPage.Controls.Add(Me.TabPage1)
-        Me.MonsterPage.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.MonsterPage.Location = New System.Drawing.Point(930, 3)
-        Me.MonsterPage.Name = "MonsterPage"
-        Me.TableLayoutPanel1.SetColumnSpan(Me.MonsterPage, 2)
-        Me.MonsterPage.SelectedIndex = 0
-        Me.MonsterPage.Size = New System.Drawing.Size(605, 142)
-        Me.MonsterPage.TabIndex = 1026
+        Me.ResourceTabs.Controls.Add(Me.ResourcePage)
+        Me.ResourceTabs.Controls.Add(Me.AdventuringPage)
+        Me.ResourceTabs.Controls.Add(Me.SpellSlotPage)
+        Me.ResourceTabs.Controls.Add(Me.GoldPage)
+        Me.ResourceTabs.Controls.Add(Me.TabPage1)
+        Me.ResourceTabs.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.ResourceTabs.Location = New System.Drawing.Point(930, 3)
+        Me.ResourceTabs.Name = "ResourceTabs"
+        Me.TableLayoutPanel1.SetColumnSpan(Me.ResourceTabs, 2)
+        Me.ResourceTabs.SelectedIndex = 0
+        Me.ResourceTabs.Size = New System.Drawing.Size(605, 142)
+        Me.ResourceTabs.TabIndex = 1026
         '
         'ResourcePage
         '
@@ -1653,7 +1653,7 @@ Partial Class Form1
         Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 26.67!))
         Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 361.0!))
         Me.TableLayoutPanel1.Controls.Add(Me.TabControl3, 0, 0)
-        Me.TableLayoutPanel1.Controls.Add(Me.MonsterPage, 1, 0)
+        Me.TableLayoutPanel1.Controls.Add(Me.ResourceTabs, 1, 0)
         Me.TableLayoutPanel1.Controls.Add(Me.BigAppControl, 0, 1)
         Me.TableLayoutPanel1.Controls.Add(Me.HPACPanel, 3, 0)
         Me.TableLayoutPanel1.Controls.Add(Me.TabControl1, 3, 4)
@@ -1752,7 +1752,7 @@ Partial Class Form1
         Me.ReactionPage.ResumeLayout(False)
         Me.FeaturePage.ResumeLayout(False)
         Me.NotePage.ResumeLayout(False)
-        Me.MonsterPage.ResumeLayout(False)
+        Me.ResourceTabs.ResumeLayout(False)
         Me.ResourcePage.ResumeLayout(False)
         Me.AdventuringPage.ResumeLayout(False)
         Me.SpellSlotPage.ResumeLayout(False)

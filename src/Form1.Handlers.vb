@@ -41,7 +41,7 @@ Partial Public Class Form1
     Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' In-Person Mode places these by their index, in the order of its layout arrays: the
         ' app tabs, the attribute tabs, the action tabs, the resource tabs, the stats, HP and AC.
-        controlPositions = (From c In New Control() {BigAppControl, TabControl3, TabControl1, MonsterPage, Flow_CharStat, HPACPanel}
+        controlPositions = (From c In New Control() {BigAppControl, TabControl3, TabControl1, ResourceTabs, Flow_CharStat, HPACPanel}
                             Select New ControlPosition With {.Control = c, .OldColumn = TableLayoutPanel1.GetColumn(c), .OldRow = TableLayoutPanel1.GetRow(c),
                                 .OldColumnSpan = TableLayoutPanel1.GetColumnSpan(c), .OldRowSpan = TableLayoutPanel1.GetRowSpan(c)}).ToList
         For Each itm In ImportantCheckList.Items

@@ -80,7 +80,7 @@ Public Class Spells
     End Sub
 
     Private Sub SpellCast_Click(sender As Object, e As EventArgs) Handles SpellCast.Click
-        Form1.MonsterPage.SelectTab(2)
+        Form1.ResourceTabs.SelectTab(Form1.SpellSlotPage)
         SpellSlotUnFreezer()
         SpellCasted()
         If Form1.CastingSpell > 0 Then

@@ -16,7 +16,7 @@ Public Class InstructionsTests
     ''' Row heights, then the cell and span of each panel that In-Person Mode and Invert Layout move.
     ''' </summary>
     Private Shared Function Layout() As String
-        Dim panels = {Form1.BigAppControl, Form1.TabControl3, Form1.TabControl1, Form1.MonsterPage, Form1.Flow_CharStat, Form1.HPACPanel}
+        Dim panels = {Form1.BigAppControl, Form1.TabControl3, Form1.TabControl1, Form1.ResourceTabs, Form1.Flow_CharStat, Form1.HPACPanel}
         Return String.Join(",", Form1.TableLayoutPanel1.GetRowHeights()) & " " & String.Join(" ", panels.Select(Function(c) Cell(c)))
     End Function
 
@@ -59,7 +59,7 @@ Public Class InstructionsTests
                  Assert.False(Form1.Invert_Button.Visible)
                  Assert.True(Form1.Person_Button.Visible)
                  Assert.Equal("0,0 2x1", Cell(Form1.TabControl3))
-                 Assert.Equal("0,1 1x1", Cell(Form1.MonsterPage))
+                 Assert.Equal("0,1 1x1", Cell(Form1.ResourceTabs))
                  Assert.Equal("0,2 1x4", Cell(Form1.TabControl1))
                  Assert.Equal("1,1 1x1", Cell(Form1.Flow_CharStat))
                  Assert.Equal("1,2 1x1", Cell(Form1.HPACPanel))
@@ -93,7 +93,7 @@ Public Class InstructionsTests
                  Assert.Equal(0, Form1.TableLayoutPanel1.GetColumn(Form1.Flow_CharStat))
                  Assert.Equal(1, Form1.TableLayoutPanel1.GetColumn(Form1.TabControl3))
                  Assert.Equal("1,1 3x4", Cell(Form1.BigAppControl))
-                 Assert.Equal("2,0 2x1", Cell(Form1.MonsterPage))
+                 Assert.Equal("2,0 2x1", Cell(Form1.ResourceTabs))
                  Assert.Equal(366, Form1.Attribute_expand_offset)
 
                  Form1.Invert_Button.PerformClick()
@@ -102,7 +102,7 @@ Public Class InstructionsTests
                  Assert.Equal(3, Form1.TableLayoutPanel1.GetColumn(Form1.TabControl1))
                  Assert.Equal(0, Form1.TableLayoutPanel1.GetColumn(Form1.TabControl3))
                  Assert.Equal("0,1 3x4", Cell(Form1.BigAppControl))
-                 Assert.Equal("1,0 2x1", Cell(Form1.MonsterPage))
+                 Assert.Equal("1,0 2x1", Cell(Form1.ResourceTabs))
                  Assert.Equal(0, Form1.Attribute_expand_offset)
              End Sub)
     End Sub

@@ -44,7 +44,7 @@ Public Class MonsterTests
             OnUi(Sub()
                      Dim list = Form1.MonsterList
                      Dim menu = Form1.MonsterMenuStrip
-                     Form1.MonsterPage.SelectedTab = Form1.TabPage1
+                     Form1.ResourceTabs.SelectedTab = Form1.TabPage1
                      list.Items.Clear()
 
                      ' A right click on empty space offers Add only.

@@ -95,7 +95,7 @@ Public Class GoldTabTests
     ''' The Gold tab, selected so that its buttons can be pressed.
     ''' </summary>
     Private Shared Function GoldTab() As CoinCalc
-        Form1.MonsterPage.SelectedTab = Form1.GoldPage
+        Form1.ResourceTabs.SelectedTab = Form1.GoldPage
         Return Form1.CoinCalc1
     End Function
 
