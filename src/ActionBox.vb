@@ -184,16 +184,14 @@ Public Class ActionBox
 
     'Create Spell Damage Control Object
     Private Sub CreateSpell_DamageUi()
-        For Each CreateSpellDamage In CType(DamageDice, XmlDamageGroup).List_damage
-            Dim damage_area As DiceText = ActionSystem.Write_SpellDamage(CreateSpellDamage)
-            InfoDisplay.Controls.Add(damage_area)
+        For Each damage In DamageDice.List_damage
+            InfoDisplay.Controls.Add(ActionSystem.Write_SpellDamage(damage))
         Next
     End Sub
 
     Private Sub CreateBasic_DamageUi()
-        For Each CreateSpellDamage In CType(DamageDice, XmlDamageGroup).List_damage
-            Dim damage_area As DiceText = ActionSystem.Write_ItemDamage(CreateSpellDamage)
-            InfoDisplay.Controls.Add(damage_area)
+        For Each damage In DamageDice.List_damage
+            InfoDisplay.Controls.Add(ActionSystem.Write_ItemDamage(damage))
         Next
     End Sub
 
@@ -202,25 +200,25 @@ Public Class ActionBox
             For Each textDice In InfoDisplay.Controls.OfType(Of DiceText).Where(Function(x) Not String.IsNullOrEmpty(x.Spell_scaling))
                 'Pulls from spell_scaling trait
                 Dim spellScaling = textDice.Spell_scaling.Split("p")
-                Dim xUpcastDice = spellScaling(1).Replace(" ", "")
-                'Gets level of spell cast
-                Dim levelCastAt As Integer = CInt(Regex.Match(xUpcastDice, levelRegex).Groups(1).Value)
-                ' Only whole steps count. Example: level 6, Minimum 3, levelCastAt 2 gives 1; at
-                ' the base level it gives 0. A levelCastAt of 0 throws.
-                Dim levelUpcast As Integer = (Val_spellLevel.Value - Val_spellLevel.Minimum) \ levelCastAt
+                Dim stepText = spellScaling(1).Replace(" ", "")
+                'Gets the number of levels in each step
+                Dim levelsPerStep As Integer = CInt(Regex.Match(stepText, levelRegex).Groups(1).Value)
+                ' Only whole steps count. Example: level 6, Minimum 3, levelsPerStep 2 gives 1; at
+                ' the base level it gives 0. A levelsPerStep of 0 throws.
+                Dim levelUpcast As Integer = (Val_spellLevel.Value - Val_spellLevel.Minimum) \ levelsPerStep
                 Dim listScaling As New List(Of String)
-                Dim basicDice = spellScaling(0).Replace(" ", "")
-                Dim matchDice = Regex.Matches(basicDice, upcastRegex)
+                Dim stepDice = spellScaling(0).Replace(" ", "")
+                Dim matchDice = Regex.Matches(stepDice, upcastRegex)
                 For Each dice As Match In matchDice
-                    Dim xDice = dice.Groups(2).Value
+                    Dim faces = dice.Groups(2).Value
                     ' Each dice count is multiplied by levelUpcast. With the "2d8" example and
                     ' levelUpcast 2 this gives "4d8"; only "NdM" terms are kept and joined with
                     ' "+".
                     Dim xValue As Integer = Integer.Parse(dice.Groups(1).Value) * levelUpcast
-                    listScaling.Add($"{xValue}d{xDice}")
+                    listScaling.Add($"{xValue}d{faces}")
                 Next
 
-                textDice.UpdateDiceDisplay($"{String.Join("+", listScaling)}")
+                textDice.UpdateDiceDisplay(String.Join("+", listScaling))
             Next
         End If
     End Sub
