@@ -80,11 +80,11 @@ Public Class CharacterInfoDisp
     End Sub
 
     Sub RecolorSys(ByVal sender As Object)
-        Dim user = DirectCast(sender, ResourceColorEdit)
+        Dim colorEdit = DirectCast(sender, ResourceColorEdit)
 
         ' Dispatch is by Text, so these strings must match those set in Create_ColorEdit. A reset
         ' happens only if the main form is showing this same group object.
-        Select Case user.Text
+        Select Case colorEdit.Text
             Case "Combat"
                 If Form1.ResCbtSys.SysInfo Is ResCombatInfo Then
                     Form1.ResCbtSys.SysReset()

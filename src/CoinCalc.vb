@@ -89,10 +89,10 @@ Public Class CoinCalc
         ' Conversions cannot be replayed through the exchange boxes, so undo only shows the
         ' Convert page.
         If PrevLog.Contains("Convert") Then
-            CoinPages.SelectedIndex = 1
+            CoinPages.SelectedTab = CoinPage_Convert
             Exit Sub
         Else
-            CoinPages.SelectedIndex = 0
+            CoinPages.SelectedTab = CoinPage_Exg
             ' The signed difference goes back into the boxes. After a Sub it is negative, so
             ' pressing Add repeats the undone change.
             Val_ExgCP.Value = PrevLog.Split(",")(1) - PrevPrevLog.Split(",")(1)
@@ -253,9 +253,9 @@ Public Class CoinCalc
         Dim value As String = sender.Text
         ' The property is found through the button's Text. If no bank_ property matches, the Catch
         ' below reports it.
-        Dim ltprop = Me.GetType.GetProperty("bank_" + value.ToLower)
+        Dim bankProperty = Me.GetType.GetProperty("bank_" + value.ToLower)
         Try
-            If ltprop.GetValue(Me) <= 0 Then
+            If bankProperty.GetValue(Me) <= 0 Then
                 MessageBox.Show($"You don't have any {value} to convert!")
                 Exit Sub
             End If
@@ -283,17 +283,17 @@ Public Class CoinCalc
         xmaster.Value = Me.GetType.GetProperty("bank_" + xstart.ToLower).GetValue(Me)
         xmaster.Maximum = xmaster.Value
 
-        For Each colorstr As String In xcalc
-            Dim xctrl As NumericUpDown = CoinPage_Convert.Controls.Item($"Val_Conv{colorstr}")
+        For Each coin As String In xcalc
+            Dim xctrl As NumericUpDown = CoinPage_Convert.Controls.Item($"Val_Conv{coin}")
             ' Tag must equal a Dict_ConvRank key.
-            Dim cctr As Integer = Dict_ConvRank.Item(xctrl.Tag)
+            Dim targetRank As Integer = Dict_ConvRank.Item(xctrl.Tag)
             ' Lower coins step in whole-master units and higher coins step by 1. With conv 10 and
             ' GP as master, CP steps by 100, SP by 10 and PP by 1.
-            xctrl.Increment = Math.Max(1, conv ^ (masterrank - cctr))
+            xctrl.Increment = Math.Max(1, conv ^ (masterrank - targetRank))
             xctrl.Value = 0
             xctrl.Minimum = 0
             ' With 50 GP as master, PP caps at Floor(50 × 0.1) = 5 and CP at 5000.
-            xctrl.Maximum = Math.Floor(xmaster.Value * (conv ^ (masterrank - cctr)))
+            xctrl.Maximum = Math.Floor(xmaster.Value * (conv ^ (masterrank - targetRank)))
             xctrl.Enabled = True
         Next
         Label_ConvertStatus.Text = "Converting " + xstart
@@ -307,27 +307,27 @@ Public Class CoinCalc
         ' A lower coin is bought in whole master coins, so an amount typed between its steps drops
         ' to the step below: with GP as master, 25 SP becomes 20 SP for 2 GP.
         sender.Value -= sender.Value Mod sender.Increment
-        Dim colorstr As String = Label_ConvertStatus.Tag
-        Dim xmaster As NumericUpDown = CoinPage_Convert.Controls.Item($"Val_Conv{colorstr}")
+        Dim masterCoin As String = Label_ConvertStatus.Tag
+        Dim xmaster As NumericUpDown = CoinPage_Convert.Controls.Item($"Val_Conv{masterCoin}")
         Dim xcalc As List(Of String) = Dict_ConvRank.Keys.ToList
-        Dim masterrank = Dict_ConvRank.Item(colorstr)
-        xcalc.Remove(colorstr)
-        Dim vds As Integer = 0
-        For Each col As String In xcalc
-            Dim xctrl As NumericUpDown = CoinPage_Convert.Controls.Item($"Val_Conv{col}")
-            Dim cctr As Integer = Dict_ConvRank.Item(xctrl.Tag)
+        Dim masterrank = Dict_ConvRank.Item(masterCoin)
+        xcalc.Remove(masterCoin)
+        Dim masterSpent As Integer = 0
+        For Each coin As String In xcalc
+            Dim xctrl As NumericUpDown = CoinPage_Convert.Controls.Item($"Val_Conv{coin}")
+            Dim targetRank As Integer = Dict_ConvRank.Item(xctrl.Tag)
             ' Cost of this target in master coins, since rank difference is the exponent. With
             ' conv 10 and GP as master, 20 SP costs 20 × 10^-1 = 2 GP and 1 PP costs 10 GP.
-            vds += xctrl.Value * (conv ^ (cctr - masterrank))
+            masterSpent += xctrl.Value * (conv ^ (targetRank - masterrank))
         Next
         ' The bank stays untouched until Confirm; the master box only previews what would remain.
-        xmaster.Value = Me.GetType.GetProperty("bank_" + colorstr.ToLower).GetValue(Me) - vds
-        For Each col As String In xcalc
-            Dim xctrl As NumericUpDown = CoinPage_Convert.Controls.Item($"Val_Conv{col}")
-            Dim cctr As Integer = Dict_ConvRank.Item(xctrl.Tag)
+        xmaster.Value = Me.GetType.GetProperty("bank_" + masterCoin.ToLower).GetValue(Me) - masterSpent
+        For Each coin As String In xcalc
+            Dim xctrl As NumericUpDown = CoinPage_Convert.Controls.Item($"Val_Conv{coin}")
+            Dim targetRank As Integer = Dict_ConvRank.Item(xctrl.Tag)
             ' New cap is what the remaining master can still buy, plus this control's current
             ' value, so a control can keep its own amount while others draw the master down.
-            xctrl.Maximum = Math.Floor(xmaster.Value * (conv ^ (masterrank - cctr))) + xctrl.Value
+            xctrl.Maximum = Math.Floor(xmaster.Value * (conv ^ (masterrank - targetRank))) + xctrl.Value
         Next
         ignoreConvValues = False
     End Sub
@@ -340,8 +340,8 @@ Public Class CoinCalc
         State_ConvButtonEnabled = True
         ignoreConvValues = True
         Dim xcalc As List(Of String) = Dict_ConvRank.Keys.ToList
-        For Each col As String In xcalc
-            Dim xctrl As NumericUpDown = CoinPage_Convert.Controls.Item($"Val_Conv{col}")
+        For Each coin As String In xcalc
+            Dim xctrl As NumericUpDown = CoinPage_Convert.Controls.Item($"Val_Conv{coin}")
             xctrl.Value = 0
             ' StartConvert sets the master's Value before narrowing Maximum, so this range must
             ' cover the bank. A bank above 100000 will not fit.
@@ -357,16 +357,16 @@ Public Class CoinCalc
         ' True means no conversion is in progress, so there is nothing to confirm.
         If State_ConvButtonEnabled Then Exit Sub
         Dim xcalc As List(Of String) = Dict_ConvRank.Keys.ToList
-        For Each col As String In xcalc
-            Dim xctrl As NumericUpDown = CoinPage_Convert.Controls.Item($"Val_Conv{col}")
+        For Each coin As String In xcalc
+            Dim xctrl As NumericUpDown = CoinPage_Convert.Controls.Item($"Val_Conv{coin}")
             ' Enabled boxes are the targets and add to their bank. The disabled one is the master
             ' and replaces its bank with the remainder.
             If xctrl.Enabled Then
-                Dim output = Me.GetType.GetProperty("bank_" + col.ToLower).GetValue(Me)
-                Me.GetType.GetProperty("bank_" + col.ToLower).SetValue(Me,
+                Dim output = Me.GetType.GetProperty("bank_" + coin.ToLower).GetValue(Me)
+                Me.GetType.GetProperty("bank_" + coin.ToLower).SetValue(Me,
                     output + Integer.Parse(xctrl.Value))
             Else
-                Me.GetType.GetProperty("bank_" + col.ToLower).SetValue(Me,
+                Me.GetType.GetProperty("bank_" + coin.ToLower).SetValue(Me,
                     Integer.Parse(xctrl.Value))
             End If
         Next

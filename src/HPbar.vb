@@ -109,17 +109,17 @@ Public Class HPbar
         End Set
     End Property
     ''' <summary>
-    ''' oldMax receives the previous aid value. With isReady False the current-HP change skips the
-    ''' change handler and its log tick, so the new current is then written to the sheet through
-    ''' CurrHp; it never goes below 0. Example: aid 5 to 8 with current 20 below the maximum gives 23.
+    ''' With isReady False the current-HP change skips the change handler and its log tick, so the
+    ''' new current is then written to the sheet through CurrHp; it never goes below 0.
+    ''' Example: aid 5 to 8 with current 20 below the maximum gives 23.
     ''' </summary>
-    Private Sub MakeConsistent_Hp(value As Integer, oldMax As Integer)
+    Private Sub MakeConsistent_Hp(value As Integer, oldAid As Integer)
         If isUndoing = False Then
             isReady = False
             If Val_CurrHp.Value = Val_CurrHp.Maximum Then
                 Val_CurrHp.Value += 0
             Else
-                Val_CurrHp.Value = Math.Max(Val_CurrHp.Minimum, Val_CurrHp.Value + value - (oldMax))
+                Val_CurrHp.Value = Math.Max(Val_CurrHp.Minimum, Val_CurrHp.Value + value - oldAid)
             End If
             isReady = True
             CurrHp = Val_CurrHp.Value
@@ -223,7 +223,7 @@ Public Class HPbar
         ProgressBar1.Value += 50  ' Increase progress
 
         ' Check if progress has reached 100%
-        If ProgressBar1.Value = 500 Then
+        If ProgressBar1.Value = ProgressBar1.Maximum Then
             Action_Timer.Stop()  ' Stop the timer
             Finalise_Change()
             isChanging = False
@@ -396,9 +396,9 @@ Public Class HPbar
             ' The last state is the current one, so the one before it is restored. With isReady
             ' False the setters fill the controls without logging; current is set last so the
             ' maximum already allows it.
-            Dim GetHpChange As String = HpState(HpState.Count - 2)
+            Dim previousState As String = HpState(HpState.Count - 2)
             isReady = False
-            Dim match As Match = Regex.Match(GetHpChange, logPattern)
+            Dim match As Match = Regex.Match(previousState, logPattern)
             If match.Success Then
                 MaxHp = Integer.Parse(match.Groups(2).Value)
                 AidHp = If(match.Groups(3).Success, Integer.Parse(match.Groups(3).Value), 0)
@@ -426,7 +426,7 @@ Public Class HPbar
 
     End Sub
 
-    Private Sub Button_LRest_Click(sender As Object, e As EventArgs) Handles LongRestToolStripMenuItem.Click
+    Private Sub LongRestToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles LongRestToolStripMenuItem.Click
 
         isLongRest = True
 
