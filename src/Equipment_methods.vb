@@ -108,9 +108,8 @@ Public Class Equipment_methods
     End Sub
 
     Private Shared Sub EquipmentXml_Refresh(xlist As List(Of EquipmentBox))
-        Dim LAttributes As XmlAttributeCollection = EquipmentXml.Attributes
         Dim AttributesList As New List(Of XmlAttribute)
-        For Each LAttribute As XmlAttribute In LAttributes
+        For Each LAttribute As XmlAttribute In EquipmentXml.Attributes
             AttributesList.Add(CType(LAttribute.CloneNode(True), XmlAttribute))
         Next
         ' RemoveAll also drops the attributes, such as "slots", so they are copied beforehand and

@@ -80,19 +80,18 @@ Public Class Spell_methods
     ''' Rebuilds the spell element's children in the given order while keeping its attributes.
     ''' </summary>
     Private Shared Sub SpellXml_Refresh(xlist As List(Of Spellbox))
-        Dim ax As XmlAttributeCollection = SpellXml.Attributes
-        Dim bx As New List(Of XmlAttribute)
-        For Each z As XmlAttribute In ax
-            bx.Add(z.CloneNode(True))
+        Dim AttributesList As New List(Of XmlAttribute)
+        For Each z As XmlAttribute In SpellXml.Attributes
+            AttributesList.Add(z.CloneNode(True))
         Next
         ' RemoveAll drops attributes as well as children, and the attribute collection is live.
-        ' The copies in bx are what bring "slots" and the rest back after the children are
-        ' re-appended in xlist order.
+        ' The copies in AttributesList are what bring "slots" and the rest back after the children
+        ' are re-appended in xlist order.
         SpellXml.RemoveAll()
         ' Each box's BoxInfo.xmldoc must belong to this document. The order of xlist becomes the
         ' saved order of the items.
         xlist.ForEach(Sub(x) SpellXml.AppendChild(x.BoxInfo.xmldoc))
-        bx.ForEach(Sub(x) SpellXml.SetAttribute(x.Name, x.Value))
+        AttributesList.ForEach(Sub(x) SpellXml.SetAttribute(x.Name, x.Value))
     End Sub
     Public Shared Sub StartReorder(sender As Object, e As MouseEventArgs)
         If e.Button = MouseButtons.Left Then
@@ -240,12 +239,12 @@ Public Class Spell_methods
     Public Shared Sub InsertPickedSpell(sender As ToolStripMenuItem, e As ToolStripItemClickedEventArgs)
         Dim pickedname As String = e.ClickedItem.Text
         Dim source As Control = Form1.SpellMenuStrip.SourceControl
-        Dim samesource As String = sender.Text
-        Dim storestring As New Dictionary(Of String, String)
+        Dim caption As String = sender.Text
+        Dim foundSpells As New Dictionary(Of String, String)
         ' The level comes from the caption of the submenu that was clicked. Every submenu wired to
         ' this handler, class lists included, needs a caption starting with "Cantrip" or with "1st
         ' Level" to "9th Level". Any other caption finds nothing and ends at the message below.
-        If samesource.StartsWith("Cantrip") Then
+        If caption.StartsWith("Cantrip") Then
             ' Splitting on the characters of NewLine cuts at CR and at LF on Windows but only at LF
             ' under Mono, where CRLF endings would leave a CR on every name. So the resource files
             ' have LF endings, which give one entry per line on both. RemoveEmptyEntries drops
@@ -255,71 +254,71 @@ Public Class Spell_methods
                 ' picked name, not one that only starts with it. Two lines with the same name make
                 ' Add throw. Text after a second colon is dropped.
                 If spell.StartsWith(pickedname & ":") Then
-                    storestring.Add(spell.Split(":")(0), spell.Split(":")(1))
+                    foundSpells.Add(spell.Split(":")(0), spell.Split(":")(1))
                 End If
             Next
-        ElseIf samesource.StartsWith("1st Level") Then
+        ElseIf caption.StartsWith("1st Level") Then
             For Each spell As String In My.Resources._1stspell_lib.Split(Environment.NewLine.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
                 If spell.StartsWith(pickedname & ":") Then
-                    storestring.Add(spell.Split(":")(0), spell.Split(":")(1))
+                    foundSpells.Add(spell.Split(":")(0), spell.Split(":")(1))
                 End If
             Next
-        ElseIf samesource.StartsWith("2nd Level") Then
+        ElseIf caption.StartsWith("2nd Level") Then
             For Each spell As String In My.Resources._2ndspell_lib.Split(Environment.NewLine.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
                 If spell.StartsWith(pickedname & ":") Then
-                    storestring.Add(spell.Split(":")(0), spell.Split(":")(1))
+                    foundSpells.Add(spell.Split(":")(0), spell.Split(":")(1))
                 End If
             Next
-        ElseIf samesource.StartsWith("3rd Level") Then
+        ElseIf caption.StartsWith("3rd Level") Then
             For Each spell As String In My.Resources._3rdspell_lib.Split(Environment.NewLine.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
                 If spell.StartsWith(pickedname & ":") Then
-                    storestring.Add(spell.Split(":")(0), spell.Split(":")(1))
+                    foundSpells.Add(spell.Split(":")(0), spell.Split(":")(1))
                 End If
             Next
-        ElseIf samesource.StartsWith("4th Level") Then
+        ElseIf caption.StartsWith("4th Level") Then
             For Each spell As String In My.Resources._4thspell_lib.Split(Environment.NewLine.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
                 If spell.StartsWith(pickedname & ":") Then
-                    storestring.Add(spell.Split(":")(0), spell.Split(":")(1))
+                    foundSpells.Add(spell.Split(":")(0), spell.Split(":")(1))
                 End If
             Next
-        ElseIf samesource.StartsWith("5th Level") Then
+        ElseIf caption.StartsWith("5th Level") Then
             For Each spell As String In My.Resources._5thspell_lib.Split(Environment.NewLine.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
                 If spell.StartsWith(pickedname & ":") Then
-                    storestring.Add(spell.Split(":")(0), spell.Split(":")(1))
+                    foundSpells.Add(spell.Split(":")(0), spell.Split(":")(1))
                 End If
             Next
-        ElseIf samesource.StartsWith("6th Level") Then
+        ElseIf caption.StartsWith("6th Level") Then
             For Each spell As String In My.Resources._6thspell_lib.Split(Environment.NewLine.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
                 If spell.StartsWith(pickedname & ":") Then
-                    storestring.Add(spell.Split(":")(0), spell.Split(":")(1))
+                    foundSpells.Add(spell.Split(":")(0), spell.Split(":")(1))
                 End If
             Next
-        ElseIf samesource.StartsWith("7th Level") Then
+        ElseIf caption.StartsWith("7th Level") Then
             For Each spell As String In My.Resources._7thspell_lib.Split(Environment.NewLine.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
                 If spell.StartsWith(pickedname & ":") Then
-                    storestring.Add(spell.Split(":")(0), spell.Split(":")(1))
+                    foundSpells.Add(spell.Split(":")(0), spell.Split(":")(1))
                 End If
             Next
-        ElseIf samesource.StartsWith("8th Level") Then
+        ElseIf caption.StartsWith("8th Level") Then
             For Each spell As String In My.Resources._8thspell_lib.Split(Environment.NewLine.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
                 If spell.StartsWith(pickedname & ":") Then
-                    storestring.Add(spell.Split(":")(0), spell.Split(":")(1))
+                    foundSpells.Add(spell.Split(":")(0), spell.Split(":")(1))
                 End If
             Next
-        ElseIf samesource.StartsWith("9th Level") Then
+        ElseIf caption.StartsWith("9th Level") Then
             For Each spell As String In My.Resources._9thspell_lib.Split(Environment.NewLine.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
                 If spell.StartsWith(pickedname & ":") Then
-                    storestring.Add(spell.Split(":")(0), spell.Split(":")(1))
+                    foundSpells.Add(spell.Split(":")(0), spell.Split(":")(1))
                 End If
             Next
         End If
         ' Reached when no library line starts with the picked name, or when the caption matched no
         ' level.
-        If storestring.Count < 1 Then
+        If foundSpells.Count < 1 Then
             MessageBox.Show("Spell not found in library. Robin must have forgotten, please remind him.")
             Exit Sub
         End If
-        FillPickedSpell(source, samesource, storestring.First)
+        FillPickedSpell(source, caption, foundSpells.First)
     End Sub
     ''' <summary>
     ''' Fills an empty card from a library entry (name and text), at the level that starts the
@@ -347,74 +346,74 @@ Public Class Spell_methods
     Public Shared Function Spell_Search(xtext As String)
         Dim list As New List(Of String)
         Dim searchtext As String = xtext.ToLower()
-        For Each cat As String In My.Resources.cantrips.Split(Environment.NewLine.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
-            If cat.ToLower.Contains(searchtext) Then
-                list.Add("Cantrip - " & cat)
+        For Each spellName As String In My.Resources.cantrips.Split(Environment.NewLine.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
+            If spellName.ToLower.Contains(searchtext) Then
+                list.Add("Cantrip - " & spellName)
             End If
         Next
-        For Each cat As String In My.Resources._1stspella.Split(Environment.NewLine.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
-            If cat.ToLower.Contains(searchtext) Then
-                list.Add("1st Level - " & cat)
+        For Each spellName As String In My.Resources._1stspella.Split(Environment.NewLine.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
+            If spellName.ToLower.Contains(searchtext) Then
+                list.Add("1st Level - " & spellName)
             End If
         Next
-        For Each cat As String In My.Resources._1stspellh.Split(Environment.NewLine.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
-            If cat.ToLower.Contains(searchtext) Then
-                list.Add("1st Level - " & cat)
+        For Each spellName As String In My.Resources._1stspellh.Split(Environment.NewLine.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
+            If spellName.ToLower.Contains(searchtext) Then
+                list.Add("1st Level - " & spellName)
             End If
         Next
-        For Each cat As String In My.Resources._2ndspella.Split(Environment.NewLine.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
-            If cat.ToLower.Contains(searchtext) Then
-                list.Add("2nd Level - " & cat)
+        For Each spellName As String In My.Resources._2ndspella.Split(Environment.NewLine.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
+            If spellName.ToLower.Contains(searchtext) Then
+                list.Add("2nd Level - " & spellName)
             End If
         Next
-        For Each cat As String In My.Resources._2ndspellh.Split(Environment.NewLine.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
-            If cat.ToLower.Contains(searchtext) Then
-                list.Add("2nd Level - " & cat)
+        For Each spellName As String In My.Resources._2ndspellh.Split(Environment.NewLine.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
+            If spellName.ToLower.Contains(searchtext) Then
+                list.Add("2nd Level - " & spellName)
             End If
         Next
-        For Each cat As String In My.Resources._3rdspella.Split(Environment.NewLine.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
-            If cat.ToLower.Contains(searchtext) Then
-                list.Add("3rd Level - " & cat)
+        For Each spellName As String In My.Resources._3rdspella.Split(Environment.NewLine.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
+            If spellName.ToLower.Contains(searchtext) Then
+                list.Add("3rd Level - " & spellName)
             End If
         Next
-        For Each cat As String In My.Resources._3rdspellh.Split(Environment.NewLine.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
-            If cat.ToLower.Contains(searchtext) Then
-                list.Add("3rd Level - " & cat)
+        For Each spellName As String In My.Resources._3rdspellh.Split(Environment.NewLine.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
+            If spellName.ToLower.Contains(searchtext) Then
+                list.Add("3rd Level - " & spellName)
             End If
         Next
-        For Each cat As String In My.Resources._4thspella.Split(Environment.NewLine.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
-            If cat.ToLower.Contains(searchtext) Then
-                list.Add("4th Level - " & cat)
+        For Each spellName As String In My.Resources._4thspella.Split(Environment.NewLine.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
+            If spellName.ToLower.Contains(searchtext) Then
+                list.Add("4th Level - " & spellName)
             End If
         Next
-        For Each cat As String In My.Resources._5thspella.Split(Environment.NewLine.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
-            If cat.ToLower.Contains(searchtext) Then
-                list.Add("5th Level - " & cat)
+        For Each spellName As String In My.Resources._5thspella.Split(Environment.NewLine.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
+            If spellName.ToLower.Contains(searchtext) Then
+                list.Add("5th Level - " & spellName)
             End If
         Next
-        For Each cat As String In My.Resources._5thspellh.Split(Environment.NewLine.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
-            If cat.ToLower.Contains(searchtext) Then
-                list.Add("5th Level - " & cat)
+        For Each spellName As String In My.Resources._5thspellh.Split(Environment.NewLine.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
+            If spellName.ToLower.Contains(searchtext) Then
+                list.Add("5th Level - " & spellName)
             End If
         Next
-        For Each cat As String In My.Resources._6thspella.Split(Environment.NewLine.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
-            If cat.ToLower.Contains(searchtext) Then
-                list.Add("6th Level - " & cat)
+        For Each spellName As String In My.Resources._6thspella.Split(Environment.NewLine.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
+            If spellName.ToLower.Contains(searchtext) Then
+                list.Add("6th Level - " & spellName)
             End If
         Next
-        For Each cat As String In My.Resources._7thspella.Split(Environment.NewLine.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
-            If cat.ToLower.Contains(searchtext) Then
-                list.Add("7th Level - " & cat)
+        For Each spellName As String In My.Resources._7thspella.Split(Environment.NewLine.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
+            If spellName.ToLower.Contains(searchtext) Then
+                list.Add("7th Level - " & spellName)
             End If
         Next
-        For Each cat As String In My.Resources._8thspella.Split(Environment.NewLine.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
-            If cat.ToLower.Contains(searchtext) Then
-                list.Add("8th Level - " & cat)
+        For Each spellName As String In My.Resources._8thspella.Split(Environment.NewLine.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
+            If spellName.ToLower.Contains(searchtext) Then
+                list.Add("8th Level - " & spellName)
             End If
         Next
-        For Each cat As String In My.Resources._9thspella.Split(Environment.NewLine.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
-            If cat.ToLower.Contains(searchtext) Then
-                list.Add("9th Level - " & cat)
+        For Each spellName As String In My.Resources._9thspella.Split(Environment.NewLine.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
+            If spellName.ToLower.Contains(searchtext) Then
+                list.Add("9th Level - " & spellName)
             End If
         Next
         Return list
