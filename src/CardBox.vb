@@ -171,7 +171,7 @@ Public Class Spellbox
             ID_show = True
             ' Level "0" shows "Can". Any other level is looked up in Dict_SpellLevel.
             ID = "Can"
-            If CType(BoxInfo, XmlSpell).Xml_level <> "0" Then
+            If Not CType(BoxInfo, XmlSpell).isCantrip Then
                 ID = Spell_methods.Dict_SpellLevel.Item(CType(BoxInfo, XmlSpell).Xml_level)
             End If
         End If

@@ -54,7 +54,6 @@ Public Class SpellEditor
     End Sub
 
     Private Sub Item_Save_Click(sender As Object, e As EventArgs) Handles Item_Save.Click
-        Dim tmp_isempty = Current_Spell.isEmpty
         ' A spell named "Empty Slot" is saved as an empty slot, and the basic fields are not read.
         If BasicInfo.SpellEditor_NameTitle = "Empty Slot" Then
             Current_Spell.isEmpty = True
@@ -90,7 +89,7 @@ Public Class SpellEditor
         Dim cur_Font As Single = RichText_Long.Font.Size
         ' Tag is "1" or "-1", so a 10pt font becomes 11 or 9. A Font needs a size above 0, so the
         ' text stops shrinking at its last size above 1.
-        If cur_Font + Integer.Parse(sender.Tag) > 0 Then RichText_Long.Font = New Font(RichText_Long.Font.FontFamily, (cur_Font + 1 * Integer.Parse(sender.Tag)))
+        If cur_Font + Integer.Parse(sender.Tag) > 0 Then RichText_Long.Font = New Font(RichText_Long.Font.FontFamily, (cur_Font + Integer.Parse(sender.Tag)))
     End Sub
 
     'more Option

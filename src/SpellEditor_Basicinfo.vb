@@ -280,8 +280,7 @@ Public Class SpellEditor_Basicinfo
     '#######################################
 
     Private Sub ColorButton_Click(sender As Object, e As EventArgs)
-        Dim xval = SpellEditor_Color
-        xval = Form1.SheetColObj.AskInput(xval)
+        Dim xval = Form1.SheetColObj.AskInput(SpellEditor_Color)
         SpellEditor.SpellEditor_Name.BackColor = xval
         SpellEditor.ColorButton.BackColor = xval
         For Each ctrl As ActionText In SpellEditor.Flow_DiceTray.Controls.OfType(Of ActionText)

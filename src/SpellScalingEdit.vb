@@ -94,7 +94,6 @@ Public Class SpellScalingEdit
     End Sub
     Public Overrides Sub Update_Xml()
         Dim grid_tboxes As List(Of TextBox) = Me.Controls.OfType(Of TextBox)().ToList
-        Dim grid_labels = grid_tboxes.Select(Of Label)(Function(x) CType(x.Tag, Label)).ToList
         For Each tbox As TextBox In grid_tboxes
             ' Scaling text goes back into the XmlSpellDamage only when this is called. Edits in
             ' the boxes do nothing until then.

@@ -310,16 +310,16 @@ Public Class Spells
             ' entry for no upcasting. Otherwise the window reads the three parts with CInt when it
             ' opens and takes Mod by the level step c, so each must be a number and c not 0. The
             ' prompt repeats until the check passes.
-            Dim PromptMessage As String = InputBox("Enter Information on Upcasting" + vbCrLf + "Dice Increase-Minimum level-Level Increments Required. Enter -- for cantrip", "Upcasting information", UpcastInfo(0) + "-" + UpcastInfo(1) + "-" + UpcastInfo(2))
-            Dim Fail As Boolean = False
-            While Not Fail
+            Dim UpcastInput As String = InputBox("Enter Information on Upcasting" + vbCrLf + "Dice Increase-Minimum level-Level Increments Required. Enter -- for cantrip", "Upcasting information", UpcastInfo(0) + "-" + UpcastInfo(1) + "-" + UpcastInfo(2))
+            Dim Accepted As Boolean = False
+            While Not Accepted
                 Try
-                    Dim y = PromptMessage.Split("-")(2)
-                    If PromptMessage.Split("-")(0) <> "" AndAlso PromptMessage.Split("-").Take(3).Select(Function(p) CInt(p)).ToArray()(2) = 0 Then Throw New FormatException()
-                    Form1.PlayerStat(12)(SpellnameIni + "-Upcast") = PromptMessage.Replace("-", ";")
-                    Fail = True
+                    Dim y = UpcastInput.Split("-")(2)
+                    If UpcastInput.Split("-")(0) <> "" AndAlso UpcastInput.Split("-").Take(3).Select(Function(p) CInt(p)).ToArray()(2) = 0 Then Throw New FormatException()
+                    Form1.PlayerStat(12)(SpellnameIni + "-Upcast") = UpcastInput.Replace("-", ";")
+                    Accepted = True
                 Catch ex As Exception
-                    PromptMessage = InputBox("Wrong Format" + vbCrLf + "Dice Increase-Minimum leve-;Level Increments Required. Enter -- for cantrip", "Upcasting information", PromptMessage)
+                    UpcastInput = InputBox("Wrong Format" + vbCrLf + "Dice Increase-Minimum leve-;Level Increments Required. Enter -- for cantrip", "Upcasting information", UpcastInput)
                 End Try
             End While
         Else
@@ -347,16 +347,16 @@ Public Class Spells
                 ElseIf item.Key = SpellnameIni + "-Color" Then
                     Res.Add(Spellname.Text + "-Color", SelectedColor.ToArgb())
                 ElseIf item.Key = SpellnameIni + "-Upcast" Then
-                    Dim PromptMessage As String = InputBox("Enter Information on Upcasting" + vbCrLf + "Dice Increase-Minimum level-Level Increments Required. Enter -- for cantrip", "Upcasting information", UpcastInfo(0) + "-" + UpcastInfo(1) + "-" + UpcastInfo(2))
-                    Dim Fail As Boolean = False
-                    While Not Fail
+                    Dim UpcastInput As String = InputBox("Enter Information on Upcasting" + vbCrLf + "Dice Increase-Minimum level-Level Increments Required. Enter -- for cantrip", "Upcasting information", UpcastInfo(0) + "-" + UpcastInfo(1) + "-" + UpcastInfo(2))
+                    Dim Accepted As Boolean = False
+                    While Not Accepted
                         Try
-                            Dim y = PromptMessage.Split("-")(2)
-                            If PromptMessage.Split("-")(0) <> "" AndAlso PromptMessage.Split("-").Take(3).Select(Function(p) CInt(p)).ToArray()(2) = 0 Then Throw New FormatException()
-                            Res.Add(Spellname.Text + "-Upcast", PromptMessage.Replace("-", ";"))
-                            Fail = True
+                            Dim y = UpcastInput.Split("-")(2)
+                            If UpcastInput.Split("-")(0) <> "" AndAlso UpcastInput.Split("-").Take(3).Select(Function(p) CInt(p)).ToArray()(2) = 0 Then Throw New FormatException()
+                            Res.Add(Spellname.Text + "-Upcast", UpcastInput.Replace("-", ";"))
+                            Accepted = True
                         Catch ex As Exception
-                            PromptMessage = InputBox("Wrong Format" + vbCrLf + "Dice Increase-Minimum level-Level Increments Required. Enter -- for cantrip", "Upcasting information", PromptMessage)
+                            UpcastInput = InputBox("Wrong Format" + vbCrLf + "Dice Increase-Minimum level-Level Increments Required. Enter -- for cantrip", "Upcasting information", UpcastInput)
                         End Try
                     End While
                 Else
