@@ -6,10 +6,10 @@ Public Class Equipment
     Public EquipmentSlot As Button = Nothing
 
     Private Sub Item_Save_Click(sender As Object, e As EventArgs) Handles Item_Save.Click
-        Dim EmptySlot As String = EquipmentSlot.Text
+        Dim OldItemName As String = EquipmentSlot.Text
         Dim ItemName As String = ItemEditor_Name.Text
         ' Items are kept by name, so a name that another slot holds is refused.
-        If ItemName <> EmptySlot AndAlso Form1.PlayerStat(10).ContainsKey(ItemName) Then
+        If ItemName <> OldItemName AndAlso Form1.PlayerStat(10).ContainsKey(ItemName) Then
             MessageBox.Show("Another slot already holds an item of this name.")
             Exit Sub
         End If
@@ -33,7 +33,7 @@ Public Class Equipment
         EquipmentSlot.Text = ItemName
         Form1.ToolTip1.SetToolTip(EquipmentSlot, ToolTip_Text)
 
-        If ItemName = EmptySlot Then
+        If ItemName = OldItemName Then
             'changing the short description or long description
             Form1.PlayerStat(10)(ItemName) = ToolTip_Text & "|" & TextItemEditor & "|" & itemColor.ToArgb
             Equipment_methods.EquipmentLong(ItemName) = Join(TextItemEditor.Split("^"), vbNewLine)
@@ -41,7 +41,7 @@ Public Class Equipment
             'changing the Name of the Container
             Dim UpdatedDictionary As New Dictionary(Of String, Object)
             For Each i As KeyValuePair(Of String, Object) In Form1.PlayerStat(10)
-                If i.Key = EmptySlot Then
+                If i.Key = OldItemName Then
                     UpdatedDictionary.Add((ItemName), ToolTip_Text & "|" & TextItemEditor & "|" & itemColor.ToArgb)
                 Else
                     UpdatedDictionary.Add(i.Key, i.Value)
@@ -51,7 +51,7 @@ Public Class Equipment
             For Each i As KeyValuePair(Of String, Object) In UpdatedDictionary
                 Form1.PlayerStat(10).Add(i.Key, i.Value)
             Next
-            Equipment_methods.EquipmentLong.Remove(EmptySlot)
+            Equipment_methods.EquipmentLong.Remove(OldItemName)
             Equipment_methods.EquipmentLong.Add((ItemName), Join(TextItemEditor.Split("^"), vbNewLine))
         End If
         ' An "Empty_" label is hidden by drawing it in the background colour.
@@ -65,7 +65,7 @@ Public Class Equipment
     End Sub
 
     Private Sub Item_Remove_Click(sender As Object, e As EventArgs) Handles Item_Remove.Click
-        Dim EmptySlot As String = EquipmentSlot.Text
+        Dim OldItemName As String = EquipmentSlot.Text
         EquipmentSlot.BackColor = Color.Gray
         EquipmentSlot.ForeColor = Color.Gray
 
@@ -74,13 +74,12 @@ Public Class Equipment
         Dim slotNumber As Integer = EquipmentSlot.Name.Split("_")(1)
         EquipmentSlot.Text = "Empty_" & slotNumber
         Form1.ToolTip1.SetToolTip(EquipmentSlot, "")
-        Equipment_methods.EquipmentLong.Remove(EmptySlot)
+        Equipment_methods.EquipmentLong.Remove(OldItemName)
 
         Dim UpdatedDictionary As New Dictionary(Of String, Object)
         For Each i As KeyValuePair(Of String, Object) In Form1.PlayerStat(10)
-            If i.Key = EmptySlot Then
-                ' -8355712 is Color.Gray.ToArgb() (0xFF808080), matching the colour set above.
-                UpdatedDictionary.Add("Empty_" & slotNumber, "||-8355712")
+            If i.Key = OldItemName Then
+                UpdatedDictionary.Add("Empty_" & slotNumber, "||" & Color.Gray.ToArgb)
             Else
                 UpdatedDictionary.Add(i.Key, i.Value)
             End If
@@ -96,8 +95,7 @@ Public Class Equipment
         Form1.ColorEditor.Color = sender.BackColor
         If Form1.ColorEditor.ShowDialog = DialogResult.OK Then
 
-            Dim C As Color = Form1.ColorEditor.Color
-            SelectedColor = C
+            SelectedColor = Form1.ColorEditor.Color
             ItemEditor_Name.BackColor = SelectedColor
             sender.BackColor = SelectedColor
 

@@ -300,18 +300,17 @@ Public Class EquipmentEditor
     End Sub
 
     Private Sub ColorButton_Click(sender As Button, e As EventArgs) Handles ColorButton.Click
-        Dim ammoBox = ItemEditor_Color
-        ammoBox = Form1.SheetColObj.AskInput(ammoBox)
+        Dim pickedColor = Form1.SheetColObj.AskInput(ItemEditor_Color)
         ' With isReady off the setter fills only the controls; Save writes the colour to ItemInfo.
         isReady = False
-        ItemEditor_Color = ammoBox
+        ItemEditor_Color = pickedColor
         isReady = True
-        ItemEditor_Name.BackColor = ammoBox
-        ColorButton.BackColor = ammoBox
+        ItemEditor_Name.BackColor = pickedColor
+        ColorButton.BackColor = pickedColor
 
         For Each action In Flow_DiceTray.Controls.OfType(Of ActionText)
 
-            action.TextCol = ammoBox
+            action.TextCol = pickedColor
         Next
     End Sub
 
@@ -354,11 +353,11 @@ Public Class EquipmentEditor
         Dim checklst = CType(sender, CheckedListBox)
         For Each istring As String In checklst.Items
             Dim stringChecked As Boolean = checklst.GetItemChecked(checklst.Items.IndexOf(istring))
-            Dim str As NumericUpDown = Panel1.Controls($"Val_ModMax{istring.ToLower}")
-            str.Enabled = stringChecked
+            Dim maxBox As NumericUpDown = Panel1.Controls($"Val_ModMax{istring.ToLower}")
+            maxBox.Enabled = stringChecked
 
             If Not stringChecked Then
-                str.Value = Nothing
+                maxBox.Value = Nothing
             End If
         Next
     End Sub
