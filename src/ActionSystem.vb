@@ -91,31 +91,31 @@ Public Class ActionSystem
         Return New ActionBox(xbox.BoxInfo)
     End Function
 
-    Public Shared Function Write_SpellDamage(xbox As XmlSpellDamage) As DiceText
-        Return New DiceText(0.42, xbox) With {
-            .Title = xbox.Xml_diceDescription,
-            .TextCol = xbox.ParentNode.ParentNode.BoxCol,
-            .DiceCol = xbox.ParentNode.ParentNode.BoxCol,
+    Public Shared Function Write_SpellDamage(xdamage As XmlSpellDamage) As DiceText
+        Return New DiceText(0.42, xdamage) With {
+            .Title = xdamage.Xml_diceDescription,
+            .TextCol = xdamage.ParentNode.ParentNode.BoxCol,
+            .DiceCol = xdamage.ParentNode.ParentNode.BoxCol,
             .Ready = True,
-            .Tag = xbox
+            .Tag = xdamage
         }
     End Function
 
-    Public Shared Function Write_ItemDamage(xbox As XmlDamage) As DiceText
-        Return New DiceText(0.42, xbox) With {
-            .Title = xbox.Xml_diceDescription,
-            .TextCol = xbox.ParentNode.ParentNode.BoxCol,
-            .DiceCol = xbox.ParentNode.ParentNode.BoxCol,
+    Public Shared Function Write_ItemDamage(xdamage As XmlDamage) As DiceText
+        Return New DiceText(0.42, xdamage) With {
+            .Title = xdamage.Xml_diceDescription,
+            .TextCol = xdamage.ParentNode.ParentNode.BoxCol,
+            .DiceCol = xdamage.ParentNode.ParentNode.BoxCol,
             .Ready = True,
-            .Tag = xbox
+            .Tag = xdamage
         }
     End Function
 
-    Public Shared Function GenerateDamageString(xbox As XmlDamage) As String
-        Dim totalmod As Integer = CInt(xbox.Xml_extraflatdmg)
+    Public Shared Function GenerateDamageString(xdamage As XmlDamage) As String
+        Dim totalmod As Integer = CInt(xdamage.Xml_extraflatdmg)
         ' Empty entries from the comma split count as 0, so an empty mod list adds nothing. Flat 2
         ' with a +3 mod gives "+5".
-        totalmod += xbox.Xml_extramoddmg.Split(",").Sum(Function(x)
+        totalmod += xdamage.Xml_extramoddmg.Split(",").Sum(Function(x)
                                                             Return If(String.IsNullOrEmpty(x), 0, Form1.GetMod(x))
                                                         End Function)
 
@@ -128,22 +128,22 @@ Public Class ActionSystem
             damageModString = CStr(totalmod)
         End If
 
-        Dim damageSaveHalfString As String = If(xbox.Xml_damageSaveHalf, " or half", "")
+        Dim damageSaveHalfString As String = If(xdamage.Xml_damageSaveHalf, " or half", "")
 
-        Return $"{damageModString} {xbox.Xml_damageType}{damageSaveHalfString}"
+        Return $"{damageModString} {xdamage.Xml_damageType}{damageSaveHalfString}"
     End Function
-    Public Shared Function GenerateSpellDiceString(xbox As XmlSpellDamage) As String
+    Public Shared Function GenerateSpellDiceString(xdamage As XmlSpellDamage) As String
         Dim curdice As String
-        Dim xCantrip As XmlSpellDamageGroup = xbox.ParentNode
+        Dim damageGroup As XmlSpellDamageGroup = xdamage.ParentNode
         ' Or does not short-circuit, so ParentNode is read even when scaling is empty and must not
         ' be Nothing.
-        If String.IsNullOrEmpty(xbox.Xml_scaling) Or Not xCantrip.isCantrip Then
-            curdice = xbox.Xml_basedice
+        If String.IsNullOrEmpty(xdamage.Xml_scaling) Or Not damageGroup.isCantrip Then
+            curdice = xdamage.Xml_basedice
         Else
-            curdice = xbox.Xml_basedice
+            curdice = xdamage.Xml_basedice
             ' Dropping "and" and spaces turns each comma-separated entry into the "5thlevel(2d10)"
             ' shape the regex expects.
-            Dim levelranges As String() = xbox.Xml_scaling.Replace("and", "").Replace(" ", "").Split(",")
+            Dim levelranges As String() = xdamage.Xml_scaling.Replace("and", "").Replace(" ", "").Split(",")
             ' Later entries overwrite earlier ones once the level is reached, so entries must be
             ' listed in ascending level order. With 5th (2d10), 11th (3d10) and 17th (4d10) at
             ' level 12, the result is 3d10.
@@ -160,15 +160,15 @@ Public Class ActionSystem
         Return curdice
     End Function
 
-    Public Shared Function GenerateToHitString(xbox As XmlDamage) As String
-        If String.IsNullOrEmpty(xbox.Xml_tohittype) Then Return ""
+    Public Shared Function GenerateToHitString(xdamage As XmlDamage) As String
+        If String.IsNullOrEmpty(xdamage.Xml_tohittype) Then Return ""
 
-        Dim tohit_attack As Integer = CInt(xbox.Xml_tohitflat + If(xbox.Xml_tohitProf, Form1.Current_Character.Proficiency, 0))
-        tohit_attack += xbox.Xml_tohitmod.Split(",").Sum(Function(x)
+        Dim tohit_attack As Integer = CInt(xdamage.Xml_tohitflat + If(xdamage.Xml_tohitProf, Form1.Current_Character.Proficiency, 0))
+        tohit_attack += xdamage.Xml_tohitmod.Split(",").Sum(Function(x)
                                                              Return If(String.IsNullOrEmpty(x), 0, Form1.GetMod(x))
                                                          End Function)
         Dim tohit_attack_string As String = ""
-        If xbox.Xml_tohittype.Contains("Save") Then
+        If xdamage.Xml_tohittype.Contains("Save") Then
             ' A save uses 8 plus proficiency plus the mods. Proficiency 2 and a +3 mod give
             ' "DC13".
             tohit_attack += 8
@@ -178,7 +178,7 @@ Public Class ActionSystem
             tohit_attack_string = If(tohit_attack >= 0, $"+{tohit_attack}", tohit_attack)
         End If
 
-        Return $"{xbox.Xml_tohittype} {tohit_attack_string}"
+        Return $"{xdamage.Xml_tohittype} {tohit_attack_string}"
     End Function
 
 
@@ -296,7 +296,7 @@ Public Class ActionSystem
                 .Location = New Point(0, pointy)
             }
 
-            Dim pnlExtra As New Label With {
+            Dim lblExtra As New Label With {
                 .Text = "Extra",
                 .Location = New Point(pointx - 3, pointy),
                 .Width = 35,
@@ -305,11 +305,11 @@ Public Class ActionSystem
             }
             val_extra = New NumericUpDown() With {
                 .Value = extra,
-                .Location = New Point(pointx - 3 + pnlExtra.Width, pointy),
+                .Location = New Point(pointx - 3 + lblExtra.Width, pointy),
                 .Width = 40
             }
             Me.Controls.Add(check_condition)
-            Me.Controls.Add(pnlExtra)
+            Me.Controls.Add(lblExtra)
             Me.Controls.Add(val_extra)
 
             Me.Height = val_extra.Bottom

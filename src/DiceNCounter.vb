@@ -4,7 +4,7 @@ Public Class DiceNCounter : Inherits GroupBox
     ''' The keys are face counts held as strings, and each one selects the routine that paints that
     ''' die.
     ''' </summary>
-    Dim Dict_diceimgpath As New Dictionary(Of String, Action(Of PaintEventArgs)) From {
+    Dim Dict_DiceDrawers As New Dictionary(Of String, Action(Of PaintEventArgs)) From {
             {"20", AddressOf Draw_d20},
             {"12", AddressOf Draw_d12},
             {"10", AddressOf Draw_d10},
@@ -88,8 +88,8 @@ Public Class DiceNCounter : Inherits GroupBox
         Me.Controls.Add(diceimg)
 
         ' Drawing happens on the PictureBox, not on the group box, and goes through the dictionary
-        ' lookup in dicecol_paint.
-        AddHandler diceimg.Paint, AddressOf dicecol_paint
+        ' lookup in diceimg_Paint.
+        AddHandler diceimg.Paint, AddressOf diceimg_Paint
     End Sub
 
     Public Property DiceType As String
@@ -169,7 +169,7 @@ Public Class DiceNCounter : Inherits GroupBox
             g1.DrawLine(Me.dicepen, pt(0), pt(1))
         Next
 
-        Dim font20 = New Font("Arial", Int32.Parse(Math.Floor(20 * Me.PanelSize)), FontStyle.Bold)
+        Dim font20 = New Font("Arial", CInt(Math.Floor(20 * Me.PanelSize)), FontStyle.Bold)
         Dim sz20 = e.Graphics.MeasureString("20", font20)
         ' The label is centred, then both coordinates are scaled, which nudges it right and down
         ' by an amount that grows with the panel size.
@@ -228,7 +228,7 @@ Public Class DiceNCounter : Inherits GroupBox
             g1.DrawLine(Me.dicepen, pt(0), pt(1))
         Next
 
-        Dim font12 = New Font("Arial", Int32.Parse(Math.Floor(20 * Me.PanelSize)), FontStyle.Bold)
+        Dim font12 = New Font("Arial", CInt(Math.Floor(20 * Me.PanelSize)), FontStyle.Bold)
         Dim sz12 = e.Graphics.MeasureString("12", font12)
         Dim text12 = New PointF((ctr12 - sz12.Width / 2) * 1.02, (ctr12 - sz12.Height / 2) * 1.15)
         g1.DrawString("12", font12, Brushes.Black, text12)
@@ -287,7 +287,7 @@ Public Class DiceNCounter : Inherits GroupBox
 
 
         '10
-        Dim font10 = New Font("Arial", Int32.Parse(Math.Floor(20 * Me.PanelSize)), FontStyle.Bold)
+        Dim font10 = New Font("Arial", CInt(Math.Floor(20 * Me.PanelSize)), FontStyle.Bold)
         Dim sz10 = e.Graphics.MeasureString("10", font10)
         ' Subtracting four-fifths of the label height instead of half raises "10" above centre.
         Dim text10 = New PointF((ctr10 - sz10.Width / 2) * 1.02, (ctr10 - 4 * sz10.Height / 5) * 1.15)
@@ -329,7 +329,7 @@ Public Class DiceNCounter : Inherits GroupBox
             g8.DrawLine(Me.dicepen, pt(0), pt(1))
         Next
 
-        Dim font8 = New Font("Arial", Int32.Parse(Math.Floor(20 * Me.PanelSize)), FontStyle.Bold)
+        Dim font8 = New Font("Arial", CInt(Math.Floor(20 * Me.PanelSize)), FontStyle.Bold)
         Dim sz8 = e.Graphics.MeasureString("8", font8)
         Dim text8 = New PointF((ctr8 - sz8.Width / 2) * 1.02, (ctr8 - (4 * sz8.Height / 7)) * 1.15)
         g8.DrawString("8", font8, Brushes.Black, text8)
@@ -358,7 +358,7 @@ Public Class DiceNCounter : Inherits GroupBox
         'black
         g6.DrawPolygon(Me.dicepen, pts6)
         '6
-        Dim font6 = New Font("Arial", Int32.Parse(Math.Floor(20 * Me.PanelSize)), FontStyle.Bold)
+        Dim font6 = New Font("Arial", CInt(Math.Floor(20 * Me.PanelSize)), FontStyle.Bold)
         Dim sz6 = e.Graphics.MeasureString("6", font6)
         Dim text6 = New PointF((ctr6 - sz6.Width / 2) * 1.02, (ctr6 - sz6.Height / 2) * 1.15)
         g6.DrawString("6", font6, Brushes.Black, text6)
@@ -380,7 +380,7 @@ Public Class DiceNCounter : Inherits GroupBox
             pts4(i) = New PointF(x, y)
         Next
 
-        Dim font4 = New Font("Arial", Int32.Parse(Math.Floor(20 * Me.PanelSize)), FontStyle.Bold)
+        Dim font4 = New Font("Arial", CInt(Math.Floor(20 * Me.PanelSize)), FontStyle.Bold)
         Dim sz4 = e.Graphics.MeasureString("4", font4)
         Dim pts4_inside As PointF() = New PointF(2) {}
         ' The inner triangle's radius comes from the measured label width, so the font must be
@@ -414,10 +414,10 @@ Public Class DiceNCounter : Inherits GroupBox
         g4.DrawString("4", font4, Brushes.Black, text4)
     End Sub
 
-    Private Sub dicecol_paint(sender As Object, e As PaintEventArgs)
-        ' DiceType must exactly match a key of Dict_diceimgpath before the picture first paints.
+    Private Sub diceimg_Paint(sender As Object, e As PaintEventArgs)
+        ' DiceType must exactly match a key of Dict_DiceDrawers before the picture first paints.
         ' Nothing or any other text throws KeyNotFoundException here.
-        Me.Dict_diceimgpath(Me.DiceType).Invoke(e)
+        Me.Dict_DiceDrawers(Me.DiceType).Invoke(e)
 
     End Sub
 End Class
