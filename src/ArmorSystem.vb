@@ -85,22 +85,22 @@ Public Class ArmorSystem
         Sub New(xml_armor As XmlArmor)
             Dim colx As Integer = 0
             Dim coly As Integer = 0
-            Dim wx As Integer = 55
-            Dim wy As Integer = 40
+            Dim labelWidth As Integer = 55
+            Dim valueWidth As Integer = 40
             Dim count As Integer = 1
-            Dim lbl_baseAC As New Label With {.Text = "Base AC", .Location = New Point(colx + 5, coly), .Width = wx, .Height = 20}
+            Dim lbl_baseAC As New Label With {.Text = "Base AC", .Location = New Point(colx + 5, coly), .Width = labelWidth, .Height = 20}
             ' The default NumericUpDown range is 0 to 100, and a value outside it throws.
-            val_baseAC = New NumericUpDown With {.Value = xml_armor.BaseAC, .Location = New Point(colx + 5 + wx, coly), .Width = wy}
+            val_baseAC = New NumericUpDown With {.Value = xml_armor.BaseAC, .Location = New Point(colx + 5 + labelWidth, coly), .Width = valueWidth}
             Controls.Add(lbl_baseAC)
             Controls.Add(val_baseAC)
             coly += val_baseAC.Height
             For Each xKey As String In Form1.StatModsSys.Keys
-                Dim chk As New CheckBox With {.Text = xKey.ToUpper, .Name = $"Check_{xKey}", .Checked = xml_armor.ACMod.Keys.Contains(xKey.ToLower), .Width = wx, .Location = New Point(colx, coly)}
+                Dim chk As New CheckBox With {.Text = xKey.ToUpper, .Name = $"Check_{xKey}", .Checked = xml_armor.ACMod.Keys.Contains(xKey.ToLower), .Width = labelWidth, .Location = New Point(colx, coly)}
                 ' ACMod is indexed only for checked keys, which are known to be present.
-                Dim pval As Integer = If(chk.Checked, xml_armor.ACMod(CStr(xKey.ToLower)), 0)
+                Dim pval As Integer = If(chk.Checked, xml_armor.ACMod(xKey.ToLower), 0)
                 ' A stored value of 99 is shown as 0 in the box.
                 pval = If(pval = 99, 0, pval)
-                Dim numb As New NumericUpDown With {.Name = $"Val_{xKey}", .Width = wy, .Location = New Point(colx + wx, coly), .Value = pval}
+                Dim numb As New NumericUpDown With {.Name = $"Val_{xKey}", .Width = valueWidth, .Location = New Point(colx + labelWidth, coly), .Value = pval}
                 Controls.Add(chk)
                 Controls.Add(numb)
                 coly += numb.Height
@@ -127,11 +127,11 @@ Public Class ArmorSystem
             Dim mod_List As New List(Of Func(Of Integer))
             For Each modXml As XmlElement In xnode.SelectNodes("mod")
                 Dim modxText As String = modXml.InnerText
-                Dim maxMax As Integer = Management.StringToInteger_Test(modXml.GetAttribute("max"), 99)
-                ' Each pass declares its own modxText and maxMax, so every lambda keeps its own
+                Dim modCap As Integer = Management.StringToInteger_Test(modXml.GetAttribute("max"), 99)
+                ' Each pass declares its own modxText and modCap, so every lambda keeps its own
                 ' pair. The ability modifier is read when the lambda is invoked, not when it is
                 ' built. With ac 10 and one mod capped at 2, a modifier of 4 gives 12.
-                Dim modx As Func(Of Integer) = Function() Math.Min(Form1.GetMod(modxText), maxMax)
+                Dim modx As Func(Of Integer) = Function() Math.Min(Form1.GetMod(modxText), modCap)
                 mod_List.Add(modx)
             Next
             Return Function() baseval + mod_List.Sum(Function(x) x.Invoke)
@@ -149,11 +149,11 @@ Public Class ArmorSystem
             Dim xModBonus As Integer = 0
             For Each modXml As XmlElement In xpArmor.SelectNodes("mod")
                 Dim modxText As String = modXml.InnerText
-                Dim maxMax As Integer = Management.StringToInteger_Test(modXml.GetAttribute("max"), 99)
+                Dim modCap As Integer = Management.StringToInteger_Test(modXml.GetAttribute("max"), 99)
                 Dim modValue As Integer = Form1.GetMod(modxText)
                 ' Each modifier is capped by its max attribute, or 99 when that attribute is
                 ' absent. Base 11 with modifier 3 and max 2 gives 13.
-                xModBonus += Math.Min(modValue, maxMax)
+                xModBonus += Math.Min(modValue, modCap)
             Next
             Return baseval + xModBonus
         End If
@@ -168,8 +168,7 @@ Public Class ArmorSystem
     Public Shared Sub Read_Equipment()
         Dim xeq_list As New List(Of EquipmentBox)
         For Each eqbox As EquipmentBox In Form1.EquipmentPage_FlowControls.Controls.OfType(Of EquipmentBox)
-            Dim pArmorinfo = eqbox.ItemInfo.PArmor
-            If pArmorinfo Is Nothing Then
+            If eqbox.ItemInfo.PArmor Is Nothing Then
                 ' A box with three controls counts as already carrying the AC button, which
                 ' matches the limit in Add_ACCheck.
                 If eqbox.Controls.Count = 3 Then
@@ -195,8 +194,7 @@ Public Class ArmorSystem
 
     Public Shared Sub Add_ACCheck(xitem As EquipmentBox)
         If xitem.Controls.Count >= 3 Then Exit Sub
-        Dim xpArmor = xitem.ItemInfo.PArmor
-        Dim xaction As New ButtonActionAC(xpArmor) With {.dSize = 15}
+        Dim xaction As New ButtonActionAC(xitem.ItemInfo.PArmor) With {.dSize = 15}
         ' The button sits in the box's bottom-right corner, and BringToFront keeps it above the
         ' box's other controls.
         xaction.Location = New Point(xitem.Width - xaction.Width, xitem.Height - xaction.Height)
@@ -321,7 +319,7 @@ Public Class ArmorSystem
     End Function
     Private Shared Sub TempReset(ByRef xobj As Control)
         ' Setting Transparent has the same effect as Selected = False.
-        CType(xobj, ButtonActionAC).BackColor = Color.Transparent
+        xobj.BackColor = Color.Transparent
         ' Because of ByRef, this clears the shared TempArmor field itself.
         xobj = Nothing
     End Sub

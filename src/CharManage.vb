@@ -113,7 +113,7 @@ Public Class XmlArmor
                 ' (Max2)".
                 acmod_loc.Add(String.Format("{0}{1}", amod.Key.ToUpper, If(amod.Value = 99, "", String.Format(" (Max{0})", amod.Value))))
             Next
-            Return String.Format("{0}", String.Join("+", acmod_loc))
+            Return String.Join("+", acmod_loc)
         End Get
     End Property
     Public ReadOnly Property DynamicAC As Func(Of Integer)
@@ -493,7 +493,7 @@ Public Class XmlSpell
             Return xmldoc.SelectSingleNode("cast").InnerText
         End Get
         Set(value As String)
-            CType(xmldoc.SelectSingleNode("cast"), XmlElement).InnerText = value
+            xmldoc.SelectSingleNode("cast").InnerText = value
         End Set
     End Property
 #End Region
@@ -546,13 +546,13 @@ Public Class MyColorDialogue
         ' Before the dialog opens, the current colour is added to the caller's list so it appears
         ' as a custom colour. The dialog holds 16 custom colours, so it gets the first 16.
         If SheetCols.Contains(targetCol) = False Then SheetCols.Add(targetCol)
-        Dim smtdialog As New ColorDialog With {.CustomColors = SheetCols.Take(16).ToArray, .Color = xcol.Value}
-        If smtdialog.ShowDialog = Windows.Forms.DialogResult.OK Then
+        Dim colorDialog As New ColorDialog With {.CustomColors = SheetCols.Take(16).ToArray, .Color = xcol.Value}
+        If colorDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
             ' ColorDialog fills unused custom slots with white (Win32 16777215), so those are
             ' dropped here. After OK this is a new list, so the list given to the constructor no
             ' longer sees later changes.
-            SheetCols = smtdialog.CustomColors.Where(Function(value) value <> 16777215).ToList
-            Return smtdialog.Color
+            SheetCols = colorDialog.CustomColors.Where(Function(value) value <> 16777215).ToList
+            Return colorDialog.Color
         Else
             ' On cancel the caller gets the colour it passed in, or white when none was given.
             Return xcol.Value
