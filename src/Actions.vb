@@ -265,7 +265,7 @@ Public Class Actions
     ''' Adds an attack row where the combo sits and moves the combo 44 px down. It fires on
     ''' selection change, so choosing the same item again adds nothing.
     ''' </summary>
-    Private Sub AddOption_Click(sender As Object, e As EventArgs) Handles AddOption.SelectedIndexChanged
+    Private Sub AddOption_SelectedIndexChanged(sender As Object, e As EventArgs) Handles AddOption.SelectedIndexChanged
         Dim ColorSet As Color = ActionName_Text.BackColor
         Dim Xaxis As Integer = 0
         Dim Yloc As Integer = AddOption.Location.Y
@@ -408,7 +408,6 @@ Public Class Actions
         Dim Action_Name_lab As String = ActionName_Text.Text.Replace("[", "").Replace("]", "")
         Dim Action_Tool_lab As String = ActionTooltip_Text.Text
         Dim List_Change As New List(Of String)
-        Dim boxback As Color = ActionSlot.BackColor
         Dim Action_lab As New List(Of String)
         Dim Rolllab As New List(Of String)
         Dim Dmglab As New List(Of String)
@@ -491,11 +490,6 @@ Public Class Actions
                         .Select(Function(item) item.xobj) _
                         .ToList()
 
-        Dim ColorSet As Color = Color.Gray
-        If Keyid = 6 Then ColorSet = Color.MediumSeaGreen
-        If Keyid = 7 Then ColorSet = Color.RosyBrown
-        If Keyid = 8 Then ColorSet = Color.CadetBlue
-
         Dim Action_Name_lab As String = ActionName_Text.Text.Replace("[", "").Replace("]", "")
         Dim Action_Tool_lab As String = ActionTooltip_Text.Text
         Dim List_Change As New List(Of String)
@@ -553,8 +547,8 @@ Public Class Actions
 
         Dim Rownum As Integer = 1
         For Each con In Panel1.Controls
-            ' One past the highest suffix, as in AddOption_Click, so the quiver never shares an
-            ' attack row's suffix.
+            ' One past the highest suffix, as in AddOption_SelectedIndexChanged, so the quiver never
+            ' shares an attack row's suffix.
             If con.Name.StartsWith("Handlab") Then Rownum = Math.Max(Rownum, CInt(con.Name.Replace("Handlab", "")) + 1)
         Next
 

@@ -105,10 +105,10 @@ Public Class Attribute_methods
             End If
         Next
     End Sub
-    Public Shared Sub SkillsPopulate(xdict As Object, xpanel As Panel, PanelWidth As Integer, SkillLabelWidth As Integer, SkillValueWidth As Integer, SkillLabeHeight As Integer)
+    Public Shared Sub SkillsPopulate(xattribute As Object, xpanel As Panel, PanelWidth As Integer, SkillLabelWidth As Integer, SkillValueWidth As Integer, SkillLabeHeight As Integer)
         Dim xcount = 0 'Lazy way to move the relative offset spaces up in the panel
         For Each skill In Skills
-            If skill.Value.Parent.ScoreName = xdict.ScoreName Then
+            If skill.Value.Parent.ScoreName = xattribute.ScoreName Then
                 Dim proficiency = 0
                 ' Proficient wins if both flags are set; SkillReader never sets both.
                 If skill.Value.Proficient_Status Then proficiency = 1 Else If skill.Value.Expert_Status Then proficiency = 2
@@ -120,7 +120,7 @@ Public Class Attribute_methods
                                                        .TextAlign = ContentAlignment.MiddleCenter, .Name = ("Skillvalues_" & skill.Key)}
                 xpanel.Controls.Add(SkillValueLabel)
 
-                Dim SkillLabel As New Label With {.Text = skill.Key.Replace(xdict.ScoreName, ""), .Height = SkillLabeHeight, .Width = SkillLabelWidth, .BackColor = skill.Value.AdvantageColor,
+                Dim SkillLabel As New Label With {.Text = skill.Key.Replace(xattribute.ScoreName, ""), .Height = SkillLabeHeight, .Width = SkillLabelWidth, .BackColor = skill.Value.AdvantageColor,
                                                   .Location = New Point(PanelWidth - SkillLabelWidth - 2, 2 + (xcount * (SkillLabeHeight + 1))),
                                                   .TextAlign = ContentAlignment.MiddleLeft, .Name = "SkillLabels_" & skill.Key}
                 xpanel.Controls.Add((SkillLabel))
@@ -144,8 +144,7 @@ Public Class Attribute_methods
         '# Now we add the attributes we have read above, as Objects onto the form
         Dim Xtrack_X1 = 0
         Dim Xtrack_Y1 = 0
-        ' Passed to SkillsPopulate as the skill label width.
-        Dim Xpanel_spacing = 70 'Horizontal spacing tracking 
+        Dim Xskill_label_width = 70
         Dim Xpanel_width = 151
 
         For Each attribute In Attributes
@@ -166,7 +165,7 @@ Public Class Attribute_methods
             AttributePanel.ContextMenuStrip = Form1.AttributeMenuStrip
             Form1.AttributesPage.Controls.Add(AttributePanel)
 
-            SkillsPopulate(attribute.Value, AttributePanel, Xpanel_width, Xpanel_spacing, 26, 13)
+            SkillsPopulate(attribute.Value, AttributePanel, Xpanel_width, Xskill_label_width, 26, 13)
             ' Skills must be populated first, so the ValueChanged raised inside
             ' AttributePanelPopulate finds the skill labels to shift.
             AttributePanelPopulate(attribute.Value, AttributePanel)
@@ -204,14 +203,14 @@ Public Class Attribute_methods
             End If
         Next
     End Sub
-    Public Shared Sub AttributePanelPopulate(xdict As Object, xpanel As Panel)
-        xpanel.BackColor = xdict.BackColor
+    Public Shared Sub AttributePanelPopulate(xattribute As Object, xpanel As Panel)
+        xpanel.BackColor = xattribute.BackColor
         ' Minimum and Maximum are set before Value, so a Modifier within ±50 is accepted; outside
         ' that range, setting Value throws.
-        Dim ModifierUpDown As New NumericUpDown With {.Font = New Font("Microsoft Sans Serif", 11.5), .Maximum = 50, .Minimum = -50, .Value = xdict.Modifier, .Width = 40, .Height = 25,
-                                                          .Location = New Point(10, 2), .TextAlign = HorizontalAlignment.Right, .BackColor = SystemColors.Control, .BorderStyle = BorderStyle.None, .Name = "AttributeMod_" & xdict.Scorename}
+        Dim ModifierUpDown As New NumericUpDown With {.Font = New Font("Microsoft Sans Serif", 11.5), .Maximum = 50, .Minimum = -50, .Value = xattribute.Modifier, .Width = 40, .Height = 25,
+                                                          .Location = New Point(10, 2), .TextAlign = HorizontalAlignment.Right, .BackColor = SystemColors.Control, .BorderStyle = BorderStyle.None, .Name = "AttributeMod_" & xattribute.Scorename}
         Dim ScoreLabel As New Label With {.Location = New Point(2, 2), .Width = 48, .Height = 60, .Font = New Font("Microsoft Sans Serif", 11.5),
-                                          .Text = vbCrLf & xdict.ScoreName & vbCrLf & xdict.Score, .TextAlign = ContentAlignment.MiddleCenter, .BackColor = xdict.AdvantageColor, .Name = ("AttributeName_" & xdict.Scorename)}
+                                          .Text = vbCrLf & xattribute.ScoreName & vbCrLf & xattribute.Score, .TextAlign = ContentAlignment.MiddleCenter, .BackColor = xattribute.AdvantageColor, .Name = ("AttributeName_" & xattribute.Scorename)}
         AddHandler ScoreLabel.Click, AddressOf StatSkill_Click
 
         AddHandler ModifierUpDown.ValueChanged, AddressOf AttributeModUpDown_Change
@@ -223,24 +222,23 @@ Public Class Attribute_methods
         ' Raising Value fires AttributeModUpDown_Change, which adds the attribute's Extra onto
         ' every skill label already in the panel. If Extra is 0 the value does not change and no
         ' event fires.
-        ModifierUpDown.Value += xdict.Extra '# Then we update the modifier with the extra value
+        ModifierUpDown.Value += xattribute.Extra '# Then we update the modifier with the extra value
     End Sub
     Public Shared Sub AttributePanelExpand(sender As Button, e As EventArgs)
 
-        Dim Xsender As Control = sender.Parent
-        Dim Xis = sender.Name.Replace("AttributeOverflow_", "")
+        Dim SourcePanel As Control = sender.Parent
+        Dim XattributeKey = sender.Name.Replace("AttributeOverflow_", "")
         Dim ExpandedPanel As New Panel
         ' The expanded panel sits on Form1, not the page, so it is offset by the tab header height
         ' and Attribute_expand_offset to line up over the source panel.
-        ExpandedPanel.Location = New Point(Xsender.Location.X + 4 + Form1.Attribute_expand_offset, Xsender.Location.Y + Form1.TabControl3.ItemSize.Height + 4)
+        ExpandedPanel.Location = New Point(SourcePanel.Location.X + 4 + Form1.Attribute_expand_offset, SourcePanel.Location.Y + Form1.TabControl3.ItemSize.Height + 4)
         ExpandedPanel.AutoSize = True
 
-        ExpandedPanel.BackColor = Xsender.BackColor
-        ExpandedPanel.Name = "TempAttributeLargePanel_" & Xis
-        Dim xtempbBgackColrMap As Panel = ExpandedPanel
+        ExpandedPanel.BackColor = SourcePanel.BackColor
+        ExpandedPanel.Name = "TempAttributeLargePanel_" & XattributeKey
 
-        Dim AttributeShrinker As New Button With {.Location = New Point(0, 0), .Height = 14, .Width = Xsender.Width, .Text = "^^^", .Padding = New Padding(0, 0, 0, 0),
-                                              .TextAlign = ContentAlignment.TopCenter, .BackColor = Attributes(Xis).BackColor, .FlatStyle = Windows.Forms.FlatStyle.Flat, .Name = ("AttributeShrinker_" & Xis)}
+        Dim AttributeShrinker As New Button With {.Location = New Point(0, 0), .Height = 14, .Width = SourcePanel.Width, .Text = "^^^", .Padding = New Padding(0, 0, 0, 0),
+                                              .TextAlign = ContentAlignment.TopCenter, .BackColor = Attributes(XattributeKey).BackColor, .FlatStyle = Windows.Forms.FlatStyle.Flat, .Name = ("AttributeShrinker_" & XattributeKey)}
         AttributeShrinker.FlatAppearance.BorderSize = 0
         AttributeShrinker.FlatAppearance.MouseOverBackColor = Color.DarkCyan
 
@@ -248,16 +246,16 @@ Public Class Attribute_methods
         AddHandler AttributeShrinker.Click, AddressOf AttributePanelShrink
 
         ExpandedPanel.ContextMenuStrip = Form1.AttributeMenuStrip
-        SkillsPopulate(Attributes(Xis), ExpandedPanel, Xsender.Width, 70, 26, 13)
+        SkillsPopulate(Attributes(XattributeKey), ExpandedPanel, SourcePanel.Width, 70, 26, 13)
         Form1.Controls.Add(ExpandedPanel)
         ' AutoSize measures the height of the skill rows. Width is then fixed to the source panel,
         ' and 30 px is added for the shrink button.
         Dim Xexpandedheight = ExpandedPanel.Height
         ExpandedPanel.AutoSize = False
-        ExpandedPanel.Width = Xsender.Width
+        ExpandedPanel.Width = SourcePanel.Width
         ExpandedPanel.Height = Xexpandedheight + 30
         ExpandedPanel.BringToFront()
-        AttributePanelPopulate(Attributes(Xis), ExpandedPanel)
+        AttributePanelPopulate(Attributes(XattributeKey), ExpandedPanel)
         ExpandedPanel.Controls.Add(AttributeShrinker)
         AttributeShrinker.BringToFront()
         AttributeShrinker.Location = New Point(0, ExpandedPanel.Height - AttributeShrinker.Height)
@@ -346,8 +344,8 @@ Public Class Attribute_methods
                 xcntrl.Dispose()
             Next
             Xpanel.Controls.Clear()
-            SkillsPopulate(xdict:=Attributes(XattributeKey), xpanel:=Xpanel, PanelWidth:=Xpanel.Width, SkillLabelWidth:=70, SkillValueWidth:=26, SkillLabeHeight:=13)
-            AttributePanelPopulate(xdict:=Attributes(XattributeKey), xpanel:=Xpanel)
+            SkillsPopulate(xattribute:=Attributes(XattributeKey), xpanel:=Xpanel, PanelWidth:=Xpanel.Width, SkillLabelWidth:=70, SkillValueWidth:=26, SkillLabeHeight:=13)
+            AttributePanelPopulate(xattribute:=Attributes(XattributeKey), xpanel:=Xpanel)
 
             Dim AttributeOverflow As New Button With {.Location = New Point(0, 0), .Height = 14, .Width = Xpanel.Width, .Text = "***", .Padding = New Padding(0, 0, 0, 0),
                                                      .TextAlign = ContentAlignment.TopCenter, .BackColor = Xpanel.BackColor, .FlatStyle = Windows.Forms.FlatStyle.Flat, .Name = "AttributeOverflow_" & XattributeKey}
