@@ -33,9 +33,9 @@ Public Class AttributeDisplay
         End Sub
 
         Public Sub Update_RollState()
-            Dim prof_val = Me.SkillXml.Attributes("roll").Value
-            If Dict_NameColor.ContainsKey(prof_val) Then
-                Me.Name_Label.BackColor = Dict_NameColor(prof_val)
+            Dim roll_val = Me.SkillXml.Attributes("roll").Value
+            If Dict_NameColor.ContainsKey(roll_val) Then
+                Me.Name_Label.BackColor = Dict_NameColor(roll_val)
             Else
                 Me.Name_Label.BackColor = SystemColors.Control
             End If
@@ -66,14 +66,14 @@ Public Class AttributeDisplay
             End If
         End Sub
         Private Sub RollStateChanged(sender As Object, e As EventArgs) Handles Name_Label.Click
-            Dim prof_val = Me.SkillXml.Attributes("roll").Value
+            Dim roll_val = Me.SkillXml.Attributes("roll").Value
             Dim newrollstate = "none"
             ' Cycles none, adv, dis, none; any other stored value resets to none.
-            If prof_val = "none" Then
+            If roll_val = "none" Then
                 newrollstate = "adv"
-            ElseIf prof_val = "adv" Then
+            ElseIf roll_val = "adv" Then
                 newrollstate = "dis"
-            ElseIf prof_val = "dis" Then
+            ElseIf roll_val = "dis" Then
                 newrollstate = "none"
             End If
             Me.SkillXml.SetAttribute("roll", newrollstate)
@@ -167,8 +167,7 @@ Public Class AttributeDisplay
     Public Sub Populate_Skills()
         Dim padding As Integer = 0
         'Find all skill nodes
-        Dim tmpvar = Me.StatXml.SelectNodes("skill")
-        For Each tmpskill As Xml.XmlNode In tmpvar
+        For Each tmpskill As Xml.XmlNode In Me.StatXml.SelectNodes("skill")
             Dim tmpskillname = tmpskill.InnerText
             Dim tmplabel_mod As New Label With {
                 .Text = "0",

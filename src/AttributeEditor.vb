@@ -126,7 +126,7 @@ Partial Public Class AttributeEditor
     End Sub
 
     Private Sub Edit_Click(sender As Object, e As EventArgs) Handles Label_EditButton.Click
-        Select Case CStr(Label_EditButton.Text)
+        Select Case Label_EditButton.Text
             Case "Edit"
                 Label_EditButton.Text = "Done"
                 SkillEditMode()
@@ -210,7 +210,6 @@ Partial Public Class AttributeEditor
     Private Sub Label16_Click(sender As Object, e As EventArgs) Handles Label16.Click
         Dim bckcol = Color.FromArgb(StatXml.Attributes("colcode").Value)
         Dim nwcol = Form1.SheetColObj.AskInput(bckcol)
-        Dim statmaxnode = DirectCast(StatXml.SelectSingleNode("score"), Xml.XmlElement)
         ' Stored as the signed ARGB integer that FromArgb reads back in Populate_Values.
         StatXml.SetAttribute("colcode", nwcol.ToArgb())
         Me.BackColor = nwcol
