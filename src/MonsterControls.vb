@@ -79,17 +79,16 @@ Public Class MonsterControls
     Sub MonsterDMG(sender As ToolStripMenuItem, e As EventArgs) Handles Menu_editDMG.Click
         Dim xlistitem As ListViewItem = Listview_monster.SelectedItems(0)
         Dim xinput = InputBox($"Add Damage for {xlistitem.Text}", "Monster Page", "0")
-        Dim xintclock As Integer = 0
-        Integer.TryParse(xinput, xintclock)
+        Dim xdamage As Integer = 0
+        Integer.TryParse(xinput, xdamage)
 
         ' With a numeric string on the left, + adds numerically, so a damage text of "5" plus 3
         ' becomes "8" rather than "53".
-        xlistitem.SubItems(2).Text += xintclock
+        xlistitem.SubItems(2).Text += xdamage
     End Sub
 
     Sub MonsterStatusDrop(sender As ToolStripMenuItem, e As EventArgs) Handles Menu_editMonster.DropDownOpening
-        Dim xstatus As String = Listview_monster.SelectedItems(0).SubItems(1).Text
-        Option_editstatus.Text = xstatus
+        Option_editstatus.Text = Listview_monster.SelectedItems(0).SubItems(1).Text
     End Sub
     Sub MonsterStatusUpdate(sender As Object, e As EventArgs) Handles Option_editstatus.SelectedIndexChanged
 

@@ -1,8 +1,8 @@
 Public Class Monster_method
     Public Shared Sub MonsterAdd(sender As ToolStripMenuItem, e As EventArgs)
-        Dim Game_name As String
-        Game_name = InputBox("Enter New Monster Name", "Monster Page", "Small and weak Goblin")
-        Dim MonItem As New ListViewItem(Game_name)
+        Dim monsterName As String
+        monsterName = InputBox("Enter New Monster Name", "Monster Page", "Small and weak Goblin")
+        Dim MonItem As New ListViewItem(monsterName)
         ' Columns are name, status, damage taken, AC and estimated total HP, in that order. Later
         ' code reads them by index.
         MonItem.SubItems.Add("Healthy")
@@ -36,19 +36,16 @@ Public Class Monster_method
 
     Public Shared Sub MonsterAC(sender As Object, e As EventArgs)
         Dim selectedItem As ListViewItem = Form1.MonsterList.SelectedItems(0)
-        Dim target As String = selectedItem.SubItems(3).Text
-        Dim newVal As String = InputBox("Enter New AC for " & selectedItem.Text, "Monster Page", target)
+        Dim currentAC As String = selectedItem.SubItems(3).Text
+        Dim newVal As String = InputBox("Enter New AC for " & selectedItem.Text, "Monster Page", currentAC)
         ' An empty answer, including Cancel, keeps the current AC.
         If newVal = "" Then
-            newVal = target
+            newVal = currentAC
         End If
-        Dim TargetHP As String = target
-        Dim newHP As String = newVal
-        Dim convTarget As Integer = CInt(TargetHP)
-        ' If newHP does not parse, TryParse writes 0 into convTarget and the stored AC becomes 0.
-        Integer.TryParse(newHP, convTarget)
-        TargetHP = CStr(convTarget)
-        selectedItem.SubItems(3).Text = TargetHP
+        Dim newAC As Integer = CInt(currentAC)
+        ' If newVal does not parse, TryParse writes 0 into newAC and the stored AC becomes 0.
+        Integer.TryParse(newVal, newAC)
+        selectedItem.SubItems(3).Text = CStr(newAC)
     End Sub
 
     Public Shared Sub MonsterDMG(sender As Object, e As EventArgs)
@@ -66,8 +63,7 @@ Public Class Monster_method
 
     Public Shared Sub MonsterStatusDrop(sender As Object, e As EventArgs)
         Dim selectedItem As ListViewItem = Form1.MonsterList.SelectedItems(0)
-        Dim targetStatus As String = selectedItem.SubItems(1).Text
-        Form1.MonsterEdit_statusbox.Text = targetStatus
+        Form1.MonsterEdit_statusbox.Text = selectedItem.SubItems(1).Text
     End Sub
 
     Public Shared Sub MonsterStatusUpdate(sender As Object, e As EventArgs)
@@ -80,17 +76,17 @@ Public Class Monster_method
 
         ElseIf newStatus = "Bloodied" Then
             selectedItem.BackColor = Color.Red
-            Dim TotalHP As String = selectedItem.SubItems(2).Text
+            Dim damageTaken As String = selectedItem.SubItems(2).Text
             ' Bloodied means half the hit points are gone, so the total is estimated as twice the
             ' damage taken: 7 damage gives 14.
-            selectedItem.SubItems(4).Text = CStr(2 * Integer.Parse(TotalHP))
+            selectedItem.SubItems(4).Text = CStr(2 * Integer.Parse(damageTaken))
 
         ElseIf newStatus = "Dead" Then
             selectedItem.BackColor = Color.Gray
-            Dim TotalHP As String = selectedItem.SubItems(2).Text
+            Dim damageTaken As String = selectedItem.SubItems(2).Text
             ' A dead monster has lost all its hit points, so the damage taken is used as the
             ' total.
-            selectedItem.SubItems(4).Text = CStr(Integer.Parse(TotalHP))
+            selectedItem.SubItems(4).Text = CStr(Integer.Parse(damageTaken))
         End If
     End Sub
 End Class
