@@ -278,7 +278,7 @@ Public Class ResourceBox
         Public Text_ResInfo As TextBox
         Public Val_Count, Val_Extra As NumericUpDown
         Public isReady As Boolean = False
-        Public SaveButton, DelButton As Button
+        Public SaveButton, CancelButton As Button
 
         Public Property ResName As String
             Get
@@ -368,11 +368,11 @@ Public Class ResourceBox
 
 
             Me.SaveButton = New Button With {.Text = "Save", .Size = New Size(Me.Width * 0.2, 22), .BackColor = SystemColors.Control, .Location = New Point(Me.Val_Extra.Right * 1.05, 5)}
-            Me.DelButton = New Button With {.Text = "Cancel", .Size = New Size(Me.Width * 0.2, 22), .BackColor = SystemColors.Control, .Location = New Point(Me.Val_Extra.Right * 1.05, Me.SaveButton.Bottom)}
+            Me.CancelButton = New Button With {.Text = "Cancel", .Size = New Size(Me.Width * 0.2, 22), .BackColor = SystemColors.Control, .Location = New Point(Me.Val_Extra.Right * 1.05, Me.SaveButton.Bottom)}
             Me.Controls.Add(Me.SaveButton)
-            Me.Controls.Add(Me.DelButton)
+            Me.Controls.Add(Me.CancelButton)
             AddHandler Me.SaveButton.Click, AddressOf Me.Confirm_Edit
-            AddHandler Me.DelButton.Click, AddressOf Me.Cancel_Edit
+            AddHandler Me.CancelButton.Click, AddressOf Me.Cancel_Edit
 
             Call Me.ReadInfo()
             Me.isReady = True

@@ -91,10 +91,9 @@ Public Class ResourceSystem
     Private Sub ResourceXml_Refresh(xlist As List(Of ResourceBox))
         ' RemoveAll also removes the group's attributes. Clones are kept and written back after
         ' the children are re-appended.
-        Dim XAttributeList As XmlAttributeCollection = SysInfo.xmldoc.Attributes
         Dim AttributeBuffer As New List(Of XmlAttribute)
 
-        For Each attr As XmlAttribute In XAttributeList
+        For Each attr As XmlAttribute In SysInfo.xmldoc.Attributes
             AttributeBuffer.Add(attr.CloneNode(True))
         Next
         SysInfo.xmldoc.RemoveAll()

@@ -17,8 +17,7 @@ Public Class XmlStatGroup : Inherits Xmlinfo
             Else
                 Dim ynewList As New List(Of XmlStat)
                 For Each x As XmlElement In xmldoc.SelectNodes("stat")
-                    Dim xsxml As New XmlStat(x) With {.ParentNode = Me}
-                    ynewList.Add(xsxml)
+                    ynewList.Add(New XmlStat(x) With {.ParentNode = Me})
                 Next
                 _list_stat = ynewList
                 Return _list_stat
@@ -36,17 +35,17 @@ Public Class XmlStatGroup : Inherits Xmlinfo
         Return New XmlStat(xnewelem) With {.ParentNode = Me}
     End Function
 
-    Sub AddStat(xres As XmlStat)
+    Sub AddStat(xstat As XmlStat)
         ' Touching List_Stat first builds the list before the append; the reverse order would list
         ' the new stat twice.
-        List_Stat.Add(xres)
-        Me.xmldoc.AppendChild(xres.xmldoc)
+        List_Stat.Add(xstat)
+        Me.xmldoc.AppendChild(xstat.xmldoc)
     End Sub
 
-    Sub RemoveStat(xres As XmlStat)
-        List_Stat.Remove(xres)
+    Sub RemoveStat(xstat As XmlStat)
+        List_Stat.Remove(xstat)
         ' RemoveChild throws if the element is not a child of this group.
-        Me.xmldoc.RemoveChild(xres.xmldoc)
+        Me.xmldoc.RemoveChild(xstat.xmldoc)
     End Sub
 End Class
 

@@ -64,7 +64,6 @@ Public Sub CastButton_Clicked(sender As Object, e As EventArgs)
 	If Not tempbox.BoxInfo.BoxType = "SpellBox" Then Return
 	
 	Dim templevel As Integer = Convert.ToInt32(tempbox.Val_spellLevel.Value)
-	Dim tempname As String = tempbox.Label_title.Text
 	Dim templvl As LevelnSlot = list_LevelnSlot.Where(Function(x) x.Level = templevel).FirstOrDefault
 
 	If templvl Is Nothing Then
@@ -232,8 +231,8 @@ Private Sub Remove_Stat()
 	TryCast(DropMenu.SourceControl, StatBox)?.Stat_Remove
 End Sub
 
-Public Sub Initialise_One(xres As XmlStat)
-	Dim NewBox As New StatBox(xres)
+Public Sub Initialise_One(xstat As XmlStat)
+	Dim NewBox As New StatBox(xstat)
 	FlowDisp.Controls.Add(NewBox)
 	NewBox.ContextMenuStrip = DropMenu
 	' Proficiency Bonus cannot be typed into.
@@ -283,23 +282,22 @@ Public Sub EndReorder(sender As Object, e As MouseEventArgs)
 	' Sort key is the column a box's middle now sits in, then its height in that column. Width 100
 	' and Right 200 give column 2, and so does Right 170 after a drift to the left. Abs makes a
 	' box dragged past the left edge (Right -80 gives -1) sort as column 1.
-	Dim list_OrderedByWidth As List(Of StatBox) = FlowDisp.Controls.OfType(Of StatBox)().ToList.OrderBy(Function(c) Math.Abs(Math.Round(c.Right / c.Width))).ThenBy(Function(x) x.Top).ToList
+	Dim list_OrderedByColumn As List(Of StatBox) = FlowDisp.Controls.OfType(Of StatBox)().ToList.OrderBy(Function(c) Math.Abs(Math.Round(c.Right / c.Width))).ThenBy(Function(x) x.Top).ToList
 	' FlowLayoutPanel lays children out in collection order, so re-adding them in sorted order is
 	' what moves the boxes.
 	FlowDisp.Controls.Clear()
-	FlowDisp.Controls.AddRange(list_OrderedByWidth.ToArray)
+	FlowDisp.Controls.AddRange(list_OrderedByColumn.ToArray)
 	
-	ResourceXml_Refresh(list_OrderedByWidth)
+	StatXml_Refresh(list_OrderedByColumn)
 	FlowDisp.ResumeLayout
 	
 	Box_to_reorder = Nothing
 	isReordering = False
 End Sub
 
-Private Sub ResourceXml_Refresh(xlist As List(Of StatBox))
-	Dim DocAttributes As XmlAttributeCollection = SysInfo.xmldoc.Attributes
+Private Sub StatXml_Refresh(xlist As List(Of StatBox))
 	Dim tempattribs As New List(Of XmlAttribute)
-	For Each tempattrib As XmlAttribute In DocAttributes
+	For Each tempattrib As XmlAttribute In SysInfo.xmldoc.Attributes
 		tempattribs.Add(tempattrib.CloneNode(True))
 	Next
 	' RemoveAll drops the group's attributes as well as its children, so they are copied
