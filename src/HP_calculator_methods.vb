@@ -26,7 +26,7 @@ Public Class HP_calculator_methods
             Try
                 ' A key with no matching control makes this throw, so such keys go to the Catch
                 ' path.
-                CType(Form1.Controls.Find(xpair.Key, True).FirstOrDefault, Object).Text = xpair.Value
+                Form1.Controls.Find(xpair.Key, True).FirstOrDefault.Text = xpair.Value
             Catch ex As Exception
                 If xpair.Key = "AC_extra" Then
                     Dim xAC As Control = Form1.Controls.Find("AC_val", True).FirstOrDefault
@@ -430,8 +430,8 @@ Public Class HP_calculator_methods
         Dim xcurrency_from As String = xstring.Replace(" ", "").Split(">")(0).ToLower
         Dim xcurrency_to As String = xstring.Replace(" ", "").Split(">")(1).ToLower
         ' Find is not recursive, so the *_val labels must be direct children of GoldPage.
-        Dim xsource = Form1.GoldPage.Controls.Find($"{xcurrency_to}_val", False).FirstOrDefault
-        Dim xfinal As Label = Nothing
+        Dim xto_label = Form1.GoldPage.Controls.Find($"{xcurrency_to}_val", False).FirstOrDefault
+        Dim xfrom_label As Label = Nothing
         Dim xconvert_value As Integer = 0
         Dim xconvert_factor As Double = 1
         Dim xvalue_after_conversion As Integer = 0
@@ -439,23 +439,23 @@ Public Class HP_calculator_methods
         If xcurrency_from.Contains("cp") Then
             Integer.TryParse(xcurrency_from.Replace("cp", ""), xconvert_value)
             xconvert_factor = GoldConversion("cp", xcurrency_to)
-            xfinal = Form1.GoldPage.Controls.Find("cp_val", False).FirstOrDefault
+            xfrom_label = Form1.GoldPage.Controls.Find("cp_val", False).FirstOrDefault
         ElseIf xcurrency_from.Contains("sp") Then
             Integer.TryParse(xcurrency_from.Replace("sp", ""), xconvert_value)
             xconvert_factor = GoldConversion("sp", xcurrency_to)
-            xfinal = Form1.GoldPage.Controls.Find("sp_val", False).FirstOrDefault
+            xfrom_label = Form1.GoldPage.Controls.Find("sp_val", False).FirstOrDefault
         ElseIf xcurrency_from.Contains("gp") Then
             Integer.TryParse(xcurrency_from.Replace("gp", ""), xconvert_value)
             xconvert_factor = GoldConversion("gp", xcurrency_to)
-            xfinal = Form1.GoldPage.Controls.Find("gp_val", False).FirstOrDefault
+            xfrom_label = Form1.GoldPage.Controls.Find("gp_val", False).FirstOrDefault
         ElseIf xcurrency_from.Contains("pp") Then
             Integer.TryParse(xcurrency_from.Replace("pp", ""), xconvert_value)
             xconvert_factor = GoldConversion("pp", xcurrency_to)
-            xfinal = Form1.GoldPage.Controls.Find("pp_val", False).FirstOrDefault
+            xfrom_label = Form1.GoldPage.Controls.Find("pp_val", False).FirstOrDefault
         End If
         ' A coin name that names no *_val label converts nothing; clearing money_amount keeps the
         ' caller from reading the text as coins to add or subtract.
-        If xsource Is Nothing OrElse xfinal Is Nothing Then
+        If xto_label Is Nothing OrElse xfrom_label Is Nothing Then
             MessageBox.Show("Incorrect Inputs!")
             Form1.money_amount.Clear()
             Exit Sub
@@ -465,8 +465,8 @@ Public Class HP_calculator_methods
         ' from them. For 3pp>gp: factor 10, 30 gp added, 30 / 10 = 3 pp removed. For 150cp>gp: 1 gp
         ' added, 100 cp removed.
         xvalue_after_conversion = Math.Floor(xconvert_value * xconvert_factor)
-        xfinal.Text -= xvalue_after_conversion / xconvert_factor
-        xsource.Text += xvalue_after_conversion
+        xfrom_label.Text -= xvalue_after_conversion / xconvert_factor
+        xto_label.Text += xvalue_after_conversion
         Form1.money_amount.Clear()
     End Sub
 
