@@ -116,8 +116,8 @@ Public Class ActionSystem
         ' Empty entries from the comma split count as 0, so an empty mod list adds nothing. Flat 2
         ' with a +3 mod gives "+5".
         totalmod += xdamage.Xml_extramoddmg.Split(",").Sum(Function(x)
-                                                            Return If(String.IsNullOrEmpty(x), 0, Form1.GetMod(x))
-                                                        End Function)
+                                                               Return If(String.IsNullOrEmpty(x), 0, Form1.GetMod(x))
+                                                           End Function)
 
         Dim damageModString As String = ""
         ' A total of zero gives no number, and the result then starts with a space before the
@@ -165,8 +165,8 @@ Public Class ActionSystem
 
         Dim tohit_attack As Integer = CInt(xdamage.Xml_tohitflat + If(xdamage.Xml_tohitProf, Form1.Current_Character.Proficiency, 0))
         tohit_attack += xdamage.Xml_tohitmod.Split(",").Sum(Function(x)
-                                                             Return If(String.IsNullOrEmpty(x), 0, Form1.GetMod(x))
-                                                         End Function)
+                                                                Return If(String.IsNullOrEmpty(x), 0, Form1.GetMod(x))
+                                                            End Function)
         Dim tohit_attack_string As String = ""
         If xdamage.Xml_tohittype.Contains("Save") Then
             ' A save uses 8 plus proficiency plus the mods. Proficiency 2 and a +3 mod give
